@@ -234,8 +234,8 @@ gestionErreur2:
         ' Larger than half the circumference, about 20037 km, so the first site always replaces
         ' it.
         distanceMin = 21000
-        lat0 = DegrésÀRadians(latitude)
-        long0 = DegrésÀRadians(longitude)
+        lat0 = ModuleConversion.DegrésÀRadians(latitude)
+        long0 = ModuleConversion.DegrésÀRadians(longitude)
         ' Latitude and longitude become Cartesian coordinates in km.
         x0 = 6378 * Math.Cos(lat0) * Math.Cos(long0)
         y0 = 6378 * Math.Cos(lat0) * Math.Sin(long0)
@@ -249,15 +249,15 @@ gestionErreur2:
             If Not (.BOF And .EOF) Then
                 .MoveFirst()
                 Do Until .EOF
-                    lat = DegrésÀRadians(CDbl(.Fields("latitude").Value))
-                    [long] = DegrésÀRadians(CDbl(.Fields("longitude").Value))
+                    lat = ModuleConversion.DegrésÀRadians(CDbl(.Fields("latitude").Value))
+                    [long] = ModuleConversion.DegrésÀRadians(CDbl(.Fields("longitude").Value))
                     x = 6378 * Math.Cos(lat) * Math.Cos([long])
                     y = 6378 * Math.Cos(lat) * Math.Sin([long])
                     z = 6378 * Math.Sin(lat)
                     ' The dot product divided by the squared radius is the cosine of the angle
                     ' between the two points. Points a quarter turn apart give 0, an angle of π/2
                     ' and about 10018 km.
-                    d = Arccos((x0 * x + y0 * y + z0 * z) / (6378.0 * 6378.0))
+                    d = ModuleMath.Arccos((x0 * x + y0 * y + z0 * z) / (6378.0 * 6378.0))
                     différence = 6378 * d
                     ' The strict comparison keeps the earliest site when distances tie.
                     If différence < distanceMin Then

@@ -31,8 +31,8 @@ Module ModuleGénéral
     End Enum
 
 
-    Public Const FRANÇAIS As Integer = 0
-    Public Const ANGLAIS As Integer = 1
+    Public Const FRANCAIS As Integer = 0
+    Public Const ENGLISH As Integer = 1
 
     Public Const NOM_LOGICIEL As String = "CIPRA-Pommier Automatique"
 
@@ -47,18 +47,6 @@ Module ModuleGénéral
     Public Const gstrCODE_NORMALES As String = "N"
 
     Public ANNÉE_COURANTE As Integer
-
-    ''' <summary>
-    ''' ANSI entry point, so strings are marshalled as ANSI. The caller must pass a pre-filled
-    ''' buffer in lpReturnedString with its length in nSize. The return value is the number of
-    ''' characters copied, not counting the terminating null.
-    ''' </summary>
-    Public Declare Function GetPrivateProfileString Lib "kernel32" Alias "GetPrivateProfileStringA" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpDefault As String, ByVal lpReturnedString As String, ByVal nSize As Integer, ByVal lpFileName As String) As Integer
-
-    ''' <summary>
-    ''' Also ANSI; returns zero when the write fails.
-    ''' </summary>
-    Public Declare Function WritePrivateProfileString Lib "kernel32" Alias "WritePrivateProfileStringA" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpString As String, ByVal lpFileName As String) As Integer
 
     Public gintLangue As Integer
 
@@ -606,6 +594,22 @@ L3:
     End Function
 
     ''' <summary>
+    ''' First and last hour of the year: January 1 at 00:00 and December 31 at 23:00.
+    ''' </summary>
+    Sub DatesHeuresDébutEtFinAnnée(ByVal année As Integer, ByRef dateHeureDébut As Date, ByRef dateHeureFin As Date)
+        dateHeureDébut = New Date(année, 1, 1, 0, 0, 0)
+        dateHeureFin = New Date(année, 12, 31, 23, 0, 0)
+    End Sub
+
+    ''' <summary>
+    ''' First and last day of the year: January 1 and December 31.
+    ''' </summary>
+    Sub DatesDébutEtFinAnnée(ByVal année As Integer, ByRef date1 As Date, ByRef date2 As Date)
+        date1 = New Date(année, 1, 1)
+        date2 = New Date(année, 12, 31)
+    End Sub
+
+    ''' <summary>
     ''' PadRight never truncates, so text longer than longueur is returned whole and can push later
     ''' columns to the right.
     ''' </summary>
@@ -631,10 +635,10 @@ L3:
 
         antenant = Now
 
-        If gintLangue = FRANÇAIS Then
+        If gintLangue = FRANCAIS Then
             DateHeureDuSystème = antenant.Day & " " & MoisEnLettresAbrégé(antenant.Month) & " " & antenant.Year _
                 & Space(2) & Format(antenant, "HH:mm:ss")
-        ElseIf gintLangue = ANGLAIS Then
+        ElseIf gintLangue = ENGLISH Then
             DateHeureDuSystème = MoisEnLettresAbrégé(antenant.Month) & " " & antenant.Day & " " & antenant.Year _
                 & Space(2) & Format(antenant, "HH:mm:ss")
         Else
@@ -644,9 +648,9 @@ L3:
     End Function
 
     Function LaDateJourMoisAuLong(ByVal laDate As Date) As String
-        If gintLangue = FRANÇAIS Then
+        If gintLangue = FRANCAIS Then
             LaDateJourMoisAuLong = CStr(laDate.Day) & " " & MoisEnLettres(laDate.Month)
-        ElseIf gintLangue = ANGLAIS Then
+        ElseIf gintLangue = ENGLISH Then
             LaDateJourMoisAuLong = MoisEnLettres(laDate.Month) & " " & CStr(laDate.Day)
         Else
             LaDateJourMoisAuLong = "ERREUR"
@@ -654,9 +658,9 @@ L3:
     End Function
 
     Function LaDateJourMoisAnnéeAuLong(ByVal laDate As Date) As String
-        If gintLangue = FRANÇAIS Then
+        If gintLangue = FRANCAIS Then
             LaDateJourMoisAnnéeAuLong = CStr(laDate.Day) & " " & MoisEnLettres(laDate.Month) & " " & CStr(laDate.Year)
-        ElseIf gintLangue = ANGLAIS Then
+        ElseIf gintLangue = ENGLISH Then
             ' Only the English form puts a comma before the year.
             LaDateJourMoisAnnéeAuLong = MoisEnLettres(laDate.Month) & " " & CStr(laDate.Day) & ", " & CStr(laDate.Year)
         Else
@@ -767,7 +771,7 @@ L3:
 
         ' The language is set before the arguments are parsed, and no argument changes it, so
         ' syntax messages always use French.
-        gintLangue = FRANÇAIS
+        gintLangue = FRANCAIS
 
         gblnModeAutomatique = False
         gblnModeManuel = True

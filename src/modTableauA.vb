@@ -958,6 +958,39 @@ Dim tailleTABQUOT As Integer
     
 End Sub
 
+Public Sub TransférerDateDeTableauAVersTabQuot(ByRef laDate() As Date)
+'////////////////////////////////////////////////////////////////////////////////////////////
+' BUT : Transférer la date de chaque journée du "tableauA" au "laDate".
+' INTRANTS : tableauA().dateHeure
+' EXTRANTS : laDate
+'////////////////////////////////////////////////////////////////////////////////////////////
+
+Dim i As Integer
+Dim indexTabQuot As Integer
+Dim dateDébutTABA As Date
+Dim dateFinTABA As Date
+Dim tailleTABQUOT As Integer
+
+    dateDébutTABA = tableauA(LBound(tableauA)).dateHeure
+    dateFinTABA = tableauA(UBound(tableauA)).dateHeure
+
+    tailleTABQUOT = DateDiff("d", dateDébutTABA, dateFinTABA) + 1
+    ReDim laDate(tailleTABQUOT - 1)
+
+    i = LBound(tableauA)
+    indexTabQuot = LBound(laDate)
+    Do Until (i > UBound(tableauA))
+        ' Same day-closing rule as the other daily transfers: the 23:00 row or the table's last row.
+        Do Until (tableauA(i).dateHeure.Hour = 23 Or i = UBound(tableauA))
+            i += 1
+        Loop
+        laDate(indexTabQuot) = tableauA(i).dateHeure.Date
+        indexTabQuot += 1
+        i += 1
+    Loop
+
+End Sub
+
 Public Sub TransférerDateHeureDeTableauAVersTabHoraire(ByRef dateHeure() As Date)
 
 Dim i As Integer
@@ -1223,7 +1256,7 @@ Dim radSolaire1Jour As Single
         Else
             ' With every hour measured, the daily value is the hourly sum passed through
             ' KiloÀMéga.
-            radSolaire(j) = KiloÀMéga(radSolaire1Jour)
+            radSolaire(j) = ModuleConversion.KiloÀMéga(radSolaire1Jour)
 
         End If
         
