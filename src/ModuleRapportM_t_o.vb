@@ -530,6 +530,9 @@ GestionErreur:
         mblnChoisiDonnéesÀCumuler = ChoisiDonnéesÀCumuler()
         mblnChoisiDonnéesPrécipÀCumuler = ChoisiDonnéesPrécipÀCumuler()
         mblnChoisiDonnéesDJÀCumuler = ChoisiDonnéesDJÀCumuler()
+        ' Both cumulations start on March 1 of the current year, as the degree-day legend says.
+        mDateHeureDébutCumulDJ = New Date(ANNÉE_COURANTE, 3, 1, 0, 0, 0)
+        mDateHeureDébutCumulPrécip = mDateHeureDébutCumulDJ
 
         blnInit = InitTabStationsPourRapMétéo()
         If Not blnInit Then
