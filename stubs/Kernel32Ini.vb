@@ -2,8 +2,8 @@
 ' (kernel32), which are not to be had here. A VB Declare cannot stand in for them under Mono (a
 ' non-ASCII argument breaks the marshalling on return), so they are written here in Visual Basic,
 ' with the names, parameters and order of the Declares. Files are read and written as ANSI
-' (Windows-1252), as the "A" entry points do. Sections and keys match without regard to case, and
-' the file's other lines are kept.
+' (Windows-1252) with CRLF line ends, as the "A" entry points do on Windows. Sections and keys
+' match without regard to case, and the file's other lines are kept.
 Imports System.Collections.Generic
 Imports System.IO
 Imports System.Text
@@ -56,7 +56,7 @@ Public Module Kernel32Ini
                 End If
                 lignes.Insert(finSection, lpKeyName & "=" & lpString)
             End If
-            File.WriteAllLines(lpFileName, lignes, mEncodage)
+            File.WriteAllText(lpFileName, String.Join(vbCrLf, lignes) & vbCrLf, mEncodage)
             Return 1
         Catch ex As Exception When TypeOf ex Is IOException OrElse TypeOf ex Is UnauthorizedAccessException
             Return 0
