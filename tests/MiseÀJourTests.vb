@@ -24,7 +24,10 @@ Public Class MiseÀJourTests
         Dim dossier As String = Préparer()
         Assert.True(DémarrerModeAutomatique())
         MainValidationFichMétéo()
-        TerminerModeAutomatique()
+        Dim log As String = TerminerModeAutomatique()
+        ' Cipra.ini asks for high precipitation and large variations to be reported.
+        Assert.Contains("58.4" & MÀJ_Msg27(FRANCAIS).Substring(MÀJ_Msg27(FRANCAIS).IndexOf(vbCrLf)), log)
+        Assert.Contains(MÀJ_Msg13(FRANCAIS).Substring(MÀJ_Msg13(FRANCAIS).IndexOf(vbCrLf)), log)
 
         Dim début As New Date(AnnéeCourante, 1, 1)
         Dim nbHeures As Integer = CInt(DateDiff(DateInterval.Hour, début, New Date(AnnéeCourante, 5, 1)))
