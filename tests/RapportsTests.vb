@@ -95,7 +95,10 @@ Public Class RapportsTests
             Assert.Contains(nom(FRANCAIS) & "...", log)
         Next
         ' Observed data up to April 30, forecasts from May 1, normals after the forecasts.
-        Assert.Matches("(?m)^30 04 +[0-9.]+ +[0-9.]+ ", rapport)
+        ' Codling moth degree-days on April 30: the warmest station first, the coldest last.
+        Dim dj() As Single = Text.RegularExpressions.Regex.Match(rapport, "(?m)^30 04 .*$").Value.Split({" "c, "N"c}, _
+            StringSplitOptions.RemoveEmptyEntries).Skip(2).Select(Function(v) CSng(Val(v))).ToArray()
+        Assert.True(dj(1) > dj(0) And dj(0) > dj(3), String.Join(" ", dj))
         Assert.Matches("(?m)^01 05 +[0-9.]+ \* +[0-9.]+ \* ", rapport)
         Assert.Matches("(?m)^06 05 +[0-9.]+ N +[0-9.]+ N ", rapport)
 
