@@ -174,28 +174,25 @@ Public Class FormMain
         Dim dossierEnregistré As String = gstrDossierFichCipraIniEtCipraMdb
         Dim bd As dao.Database = Nothing
         Dim rst As dao.Recordset
-        Dim année As String = CStr(ANNÉE_COURANTE)
 
         gstrDossierFichCipraIniEtCipraMdb = dossier
         Try
             If Not VérifierVersionBdCipra() Then Return False
             If Not OuvrirBdCipra(bd) Then Return False
             Try
-                rst = bd.OpenRecordset("SELECT DISTINCT NomGroupe FROM Groupe, StationParGroupe, NomsFichiersDonnéesMétéo " & _
+                rst = bd.OpenRecordset("SELECT DISTINCT NomGroupe, Année FROM Groupe, StationParGroupe, NomsFichiersDonnéesMétéo " & _
                     "WHERE Groupe.NoGroupe = StationParGroupe.NoGroupe AND " & _
-                    "StationParGroupe.NoStation = NomsFichiersDonnéesMétéo.NoStation AND " & _
-                    "Année = " & année & " ORDER BY NomGroupe", dao.RecordsetTypeEnum.dbOpenSnapshot)
+                    "StationParGroupe.NoStation = NomsFichiersDonnéesMétéo.NoStation ORDER BY NomGroupe", dao.RecordsetTypeEnum.dbOpenSnapshot)
                 Do While Not rst.EOF
-                    groupes.Add(CStr(rst.Fields("NomGroupe").Value))
+                    If CInt(rst.Fields("Année").Value) = ANNÉE_COURANTE Then groupes.Add(CStr(rst.Fields("NomGroupe").Value))
                     rst.MoveNext()
                 Loop
                 rst.Close()
 
-                rst = bd.OpenRecordset("SELECT DISTINCT NomStation FROM StationMétéo INNER JOIN NomsFichiersDonnéesMétéo ON " & _
-                    "StationMétéo.NoStation = NomsFichiersDonnéesMétéo.NoStation " & _
-                    "WHERE Année = " & année & " ORDER BY NomStation", dao.RecordsetTypeEnum.dbOpenSnapshot)
+                rst = bd.OpenRecordset("SELECT DISTINCT NomStation, Année FROM StationMétéo INNER JOIN NomsFichiersDonnéesMétéo ON " & _
+                    "StationMétéo.NoStation = NomsFichiersDonnéesMétéo.NoStation ORDER BY NomStation", dao.RecordsetTypeEnum.dbOpenSnapshot)
                 Do While Not rst.EOF
-                    stations.Add(CStr(rst.Fields("NomStation").Value))
+                    If CInt(rst.Fields("Année").Value) = ANNÉE_COURANTE Then stations.Add(CStr(rst.Fields("NomStation").Value))
                     rst.MoveNext()
                 Loop
                 rst.Close()

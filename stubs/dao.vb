@@ -49,10 +49,9 @@ Namespace dao
                 sql = "SELECT * FROM """ & Name & """"
             End If
             Dim table As New System.Data.DataTable()
-            Using commande As New SqliteCommand(sql, mConnexion)
-                Using lecteur As SqliteDataReader = commande.ExecuteReader()
-                    table.Load(lecteur)
-                End Using
+            ' Columns only, no keys of the source tables: a UNIQUE column may repeat in a join.
+            Using adaptateur As New SqliteDataAdapter(sql, mConnexion)
+                adaptateur.Fill(table)
             End Using
             Return New Recordset(table)
         End Function

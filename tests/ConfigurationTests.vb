@@ -66,6 +66,7 @@ Public Class ConfigurationTests
         Using f As New FormMain
             f.Show()
             System.Windows.Forms.Application.DoEvents()
+            ' Group Estrie and station Compton have rows for last year only and are left out.
             Dim noms As List(Of String) = f.chkLstGroupesEtStations.Items.Cast(Of Object).Select(Function(o) o.ToString()).ToList()
             Assert.Equal({"Groupe : Capitale-Nationale", "Groupe : Montérégie", "Station : Dunham", "Station : Frelighsburg", _
                           "Station : L'Île-d'Orléans", "Station : Mont-Saint-Hilaire"}, noms)

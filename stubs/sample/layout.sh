@@ -21,6 +21,7 @@
 #                       (each hour logged as missing and interpolated)
 #   Dunham              in the group, has file names for the year but no file delivered
 #   L'Île-d'Orléans     data Dec 30 of last year - Apr 30, no soil or leaf-wetness sensors (-991)
+#   Compton             group "Estrie", file names for last year only
 # Each delivered forecast covers the 5 days after the last observed hour, in UTC.
 set -euo pipefail
 export LC_ALL=C
@@ -61,15 +62,17 @@ EOF
     cat "$schemas/Cipra.sql"
     cat <<EOF
 INSERT INTO Notes VALUES (11);
-INSERT INTO Groupe VALUES (1, 'Montérégie'), (2, 'Capitale-Nationale');
+INSERT INTO Groupe VALUES (1, 'Montérégie'), (2, 'Capitale-Nationale'), (3, 'Estrie');
 INSERT INTO StationMétéo VALUES
     (1, 'Frelighsburg',       45.05, -72.83, 152, -5),
     (2, 'Mont-Saint-Hilaire', 45.55, -73.15, 125, -5),
     (3, 'Dunham',             45.13, -72.80, 190, -5),
-    (4, 'L''Île-d''Orléans',  46.90, -70.98,  20, -5);
-INSERT INTO StationParGroupe VALUES (1, 1), (1, 2), (1, 3), (2, 4);
+    (4, 'L''Île-d''Orléans',  46.90, -70.98,  20, -5),
+    (5, 'Compton',            45.23, -71.82, 260, -5);
+INSERT INTO StationParGroupe VALUES (1, 1), (1, 2), (1, 3), (2, 4), (3, 5);
 INSERT INTO NomsFichiersDonnéesMétéo VALUES
     (1, $year - 1, 'Frelighsburg_meteo.txt', 'Frelighsburg.cip', 'Frelighsburg_prev.txt', 'Frelighsburg.prv', 'Normales.mdb'),
+    (5, $year - 1, 'Compton_meteo.txt',      'Compton.cip',      'Compton_prev.txt',      'Compton.prv',      'Normales.mdb'),
     (1, $year, 'Frelighsburg_meteo.txt',       'Frelighsburg.cip',       'Frelighsburg_prev.txt',       'Frelighsburg.prv',       'Normales.mdb'),
     (2, $year, 'MontSaintHilaire_meteo.txt',   'MontSaintHilaire.cip',   'MontSaintHilaire_prev.txt',   'MontSaintHilaire.prv',   'Normales.mdb'),
     (3, $year, 'Dunham_meteo.txt',             'Dunham.cip',             'Dunham_prev.txt',             'Dunham.prv',             'Normales.mdb'),
