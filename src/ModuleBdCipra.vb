@@ -85,7 +85,6 @@ gestionErreur:
         '' Lire la table 'Notes'.
         On Error GoTo gestionErreur2
         rs = dbs.OpenRecordset("Notes", DAO.RecordsetTypeEnum.dbOpenDynaset)
-        On Error GoTo 0
 
         With rs
             ' An empty Notes table counts as an unrecognised structure, not as version 0.
@@ -98,6 +97,7 @@ gestionErreur:
                 présenceEnregistrement = True
             End If
         End With
+        On Error GoTo 0
         ' Both are closed before the comparison, so no exit below this point leaves a database
         ' open.
         rs.Close()
@@ -156,7 +156,7 @@ gestionErreur2:
         Else
             MsgBox(strMsg, MsgBoxStyle.Critical, "CIPRA-Pommier Automatique")
         End If
-        ' Only the OpenRecordset call leads here, and by then dbs is open, so it is closed.
+        ' Opening or reading Notes leads here, and by then dbs is open, so it is closed.
         Call dbs.Close()
         Return False
 

@@ -100,6 +100,7 @@ Friend Module ModuleBdNormales
                     .MoveNext()
                 Loop
             End With
+            rs.Close()
         Next an
 
         ' Trouver la position de la date-heure de début de l'intervalle dans le tableau 't'.
@@ -171,12 +172,12 @@ gestionErreur:
         ' Vérifier le no de version de la structure de la BD ouverte.
         On Error GoTo gestionErreur2
         rs = db.OpenRecordset("Notes", DAO.RecordsetTypeEnum.dbOpenDynaset)
-        On Error GoTo 0
         With rs
             ' Only the first Notes record is checked.
             .MoveFirst()
             versionStructureBdOuverte = .Fields("VersionStructure").Value
         End With
+        On Error GoTo 0
         rs.Close()
         If versionStructureBdOuverte <> mVERSION_BD_NORMALES Then
             strMsg = MSG_ERREUR(gintLangue) & vbCrLf

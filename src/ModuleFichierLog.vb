@@ -108,7 +108,7 @@ Err_Renamed:
 
     ''' <summary>
     ''' Keeps only the text after the first session separator line found past the first (size −
-    ''' 250000) characters.
+    ''' 250000) characters, or all the lines past them when they hold no separator.
     ''' </summary>
     Public Function RéduireTailleFichierLog() As Boolean
 
@@ -123,6 +123,7 @@ Err_Renamed:
         Dim tailleFichier As Long
         Dim taillePartieÀEffacer, nbCarLus As Integer
         Dim buffer() As Char
+        Dim lignesSansSéparateur As New System.Text.StringBuilder
 
         pathEtNomFichLog = PathEtNomFichierLog()
 
@@ -160,10 +161,16 @@ Err_Renamed:
                         'C'est le premier séparateur rencontré
                         Exit Do
                     End If
+                    lignesSansSéparateur.Append(ligneLue).Append(vbCrLf)
                 Loop
 
-                'Lire le reste du fichier (début pas le caractère de fin de ligne du séparateur)
-                ligneLue = reader.ReadToEnd
+                'Lire le reste du fichier (début pas le caractère de fin de ligne du séparateur);
+                'sans séparateur, garder les lignes lues
+                If ligneLue = mSÉPARATEUR_FIN_SESSION Then
+                    ligneLue = reader.ReadToEnd
+                Else
+                    ligneLue = lignesSansSéparateur.ToString
+                End If
                 reader.Close()
 
                 'Écrire le reste dans le fichier (écrase le précédent)

@@ -1840,6 +1840,7 @@ ErreurValeurSingle:
                         ÉcrireTexteDansFichierLog(msg)
                         ÉcrireSéparateurMsgDansFichierLog()
                     Else
+                        rst1.Close()
                         On Error GoTo InitTabStationsPourMÀJDonnéesMétéoErr
                         ' The join keeps only the group's stations that have a file-name row for
                         ' ANNÉE_COURANTE.
@@ -1895,8 +1896,8 @@ ErreurValeurSingle:
                         End With
                     End If
                 End With
+                rst1.Close()
             Next j
-            rst1.Close()
         End If
 
         '------------------------------------------------------------------------------
@@ -1949,8 +1950,8 @@ ErreurValeurSingle:
 
                 End With
 
+                rst1.Close()
             Next nCourant2
-            rst1.Close()
         End If
 
         FermerBdCipra(dbCipra)
@@ -2052,6 +2053,7 @@ InitTabStationsPourMÀJDonnéesMétéoErr:
                         ÉcrireTexteDansFichierLog(msg)
                         ÉcrireSéparateurMsgDansFichierLog()
                     Else
+                        rst1.Close()
                         On Error GoTo InitTabStationsPourMÀJPrévMétéoErr
                         rst1 = dbCipra.OpenRecordset("SELECT NomStation, FuseauHoraire, NomFichPrévMétéoBrutes, NomFichPrévMétéoCipra FROM Groupe, StationParGroupe, StationMétéo, " & _
                             "NomsFichiersDonnéesMétéo WHERE Groupe.NoGroupe = StationParGroupe.NoGroupe AND StationParGroupe.NoStation = StationMétéo.NoStation AND " & _
@@ -2101,8 +2103,8 @@ ProchaineBoucle:
                     End If
                 End With
 
+                rst1.Close()
             Next j
-            rst1.Close()
         End If
 
         '-------------------------------------------------------------------
@@ -2148,8 +2150,8 @@ ProchaineBoucle:
                     End If
 ProchaineBoucle2:
                 End With
+                rst1.Close()
             Next nCourant2
-            rst1.Close()
         End If
 
         FermerBdCipra(dbCipra)

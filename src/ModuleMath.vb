@@ -6,7 +6,8 @@ Module ModuleMath
         On Error Resume Next
         ' 2 * Atan(1) is pi/2, so this equals pi/2 minus Atan(x / Sqrt(1 - x²)).
         Arccos = Math.Atan(-x / Math.Sqrt(-x * x + 1)) + 2 * Math.Atan(1)
-        If Err.Number <> 0 Then
+        ' Past 1 or -1 by a rounding, Sqrt gives NaN without an error: taken as 0 or pi too.
+        If Err.Number <> 0 Or Double.IsNaN(Arccos) Then
             If x > 0.9 Then
                 Arccos = 0
             ElseIf x < -0.9 Then

@@ -298,6 +298,7 @@ Module ModuleRapportMétéo
                         ÉcrireSéparateurMsgDansFichierLog()
 
                     Else
+                        recordset1A.Close()
                         On Error GoTo GestionErreur
                         recordset1A = maBd.OpenRecordset( _
                         "SELECT NomStation, Latitude, Longitude, Altitude, FuseauHoraire, " & _
@@ -367,9 +368,8 @@ Module ModuleRapportMétéo
                         End With
                     End If
                 End With
+                recordset1A.Close()
             Next
-
-            recordset1A.Close()
 
         End If
 
@@ -437,9 +437,8 @@ Module ModuleRapportMétéo
 
                     End If
                 End With
+                recordset1A.Close()
             Next
-
-            recordset1A.Close()
 
         End If
 

@@ -1304,6 +1304,7 @@ ERREUR:
                         ÉcrireSéparateurMsgDansFichierLog()
 
                     Else
+                        rst.Close()
 
                         On Error GoTo ERREUR
                         rst = bd.OpenRecordset("SELECT NomStation, Latitude, Longitude, Altitude, FuseauHoraire, NomFichDonnéesMétéoBrutes, NomFichDonnéesMétéoCipra, NomFichPrévMétéoBrutes, NomFichPrévMétéoCipra, NomFichNormales FROM Groupe, StationParGroupe, StationMétéo, NomsFichiersDonnéesMétéo WHERE Groupe.NoGroupe = StationParGroupe.NoGroupe AND StationParGroupe.NoStation = StationMétéo.NoStation AND StationMétéo.NoStation = NomsFichiersDonnéesMétéo.NoStation AND NomGroupe = '" & DoublerLesApostrophes(strNomStation) & "' AND Année = " & CStr(ANNÉE_COURANTE), dao.RecordsetTypeEnum.dbOpenSnapshot)
@@ -1382,9 +1383,8 @@ ERREUR:
 
                 End With
 
+                rst.Close()
             Next i
-
-            rst.Close()
 
         End If
 
@@ -1453,9 +1453,8 @@ ERREUR:
 
                 End With
 
+                rst.Close()
             Next i
-
-            rst.Close()
 
         End If
 

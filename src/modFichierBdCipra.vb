@@ -48,7 +48,6 @@ Module modFichierBdCipra
         ' Uses its own handler because dbT is already open at this point and must be closed on
         ' failure.
         rsT = dbT.OpenRecordset("Notes", DAO.RecordsetTypeEnum.dbOpenSnapshot)
-        On Error GoTo 0
         With rsT
             ' An empty Notes table is reported as an unrecognised structure rather than as an
             ' error.
@@ -61,6 +60,7 @@ Module modFichierBdCipra
                 bOK = True
             End If
         End With
+        On Error GoTo 0
         ' Both are closed before the version is compared, so none of the later exits leave the
         ' database open.
         rsT.Close()
@@ -130,7 +130,7 @@ ErrorHandler2:
         Else
             MsgBox(strMsg, MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly, "CIPRA-Pommier Automatique")
         End If
-        ' Only dbT needs closing here, since the failure happened while opening rsT.
+        ' The failure happened while opening or reading rsT; closing dbT closes rsT too.
         dbT.Close()
         VérifierVersionBdCipra = False
         Exit Function

@@ -8,8 +8,9 @@ Module modMath
         On Error Resume Next
         ' 2 * Atan(1) equals PI/2, which turns this arctangent into arccos(x).
         Arccos = Math.Atan(-x / Math.Sqrt(-x * x + 1)) + 2 * Math.Atan(1)
-        If Err.Number Then
-            ' On error, values near the edges become 0 or PI.
+        If Err.Number Or Double.IsNaN(Arccos) Then
+            ' On error, or NaN from a value past 1 or -1 by a rounding, values near the edges
+            ' become 0 or PI.
             If x > 0.9 Then
                 Arccos = 0
             ElseIf x < -0.9 Then

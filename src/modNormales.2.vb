@@ -1261,7 +1261,7 @@ Partial Module modNormales
 
             .sTMinA = 1.3101007
             .sTMinB = 0.022160184
-            .sTMinC = 0.00053860876
+            .sTMinC = -0.00053860876
             .sTMinD = 3.855095E-06
             .sTMinE = -1.1374015E-08
             .sTMinF = 1.2112204E-11
@@ -1622,7 +1622,7 @@ Partial Module modNormales
             .sTMaxC = 7.030004E-05
             .sTMaxD = -5.603889E-07
             .sTMaxE = 1.909104E-09
-            .sTMaxF = -2.1293737E-13
+            .sTMaxF = -2.1293737E-12
 
             .sTMinA = 1.3232322
             .sTMinB = 0.010507076
@@ -2097,7 +2097,7 @@ Partial Module modNormales
 
             .sTMinA = 1.3421
             .sTMinB = 0.010885
-            .sTMinC = 0.00033628
+            .sTMinC = -0.00033628
             .sTMinD = 2.4784E-06
             .sTMinE = -7.3748E-09
             .sTMinF = 7.9351E-12
@@ -3590,7 +3590,7 @@ Partial Module modNormales
             ' -54 is an Integer literal and widens with no loss.
             .longitude = -54
             .tMaxA = 2.011868
-            .tMaxB = -0.00184973
+            .tMaxB = -0.184973
             .tMaxC = 0.0037591355
             .tMaxD = -1.4674553E-05
             .tMaxE = 1.6389741E-08

@@ -269,6 +269,7 @@ Module modRapportMétéo
                         ÉcrireTexteDansFichierLog(strMsg)
                         ÉcrireSéparateurMsgDansFichierLog()
                     Else
+                        rs.Close()
                         'Chercher toutes les stations météo du groupe et prendre leurs données
                         On Error GoTo ErrorHandler
                         ' Only stations with a file-name row for the current year are returned.
@@ -313,8 +314,8 @@ Module modRapportMétéo
                         End With
                     End If
                 End With
+                rs.Close()
             Next i
-            rs.Close()
         End If
 
         If nStations > 0 Then
@@ -363,8 +364,8 @@ Module modRapportMétéo
                         End If
                     End If
                 End With
+                rs.Close()
             Next i
-            rs.Close()
         End If
 
 		

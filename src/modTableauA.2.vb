@@ -1138,7 +1138,7 @@ ErreurOuvrirFichier:
         ReDim codeDonnée(n - 1)
         pNoDonnéeHoraire = LBound(codeDonnée)
 
-        For nOIndex_tabHoraireA = LBound(tableauA) To UBound(tableauA)
+        For nOIndex_tabHoraireA = 0 To n - 1
             codeDonnée(pNoDonnéeHoraire) = tableauA(nOIndex_tabHoraireA).codeDonnée
             pNoDonnéeHoraire += 1
         Next nOIndex_tabHoraireA
@@ -1195,7 +1195,7 @@ ErreurOuvrirFichier:
         ReDim dateHeure(n - 1)
         pNoDonnéeHoraire = LBound(dateHeure)
 
-        For nOIndex_tabHoraireA = LBound(tableauA) To UBound(tableauA)
+        For nOIndex_tabHoraireA = 0 To n - 1
             dateHeure(pNoDonnéeHoraire) = tableauA(nOIndex_tabHoraireA).dateHeure
             pNoDonnéeHoraire += 1
         Next nOIndex_tabHoraireA
@@ -1215,7 +1215,7 @@ ErreurOuvrirFichier:
         ReDim feuillageMouilléIndRel(n - 1)
         pNoDonnéeHoraire = LBound(feuillageMouilléIndRel)
 
-        For nOIndex_tabHoraireA = LBound(tableauA) To UBound(tableauA)
+        For nOIndex_tabHoraireA = 0 To n - 1
             feuillageMouilléIndRel(pNoDonnéeHoraire) = tableauA(nOIndex_tabHoraireA).mouillureFeuillageIndiceRelatif
             pNoDonnéeHoraire += 1
         Next nOIndex_tabHoraireA
@@ -1235,7 +1235,7 @@ ErreurOuvrirFichier:
         ReDim feuillageMouilléNbMin(n - 1)
         pNoDonnéeHoraire = LBound(feuillageMouilléNbMin)
 
-        For nOIndex_tabHoraireA = LBound(tableauA) To UBound(tableauA)
+        For nOIndex_tabHoraireA = 0 To n - 1
             feuillageMouilléNbMin(pNoDonnéeHoraire) = 
                 tableauA(nOIndex_tabHoraireA).mouillureFeuillageNbMinutes
             pNoDonnéeHoraire += 1
@@ -1257,7 +1257,7 @@ ErreurOuvrirFichier:
         ReDim hreMinDébutPluie(n - 1)
         pNoDonnéeHoraire = LBound(hreMinDébutPluie)
 
-        For nOIndex_tabHoraireA = LBound(tableauA) To UBound(tableauA)
+        For nOIndex_tabHoraireA = 0 To n - 1
             hreMinDébutPluie(pNoDonnéeHoraire) = 
                 tableauA(nOIndex_tabHoraireA).débutPluieHeureMinute
             pNoDonnéeHoraire += 1
@@ -1278,7 +1278,7 @@ ErreurOuvrirFichier:
         ReDim humRel(n - 1)
         pNoDonnéeHoraire = LBound(humRel)
 
-        For nOIndex_tabHoraireA = LBound(tableauA) To UBound(tableauA)
+        For nOIndex_tabHoraireA = 0 To n - 1
             humRel(pNoDonnéeHoraire) = tableauA(nOIndex_tabHoraireA).humiditéRelative
             pNoDonnéeHoraire += 1
         Next nOIndex_tabHoraireA
@@ -1298,7 +1298,7 @@ ErreurOuvrirFichier:
         ReDim précip(n - 1)
         pNoDonnéeHoraire = LBound(précip)
 
-        For nOIndex_tabHoraireA = LBound(tableauA) To UBound(tableauA)
+        For nOIndex_tabHoraireA = 0 To n - 1
             précip(pNoDonnéeHoraire) = tableauA(nOIndex_tabHoraireA).précipitations
             pNoDonnéeHoraire += 1
         Next nOIndex_tabHoraireA
@@ -1357,9 +1357,10 @@ ErreurOuvrirFichier:
             Do
                 If tableauA(nOIndex_tabHoraireA).températureMaxAir > v_T_max Then _
                     v_T_max = tableauA(nOIndex_tabHoraireA).températureMaxAir
-                If tableauA(nOIndex_tabHoraireA).températureMinAir < v_T_min Then _
+                ' A missing minimum or precipitation (-991) is left out of the day's values.
+                If tableauA(nOIndex_tabHoraireA).températureMinAir < v_T_min And tableauA(nOIndex_tabHoraireA).températureMinAir <> -991 Then _
                     v_T_min = tableauA(nOIndex_tabHoraireA).températureMinAir
-                v_Precip += tableauA(nOIndex_tabHoraireA).précipitations
+                If tableauA(nOIndex_tabHoraireA).précipitations <> -991 Then v_Precip += tableauA(nOIndex_tabHoraireA).précipitations
                 ' One missing hour is enough to discard the measured sum for the whole day.
                 If tableauA(nOIndex_tabHoraireA).radiationSolaire = -991 Then
                     bmissingData = True
@@ -1416,7 +1417,7 @@ ErreurRadSol:
         ReDim tempMaxAir(n - 1)
         pNoDonnéeHoraire = LBound(tempMaxAir)
 
-        For nOIndex_tabHoraireA = LBound(tableauA) To UBound(tableauA)
+        For nOIndex_tabHoraireA = 0 To n - 1
             tempMaxAir(pNoDonnéeHoraire) = tableauA(nOIndex_tabHoraireA).températureMaxAir
             pNoDonnéeHoraire += 1
         Next nOIndex_tabHoraireA
@@ -1477,7 +1478,7 @@ ErreurRadSol:
         ReDim tempMinAir(n - 1)
         pNoDonnéeHoraire = LBound(tempMinAir)
 
-        For nOIndex_tabHoraireA = LBound(tableauA) To UBound(tableauA)
+        For nOIndex_tabHoraireA = 0 To n - 1
             tempMinAir(pNoDonnéeHoraire) = tableauA(nOIndex_tabHoraireA).températureMinAir
             pNoDonnéeHoraire += 1
         Next nOIndex_tabHoraireA
@@ -1538,7 +1539,7 @@ ErreurRadSol:
         ReDim tempMoyAir(n - 1)
         pNoDonnéeHoraire = LBound(tempMoyAir)
 
-        For nOIndex_tabHoraireA = LBound(tableauA) To UBound(tableauA)
+        For nOIndex_tabHoraireA = 0 To n - 1
             tempMoyAir(pNoDonnéeHoraire) = tableauA(nOIndex_tabHoraireA).températureMoyAir
             pNoDonnéeHoraire += 1
         Next nOIndex_tabHoraireA
@@ -1558,7 +1559,7 @@ ErreurRadSol:
         ReDim vitesseVent(n - 1)
         pNoDonnéeHoraire = LBound(vitesseVent)
 
-        For nOIndex_tabHoraireA = LBound(tableauA) To UBound(tableauA)
+        For nOIndex_tabHoraireA = 0 To n - 1
             vitesseVent(pNoDonnéeHoraire) = tableauA(nOIndex_tabHoraireA).vitesseVent
             pNoDonnéeHoraire += 1
         Next nOIndex_tabHoraireA

@@ -35,6 +35,19 @@ Public Class BasesDeDonnéesTests
         Assert.Equal(2, noSite)
         Assert.True(TrouverNoSiteLePlusProcheDansBdNormales(bd, 45.05, -72.83, noSite))
         Assert.Equal(1, noSite)
+        ' A site at a station's own place (as Single, like the station's): the cosine of the angle
+        ' comes out a rounding above 1.
+        Using connexion As New SqliteConnection("Data Source=" & Path.Combine(dossier, "normales", "Normales.mdb"))
+            connexion.Open()
+            Using commande As New SqliteCommand("INSERT INTO Site VALUES (@site, @latitude, @longitude)", connexion)
+                commande.Parameters.AddWithValue("@site", 3)
+                commande.Parameters.AddWithValue("@latitude", 45.05)
+                commande.Parameters.AddWithValue("@longitude", -72.83)
+                commande.ExecuteNonQuery()
+            End Using
+        End Using
+        Assert.True(TrouverNoSiteLePlusProcheDansBdNormales(bd, 45.05!, -72.83!, noSite))
+        Assert.Equal(3, noSite)
         ' March 1 after February 28 in a common year, after February 29 in a leap year.
         Dim début As New Date(AnnéeCourante, 3, 1, 0, 0, 0)
         Assert.True(LireNormalesHoraires(bd, 1, début, début.AddHours(23), tMax, tMin, tMoy, humRel, précip))

@@ -20,6 +20,22 @@ Public Class MiseÀJourTests
     End Sub
 
     <Fact>
+    Public Sub UnJournalTropGrosSansSéparateurGardeSesDernièresLignes()
+        NouveauDossier()
+        CréerDossierPourLesDonnéesDeLApplication()
+        Dim chemin As String = Path.Combine(CheminPourLesDonnéesDeLApplication(), gNOM_FICH_LOG)
+        Dim texte As New System.Text.StringBuilder
+        For i As Integer = 1 To 15000
+            texte.Append("Ligne " & i & " d'une session sans séparateur" & vbCrLf)
+        Next
+        File.WriteAllText(chemin, texte.ToString(), System.Text.Encoding.Default)
+        Assert.True(RéduireTailleFichierLog())
+        Dim reste As String = File.ReadAllText(chemin, System.Text.Encoding.Default)
+        Assert.InRange(reste.Length, 200000, 250000)
+        Assert.EndsWith(vbCrLf & "Ligne 15000 d'une session sans séparateur" & vbCrLf, reste)
+    End Sub
+
+    <Fact>
     Public Sub LesDonnéesMétéoSontCorrigéesPuisAjoutéesUneSeuleFois()
         Dim dossier As String = Préparer()
         Assert.True(DémarrerModeAutomatique())
