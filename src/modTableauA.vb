@@ -1,1478 +1,1569 @@
-Option Strict Off
 Option Explicit On
 
-Imports VB = Microsoft.VisualBasic
 Imports System.IO
 
-Module ModuleTableauA
+Module modTableauA
 
-''' <summary>
-''' Shared table filled by RemplirTableauA and read by the Transférer routines. It is Nothing when
-''' no source supplied a row.
-''' </summary>
-Public tableauA() As tabDonnéesA
-
-''' <summary>
-''' One row per hour of the merged table. codeDonnée gives the row's source: "M" for observed
-''' records, "P" for forecast records and bridged hours, "N" for normals. -991 marks a value the
-''' source lacks.
-''' </summary>
-Public Structure tabDonnéesA
-    <VBFixedString(1)> Dim codeDonnée As String
-    Dim dateHeure As Date
-    Dim températureMaxAir As Single
-    Dim températureMinAir As Single
-    Dim températureMoyAir As Single
-    Dim humiditéRelative As Single
-    Dim précipitations As Single
+    'Structure (lignes horaires) ou colonnes quotidiennes) pour accumuler les données météorologiques de toutes les 
+    'stations 
+    'Les données quotidiennes du tableauA sont les minima, maxima ou moyennes de 0 :00 à 23:00.
+    Public tableauA() As tabDonnéesA
     ''' <summary>
-    ''' Rain start as hour times 100 plus minutes, e.g. 1330 for 13:30.
+    ''' One row per hour, in increasing hour order: observed rows first, then forecast rows, then
+    ''' climate normal rows. A field holding -991 is missing.
     ''' </summary>
-    Dim débutPluieHeureMinute As Integer
-    Dim radiationSolaire As Single
-    Dim températureDuSol5cm As Single
-    Dim températureDuSol10cm As Single
-    Dim températureDuSol20cm As Single
-    Dim vitesseVent As Single
-    Dim mouillureFeuillageIndiceRelatif As Single
-    Dim mouillureFeuillageNbMinutes As Integer
-    Dim feuillageMouillé As Boolean
+    Public Structure tabDonnéesA
+        ''' <summary>
+        ''' One letter for the row's origin. "M" means read from the CIP file, "P" means forecast
+        ''' (read or interpolated) and "N" means climate normal.
+        ''' </summary>
+        <VBFixedString(1)> Public codeDonnée As String
+        'dates à l'heure
+        Public dateHeure As Date
+        Public températureMaxAir As Single
+        Public températureMinAir As Single
+        Public températureMoyAir As Single
+        Public humiditéRelative As Single
+        Public précipitations As Single
+        Public débutPluieHeureMinute As Integer
+        Public radiationSolaire As Single
+        Public températureDuSol5cm As Single
+        Public températureDuSol10cm As Single
+        Public températureDuSol20cm As Single
+        Public vitesseVent As Single
+        Public mouillureFeuillageIndiceRelatif As Single
+        Public mouillureFeuillageNbMinutes As Integer
+        Public feuillageMouillé As Boolean
+        Public humiditéRelativePrévSansPluie As Single 'humidité relative sans effet de la pluie
+        'Humidité relative des données prévisionnelles est sans effet de la pluie et est gardée en mémoire pour 
+        'l'appliquer seulement aux données prévisionnelles qui suivent les données observées lorsqu'elles sont toutes 
+        'pluvieuses. L'humidité relative des données prévisionnelles est alors corrigée jusqu'à 100 %.
+    End Structure
+
     ''' <summary>
-    ''' Set only on forecast rows; holds the forecast humidity before rainy hours are forced to 100.
+    ''' Rebuilds tableauA from the station's CIP file alone. The previous content is erased first,
+    ''' so this must run before the forecast and normal loaders, which append after the last row.
+    ''' When the file cannot be opened or no starting record is found, the table is left empty.
     ''' </summary>
-    Dim humiditéRelativePrévSansPluie As Single
-End Structure
+    Public Sub MettreFichCipDansTableauA(ByVal noStation As Integer, ByVal dateDébut As Date, ByVal heureDébut As Integer)
 
-Private Sub MettreFichierCipDansTableauA( _
-            ByVal noStation As Integer, _
-            ByVal dateDébut As Date, _
-            ByVal heureDébut As Integer)
-    
-    Dim açaMarche As Boolean
-    Dim dateHeureDébutAnnée As Date
-    Dim dateHeureFinAnnée As Date
-    Dim donnéesMétéoCipra As enrFichMétéoCipra
-    Dim dateHeureDébutDansFichier As Date
-    Dim entêteFichMétéoCipra As enrEntêteFichMétéoCipra
-    Dim i As Integer
-    Dim indiceTabListe As Integer
-    Dim messageErr As String
-    Dim numOct As Long
-    Dim numFich As Integer
-    Dim nomStation As String
-    Dim pathNomFichierCip As String
-    
-    
-    ' initialisations diverses
-    entêteFichMétéoCipra = New enrEntêteFichMétéoCipra
-    donnéesMétéoCipra = New enrFichMétéoCipra
-    
-    With gTabStationsMétéoChoisies(noStation)
-        nomStation = .nomStation
-        pathNomFichierCip = Path.Combine(gstrDossierAnnée, .nomFichMétéoCipra)
-    End With
-    
-    ' Obtenir la date et l'heure de début et de fin de l'année courante
-    DatesHeuresDébutEtFinAnnée(ANNÉE_COURANTE, _
-                               dateHeureDébutAnnée, _
-                               dateHeureFinAnnée)
-    
-    ' Clears the table so any early exit leaves it empty. This routine always starts a fresh
-    ' table, so it must run before forecasts and normals are appended.
-    tableauA = Nothing
-    
-    ' ouverture du fichier météo
-    açaMarche = OuvrirFichierCipEnLecture(nomStation, pathNomFichierCip, ANNÉE_COURANTE, numFich)
-    If Not açaMarche Then Exit Sub
-    
-    ' lecture de l'entête du fichier météo
-    numOct = 1
-    FileGet(numFich, entêteFichMétéoCipra, numOct)
-    
-    ' positionnement en début de données du fichier météo
-        açaMarche = False
-        Select Case True
-            ' The zero date means no date given and -1 means no hour given; the four combinations
-            ' choose where reading starts.
-            Case dateDébut = #12:00:00 AM# And heureDébut = -1 'tout le fichier doit être extrait
-                numOct = 2
-                Seek(numFich, numOct)
-                If EOF(numFich) Then
-                    ' fichier vide
-                    açaMarche = False
-                Else
-                    ' lecture des données
-                    FileGet(numFich, donnéesMétéoCipra, numOct)
-                    açaMarche = True
-                End If
-                
-            ' Scans from the first data record to the first one at hour heureDébut. The fill loop
-            ' below starts at that record and reads on from it.
-            Case dateDébut = #12:00:00 AM# And heureDébut <> -1 'tout le fichier doit être extrait mais seulement pour la même heure de chaque jour
-                numOct = 2
-                Seek(numFich, numOct)
-                Do While Not EOF(numFich)
-                    FileGet(numFich, donnéesMétéoCipra, numOct)
-                    If donnéesMétéoCipra.dateHeure.Hour = heureDébut Then
-                        açaMarche = True
-                        Exit Do
-                    End If
-                    numOct = numOct + 1
-                Loop
-                If Not açaMarche Then
-                    messageErr = pathNomFichierCip & " " & _
-                                 ResolveResString(NOM_STATION_PARENTHÈSES_Msg1(gintLangue), "|1", nomStation) & vbNewLine & _
-                                 ResolveResString(ORGANISMBAS_MettreFichCipOuPrvDansTableauA_Msg1(gintLangue), "|1", CStr(heureDébut))
-                    ÉcrireTexteDansFichierLog(messageErr)
-                    ÉcrireSéparateurMsgDansFichierLog()
-                End If
-                
-            Case dateDébut <> #12:00:00 AM# And heureDébut <> -1 'juste une heure spécifique du jour spécifié doit être extrait
-                dateHeureDébutDansFichier = dateDébut.AddHours(heureDébut)
-                ' Records are read by number: the header is record 1 and each later record holds
-                ' one hour counted from the header's dateHeureDébut, so an hour's record is the
-                ' hours elapsed plus 2. For example, a header starting at 00:00 on January 1 and a
-                ' request for 06:00 on January 2 give 30 hours, so record 32. A result below 2
-                ' means the requested hour precedes the file.
-                numOct = DateDiff("h", entêteFichMétéoCipra.dateHeureDébut, dateHeureDébutDansFichier) + 2
-                If numOct < 2 Then
-                    açaMarche = False
-                Else
-                    Seek(numFich, numOct)
-                    If EOF(numFich) Then
-                        ' fichier vide
-                        açaMarche = False
-                    Else
-                        ' lecture des données
-                        FileGet(numFich, donnéesMétéoCipra, numOct)
-                        açaMarche = True
-                    End If
-                End If
-                If Not açaMarche Then
-                    messageErr = pathNomFichierCip & " " & _
-                                 ResolveResString(NOM_STATION_PARENTHÈSES_Msg1(gintLangue), "|1", nomStation) & vbNewLine & _
-                                 ResolveResString(ORGANISMBAS_MettreFichCipOuPrvDansTableauA_Msg2(gintLangue), "|1", LaDateJourMoisAuLong(dateHeureDébutDansFichier), "|2", CStr(heureDébut))
-                    ÉcrireTexteDansFichierLog(messageErr)
-                    ÉcrireSéparateurMsgDansFichierLog()
-                End If
-                
-            ' Tries the day's hours from 00:00 on and starts at the first one the file covers; a
-            ' file starting at 05:00 that day begins at 05:00. Reaching the end of the file stops
-            ' the search.
-            Case dateDébut <> #12:00:00 AM# And heureDébut = -1 'tous les heures du jour spécifié doivent être extraites
-                i = 0
-                Do
-                    dateHeureDébutDansFichier = dateDébut.AddHours(i)
-                    numOct = DateDiff("h", entêteFichMétéoCipra.dateHeureDébut, dateHeureDébutDansFichier) + 2
-                    If numOct < 2 Then
-                        açaMarche = False
-                    Else
-                        ' atteindre la date/heure début dans le fichier météo
-                        Seek(numFich, numOct)
-                        If EOF(numFich) Then
-                            ' fichier vide
-                            açaMarche = False
-                            Exit Do
-                        Else
-                            ' lecture des données
-                            FileGet(numFich, donnéesMétéoCipra, numOct)
-                            açaMarche = True
-                            Exit Do
-                        End If
-                    End If
-                    i = i + 1
-                    If i > 23 Then Exit Do
-                Loop
-                If Not açaMarche Then
-                    messageErr = pathNomFichierCip & " " & _
-                                 ResolveResString(NOM_STATION_PARENTHÈSES_Msg1(gintLangue), "|1", nomStation) & vbNewLine & _
-                                 ResolveResString(ORGANISMBAS_MettreFichCipOuPrvDansTableauA_Msg3(gintLangue), "|1", LaDateJourMoisAuLong(dateHeureDébutDansFichier))
-                    ÉcrireTexteDansFichierLog(messageErr)
-                    ÉcrireSéparateurMsgDansFichierLog()
-                End If
-        End Select
-    
-    If Not açaMarche Then
-        Call FermerFichierCip(numFich)
-        Exit Sub
-    End If
-    
-    ' remplissage du tableau A
-    ReDim tableauA(9000)
-    indiceTabListe = -1
-    ' The loop re-reads the start record found above, so that record becomes the first row.
-    Seek(numFich, numOct)
-    Do While Not EOF(numFich)
-        FileGet(numFich, donnéesMétéoCipra, numOct)
-        ' Reading stops at the first record after the year's last hour.
-        If donnéesMétéoCipra.dateHeure > dateHeureFinAnnée Then Exit Do
-        indiceTabListe = indiceTabListe + 1
-        With tableauA(indiceTabListe)
-            .codeDonnée = "M"
-            .dateHeure = donnéesMétéoCipra.dateHeure
-            .températureMaxAir = donnéesMétéoCipra.températureMaxAir
-            .températureMinAir = donnéesMétéoCipra.températureMinAir
-            .températureMoyAir = donnéesMétéoCipra.températureMoyAir
-            .humiditéRelative = donnéesMétéoCipra.humiditéRelative
-            .précipitations = donnéesMétéoCipra.précipitations
-            .débutPluieHeureMinute = donnéesMétéoCipra.débutPluieHeureMinute
-            .radiationSolaire = donnéesMétéoCipra.radiationSolaire
-            .températureDuSol5cm = donnéesMétéoCipra.températureDuSol5cm
-            .températureDuSol10cm = donnéesMétéoCipra.températureDuSol10cm
-            .températureDuSol20cm = donnéesMétéoCipra.températureDuSol20cm
-            .vitesseVent = donnéesMétéoCipra.vitesseVent
-            .mouillureFeuillageIndiceRelatif = donnéesMétéoCipra.mouillureFeuillageIndiceRelatif
-            .mouillureFeuillageNbMinutes = donnéesMétéoCipra.mouillureFeuillageNbMinAuDessusSeuil
-        End With
-        numOct = numOct + 1
-    Loop
-    
-    
-    ' fermeture du fichier météo
-    Call FermerFichierCip(numFich)
-    
-    ' réajuster la taille du tableau A
-    If indiceTabListe = -1 Then
-        tableauA = Nothing
-    Else
-        ReDim Preserve tableauA(indiceTabListe)
-    End If
-    
+        'Cette subroutine transfère les données du fichier cip du no. de station joint dans le tableauA, dans l'ordre 
+        'du fichier, jusqu'à la dernière date de l'année incluse.
+        'Paramètres de MettreFichCipDansTableauA: 
+        ' noStation  = no. de station choisie parmi le tableau (gtabStationsMétéoChoisies) des données météorologiques 
+        '              comme rapporté dans le fichier de stations utilisées,
+        ' dateDébut  = donne le jour+mois (Date) où débutera les données du transfert du fichier CIP au tableauA,
+        ' heureDébut = donne l'heure où débutera les données correspondantes du jour ci-dessus.
+        'N.B.Quand dateDébut=#00:00:00# (minuit) et que heureDébut=-1, la subroutine va lire dans le fichier cip toutes 
+        '    les données à partir de la première donnée du fichier.
 
-End Sub
+        Dim fichierCip As Integer 'no. du fichier CIP
+        Dim continuerLecture As Boolean '=True si les données peuvent être mises dans le tableauA
+        Dim dateDébutCherchée As Date
+        Dim dateDébutAnnée As Date
+        Dim dateFinCalc As Date 'date de la dernière donnée à mettre dans le tableauA
+        Dim msg As String 'message utilisé pour informer l'utilisateur d'une permutation dans l'alternative des cas
+        'Structure où est mis l'enregistrement du fichier cip lu, lorsqu'il sera transféré dans le tableauA
+        Dim ptabCipra As enrFichMétéoCipra
+        Dim ptabEnTêteCip As enrEntêteFichMétéoCipra
+        Dim nomStation As Integer
+        Dim i As Integer
+        Dim pn As Integer
+        Dim nomFichier As String
+        Dim positionCurseurDansFichier As Long
 
-Private Sub MettreFichierPrvDansTableauA( _
-            ByVal noStation As Integer, _
-            ByVal dateDébut As Date, _
-            ByVal heureDébut As Integer)
-    
-    Dim açaMarche As Boolean
-    Dim dateHeureDébutAnnée As Date
-    Dim dateHeureFinAnnée As Date
-    Dim dateHeureFinDonnéesCipDansTableauA As Date
-    Dim dateHeureDébutDansFichier As Date
-    Dim entêteFichPrv As enrEntêteFichPrévMétéoCipra
-    Dim donnéesPrvMétéo As enrFichPrévMétéoCipra
-    Dim finTabA As Integer
-    Dim i As Integer
-    Dim iDébutCorrespondanceFichierEtTabA As Integer
-    Dim iFinCorrespondanceFichierEtTabA As Integer
-    Dim indiceTabDonnéesA As Integer
-    Dim indiceTabPrévTemp As Integer
-    Dim j As Integer
-    Dim messageErr As String
-    Dim minEntreDernièreDonnéeCipEtPremièrePrévuVal As Integer
-    Dim numOct As Long
-    Dim numFich As Integer
-    Dim nomStation As String
-    Dim pathNomFichierPrv As String
-    
-    
-    ' initialisations diverses
-    entêteFichPrv = New enrEntêteFichPrévMétéoCipra
-    donnéesPrvMétéo = New enrFichPrévMétéoCipra
-    indiceTabDonnéesA = -1
-    
-    With gTabStationsMétéoChoisies(noStation)
-        nomStation = .nomStation
-        ' si la station ne contient pas de fichier Prv ...
-        If .nomFichPrévMétéoCipra = "" Then Exit Sub
-        pathNomFichierPrv = Path.Combine(gstrDossierAnnée, .nomFichPrévMétéoCipra)
-    End With
-    
-    
-    ' Obtenir la date et l'heure de début et de fin de l'année courante
-    DatesHeuresDébutEtFinAnnée(ANNÉE_COURANTE, dateHeureDébutAnnée, dateHeureFinAnnée)
-        
-    ' déterminer si tableau A contient des données (provenant du fichier Cip)
-    If TableauAContientDonnées() Then
-        ' First hour not covered by observed data.
-        dateHeureFinDonnéesCipDansTableauA = tableauA(UBound(tableauA)).dateHeure.AddHours(1)
-        ' When the observed rows already reach past year end, forecasts have nothing to add.
-        If dateHeureFinDonnéesCipDansTableauA > dateHeureFinAnnée Then Exit Sub
-    End If
-    
-    ' ouverture du fichier prévision
-    açaMarche = OuvrirFichierPrvEnLecture(nomStation, pathNomFichierPrv, ANNÉE_COURANTE, numFich)
-    If Not açaMarche Then Exit Sub
-    
-    ' lecture de l'entête du fichier prévision
-    numOct = 1
-    FileGet(numFich, entêteFichPrv, numOct)
-    
-    ' initialiser à faux si tout s'est bien passé la lecture dans le fichier Prv
-    açaMarche = False
-    
-    ' positionnement en début de données dans le fichier prévision
-    If Not TableauAContientDonnées() Then
-        'Pas de données dans tableauA
-        Select Case True
-            Case dateDébut = #12:00:00 AM# And heureDébut = -1 'tout le fichier doit être extrait
-                numOct = 2
-                Seek(numFich, numOct)
-                If EOF(numFich) Then
-                    ' fichier vide
-                    açaMarche = False
-                Else
-                    ' lecture des données
-                    FileGet(numFich, donnéesPrvMétéo, numOct)
-                    açaMarche = True
-                End If
-                
-            Case dateDébut = #12:00:00 AM# And heureDébut <> -1 'tout le fichier doit être extrait mais seulement pour la même heure de chaque jour
-                numOct = 2
-                Seek(numFich, numOct)
-                Do While Not EOF(numFich)
-                    FileGet(numFich, donnéesPrvMétéo, numOct)
-                    If donnéesPrvMétéo.dateHeure.Hour = heureDébut Then
-                        açaMarche = True
-                        Exit Do
-                    End If
-                    numOct = numOct + 1
-                Loop
-                If Not açaMarche Then
-                    messageErr = pathNomFichierPrv & " " & _
-                                 ResolveResString(NOM_STATION_PARENTHÈSES_Msg1(gintLangue), "|1", nomStation) & vbNewLine & _
-                                 ResolveResString(ORGANISMBAS_MettreFichCipOuPrvDansTableauA_Msg1(gintLangue), "|1", CStr(heureDébut))
-                    ÉcrireTexteDansFichierLog(messageErr)
-                    ÉcrireSéparateurMsgDansFichierLog()
-                End If
-                
-            Case dateDébut <> #12:00:00 AM# And heureDébut <> -1 'juste une heure spécifique du jour spécifié doit être extrait
-                dateHeureDébutDansFichier = dateDébut.AddHours(heureDébut)
-                numOct = DateDiff("h", entêteFichPrv.dateHeureDébut, dateHeureDébutDansFichier) + 2
-                If numOct < 2 Then
-                    açaMarche = False
-                Else
-                    Seek(numFich, numOct)
-                    If EOF(numFich) Then
-                        ' fichier vide
-                        açaMarche = False
-                    Else
-                        ' lecture des données
-                        FileGet(numFich, donnéesPrvMétéo, numOct)
-                        açaMarche = True
-                    End If
-                End If
-                If Not açaMarche Then
-                    messageErr = pathNomFichierPrv & " " & _
-                                 ResolveResString(NOM_STATION_PARENTHÈSES_Msg1(gintLangue), "|1", nomStation) & vbNewLine & _
-                                 ResolveResString(ORGANISMBAS_MettreFichCipOuPrvDansTableauA_Msg2(gintLangue), "|1", LaDateJourMoisAuLong(dateHeureDébutDansFichier), "|2", CStr(heureDébut))
-                    ÉcrireTexteDansFichierLog(messageErr)
-                    ÉcrireSéparateurMsgDansFichierLog()
-                End If
-                
-            Case dateDébut <> #12:00:00 AM# And heureDébut = -1 'tous les heures du jour spécifié doivent être extraites
-                j = 0
-                Do
-                    dateHeureDébutDansFichier = dateDébut.AddHours(j)
-                    numOct = DateDiff("h", entêteFichPrv.dateHeureDébut, dateHeureDébutDansFichier) + 2
-                    If numOct < 2 Then
-                        açaMarche = False
-                    Else
-                        ' atteindre la date/heure début dans le fichier météo
-                        Seek(numFich, numOct)
-                        If EOF(numFich) Then
-                            ' fichier vide
-                            açaMarche = False
-                            Exit Do
-                        Else
-                            ' lecture des données
-                            FileGet(numFich, donnéesPrvMétéo, numOct)
-                            açaMarche = True
-                            Exit Do
-                        End If
-                    End If
-                    j = j + 1
-                    If j > 23 Then Exit Do
-                Loop
-                If Not açaMarche Then
-                    messageErr = pathNomFichierPrv & " " & _
-                                 ResolveResString(NOM_STATION_PARENTHÈSES_Msg1(gintLangue), "|1", nomStation) & vbNewLine & _
-                                 ResolveResString(ORGANISMBAS_MettreFichCipOuPrvDansTableauA_Msg3(gintLangue), "|1", LaDateJourMoisAuLong(dateHeureDébutDansFichier))
-                    ÉcrireTexteDansFichierLog(messageErr)
-                    ÉcrireSéparateurMsgDansFichierLog()
-                End If
-        End Select
-    Else
-        'tableauA contient des données
-        iDébutCorrespondanceFichierEtTabA = 2
-        ' Record number the first hour after the observed rows would have in the forecast file, by
-        ' the same hours-plus-2 rule. It is below 2 when the forecast file starts after that hour.
-        iFinCorrespondanceFichierEtTabA = DateDiff("h", entêteFichPrv.dateHeureDébut, dateHeureFinDonnéesCipDansTableauA) + 2
-        ' Record number of the forecast file's last hour. A file running from 00:00 on June 10 to
-        ' 23:00 on June 14 spans 119 hours, giving 121.
-        i = DateDiff("h", entêteFichPrv.dateHeureDébut, entêteFichPrv.dateHeureFin) + 2
-        
-        Select Case True
-            ' The forecast file already covers the first missing hour, so reading resumes at that
-            ' very record. With the file above and observed data ending at 05:00 on June 11, the
-            ' first missing hour is 06:00, 30 hours in, so reading starts at record 32 and no
-            ' observed hour is repeated.
-            Case iDébutCorrespondanceFichierEtTabA <= iFinCorrespondanceFichierEtTabA And iFinCorrespondanceFichierEtTabA <= i
-                numOct = iFinCorrespondanceFichierEtTabA
-                açaMarche = True
-            ' The forecast file starts after the first missing hour, leaving a hole between the
-            ' last observed row and the first forecast record (record 2).
-            Case iFinCorrespondanceFichierEtTabA < iDébutCorrespondanceFichierEtTabA
-                'interpoler les prévisions...
 
-                numOct = iDébutCorrespondanceFichierEtTabA
-                ' Width of the hole in hours: 2 minus the record number of the first missing hour.
-                ' Observed data ending at 21:00 on June 9 makes 22:00 the first missing hour, 2
-                ' hours before a file starting at 00:00 on June 10. Its record number is 0, so the
-                ' hole is 2 hours (22:00 and 23:00).
-                minEntreDernièreDonnéeCipEtPremièrePrévuVal = iDébutCorrespondanceFichierEtTabA - iFinCorrespondanceFichierEtTabA
-                
-                ' Only holes of up to 3 hours are bridged. A wider hole is logged, no forecast is
-                ' appended and the table keeps just its observed rows.
-                If minEntreDernièreDonnéeCipEtPremièrePrévuVal <= 3 Then
+        Const NB_DONNÉES_DANS_TABLEAU_A As Integer = 9001 'nbe de lignes réservées dans tableauA
 
-                    açaMarche = True
-                
-                    'lecture
-                    Seek(numFich, numOct)
-                    ' With no data record in the forecast file nothing is filled, açaMarche stays
-                    ' True and the reading loop below appends no row.
-                    If Not EOF(numFich) Then
-                        ' lecture des données
-                        FileGet(numFich, donnéesPrvMétéo, numOct)
-           
-                        'obtenir l'indice final dans le tableau A à remplir
-                        indiceTabDonnéesA = UBound(tableauA)
-                        
-                        'redim preserve le tableau A pour "recueillir" les "minEntreDernièreDonnéeCipEtPremièrePrévuVal" heures
-                        ReDim Preserve tableauA(UBound(tableauA) + minEntreDernièreDonnéeCipEtPremièrePrévuVal)
-    
-                        'interpoler les prévisions dans le tableau A (le tableau A a déjà pour index inférieur une donnée provenant de Cip
-                        For indiceTabPrévTemp = minEntreDernièreDonnéeCipEtPremièrePrévuVal To 1 Step -1
-                            'le tableau A
-                            indiceTabDonnéesA = indiceTabDonnéesA + 1
-                            ' Bridged hours are marked as forecast, so the humidity pass at the
-                            ' end of this routine treats them too.
-                            tableauA(indiceTabDonnéesA).codeDonnée = "P"
-                            ' Each filled hour follows the previous row by one hour, so the
-                            ' bridged rows continue the hourly sequence up to the first forecast
-                            ' hour.
-                            tableauA(indiceTabDonnéesA).dateHeure = tableauA(indiceTabDonnéesA - 1).dateHeure.AddHours(1)
-                            Dim val As Double
-                            Dim xVal As Integer
-                            Dim xVal1 As Integer
-                            Dim xVal2 As Integer
-                            Dim yVal1 As Single
-                            Dim yVal2 As Single
-                            xVal1 = 0
-                            xVal = xVal1 + 1
-                            ' x is 0 at the previous row and 1 at the row being filled. It is
-                            ' indiceTabPrévTemp + 1 at the first forecast record, which is that
-                            ' many hours away because indiceTabPrévTemp counts the hours still to
-                            ' fill. For a 3-hour hole the far end is at 4, then 3, then 2. Each
-                            ' hour is interpolated from the row just filled, not from the last
-                            ' observed row.
-                            xVal2 = xVal1 + indiceTabPrévTemp + 1
-                            
-                            yVal1 = tableauA(indiceTabDonnéesA - 1).températureMaxAir
-                            yVal2 = donnéesPrvMétéo.températureMaxAir
-                            InterpolationLinéaire(xVal1, _
-                                    yVal1, _
-                                    xVal2, _
-                                    yVal2, _
-                                    xVal, _
-                                    val)
-                            ' Format rounds to three decimals, and the string is converted back to
-                            ' Single on assignment; 12.34567 becomes 12.346.
-                            tableauA(indiceTabDonnéesA).températureMaxAir = Format(val, "0.000")
-                            
-                            yVal1 = tableauA(indiceTabDonnéesA - 1).températureMinAir
-                            yVal2 = donnéesPrvMétéo.températureMinAir
-                            InterpolationLinéaire(xVal1, _
-                                    yVal1, _
-                                    xVal2, _
-                                    yVal2, _
-                                    xVal, _
-                                    val)
-                            tableauA(indiceTabDonnéesA).températureMinAir = Format(val, "0.000")
-                            
-                            yVal1 = tableauA(indiceTabDonnéesA - 1).températureMoyAir
-                            yVal2 = donnéesPrvMétéo.températureMoyAir
-                            InterpolationLinéaire(xVal1, _
-                                    yVal1, _
-                                    xVal2, _
-                                    yVal2, _
-                                    xVal, _
-                                    val)
-                            tableauA(indiceTabDonnéesA).températureMoyAir = Format(val, "0.000")
-                            
-                            yVal1 = tableauA(indiceTabDonnéesA - 1).humiditéRelative
-                            yVal2 = donnéesPrvMétéo.humiditéRelative
-                            InterpolationLinéaire(xVal1, _
-                                    yVal1, _
-                                    xVal2, _
-                                    yVal2, _
-                                    xVal, _
-                                    val)
-                            tableauA(indiceTabDonnéesA).humiditéRelative = Format(val, "0.000")
-                            
-                            yVal1 = tableauA(indiceTabDonnéesA - 1).précipitations
-                            yVal2 = donnéesPrvMétéo.précipitations
-                            InterpolationLinéaire(xVal1, _
-                                    yVal1, _
-                                    xVal2, _
-                                    yVal2, _
-                                    xVal, _
-                                    val)
-                            tableauA(indiceTabDonnéesA).précipitations = Format(val, "0.000")
-                            
-                            ' Forecasts supply no rain start, radiation, soil temperatures or leaf
-                            ' wetness, so these get -991.
-                            tableauA(indiceTabDonnéesA).débutPluieHeureMinute = -991
-                            tableauA(indiceTabDonnéesA).radiationSolaire = -991
-                            
-                            tableauA(indiceTabDonnéesA).températureDuSol5cm = -991
-                            tableauA(indiceTabDonnéesA).températureDuSol10cm = -991
-                            tableauA(indiceTabDonnéesA).températureDuSol20cm = -991
-                            
-                            yVal1 = tableauA(indiceTabDonnéesA - 1).vitesseVent
-                            yVal2 = donnéesPrvMétéo.vitesseVent
-                            ' Wind is interpolated only when both ends are present; otherwise the
-                            ' filled hour also gets -991.
-                            If yVal1 <> -991 And yVal2 <> -991 Then
-                                InterpolationLinéaire(xVal1, _
-                                        yVal1, _
-                                        xVal2, _
-                                        yVal2, _
-                                        xVal, _
-                                        val)
-                            Else
-                                val = -991
-                            End If
-                            tableauA(indiceTabDonnéesA).vitesseVent = Format(val, "0.000")
-                            
-                            tableauA(indiceTabDonnéesA).mouillureFeuillageIndiceRelatif = -991
-                            tableauA(indiceTabDonnéesA).mouillureFeuillageNbMinutes = -991
-                        Next indiceTabPrévTemp
-                
-                    End If
-                    
-                Else
-                    açaMarche = False
-                    messageErr = ResolveResString(ORGANISMBAS_MettreFichPrvDansTableauA_Msg1(gintLangue), "|1", pathNomFichierPrv)
-                    ÉcrireTexteDansFichierLog(messageErr)
-                    ÉcrireSéparateurMsgDansFichierLog()
-                End If
-                
-            ' Reached when the forecast file ends before the first missing hour; this is logged
-            ' and nothing is appended.
-            Case Else
-                açaMarche = False
-                messageErr = ResolveResString(ORGANISMBAS_MettreFichPrvDansTableauA_Msg2(gintLangue), "|1", pathNomFichierPrv)
-                ÉcrireTexteDansFichierLog(messageErr)
-                ÉcrireSéparateurMsgDansFichierLog()
-        End Select
-    End If
-        
-    If Not açaMarche Then
-        ' fermeture du fichier prévision
-        Call FermerFichierPrv(numFich)
-        Exit Sub
-    End If
-    
-    ' préparation du tableau A avec remplissage de l'index "final"
-    finTabA = -1
-    'si tableau A est vide, On Error Resume Next laisse finTabA à -1
-    On Error Resume Next
-        ' UBound raises when tableauA is Nothing, which leaves finTabA at -1, so the first
-        ' appended row lands at index 0.
-        finTabA = UBound(tableauA)
-    On Error GoTo 0
-    ' Grows to 9001 slots while keeping existing rows. The existing rows plus the appended
-    ' forecast hours must fit in them; the array is trimmed after reading.
-    ReDim Preserve tableauA(9000)
-    
-    ' remplissage du tableau A
-    Seek(numFich, numOct)
-    Do While Not EOF(numFich)
-        FileGet(numFich, donnéesPrvMétéo, numOct)
-        ' Forecast hours after the year's last hour are dropped.
-        If donnéesPrvMétéo.dateHeure > dateHeureFinAnnée Then Exit Do
-        finTabA = finTabA + 1
-        With tableauA(finTabA)
-            .codeDonnée = "P"
-            .dateHeure = donnéesPrvMétéo.dateHeure
-            .températureMaxAir = donnéesPrvMétéo.températureMaxAir
-            .températureMinAir = donnéesPrvMétéo.températureMinAir
-            .températureMoyAir = donnéesPrvMétéo.températureMoyAir
-            .humiditéRelative = donnéesPrvMétéo.humiditéRelative
-            .précipitations = donnéesPrvMétéo.précipitations
-            .débutPluieHeureMinute = -991
-            .radiationSolaire = -991
-            .températureDuSol5cm = -991
-            .températureDuSol10cm = -991
-            .températureDuSol20cm = -991
-            .vitesseVent = donnéesPrvMétéo.vitesseVent
-            .mouillureFeuillageIndiceRelatif = -991
-            .mouillureFeuillageNbMinutes = -991
-        End With
-        numOct = numOct + 1
-    Loop
-    
-    
-    ' fermeture du fichier prévision
-    Call FermerFichierPrv(numFich)
-    
-    ' réajuster la taille du tableau A
-    If finTabA = -1 Then
-        tableauA = Nothing
-    Else
-        ReDim Preserve tableauA(finTabA)
-    End If
-    
-    ' Forecast rows, bridged ones included, sit at the end of the table. Walking backwards and
-    ' stopping at the first row not coded "P" therefore touches only them. This runs before
-    ' normals are appended, so normal rows never get this treatment.
-    If TableauAContientDonnées() Then
-        For finTabA = UBound(tableauA) To LBound(tableauA) Step -1
-            If tableauA(finTabA).codeDonnée = "P" Then
-                'Valeur originale de l'humidité relative
-                tableauA(finTabA).humiditéRelativePrévSansPluie = tableauA(finTabA).humiditéRelative
-                ' The forecast humidity is first kept in humiditéRelativePrévSansPluie. Any
-                ' forecast hour with precipitation of 1 or more is then set to 100.
-                If tableauA(finTabA).précipitations >= 1 Then
-                    tableauA(finTabA).humiditéRelative = 100
-                End If
-            Else
-                Exit For
-            End If
-        Next finTabA
-    End If
-    
-End Sub
+        nomStation = noStation
 
-Private Sub MettreNormalesDansTableauA( _
-            ByVal noStation As Integer, _
-            ByVal dateDébut As Date, _
-            ByVal heureDébut As Integer)
-    
-    Dim açaMarche As Boolean
-    Dim dateHeureDébutNormales As Date
-    Dim dateHeureFinNormales As Date
-    Dim dateHeureNormaleCourante As Date
-    Dim i As Integer
-    
-    ' Normales
-    Dim cnBdNormales As dao.Database
-    Dim indexFinTabA As Integer
-    Dim indexNormaleDébut As Integer
-    Dim indexTabNormales As Integer
-    Dim noSiteNormaleLePlusProche As Integer
-    Dim nomFichNormales As String
-    Dim latitude As Single
-    Dim longitude As Single
-    Dim nbEnrNormaleÀRemplir As Integer
-    Dim tempMaxAirNormales() As Single
-    Dim tempMinAirNormales() As Single
-    Dim tempMoyAirNormales() As Single
-    
-    Dim humRelNormales() As Single
-    Dim humRelSansPluieNormales() As Single
-    Dim précipNormales() As Single
-        
-    
-    ' Initialisations diverses
-    humRelNormales = Nothing
-    humRelSansPluieNormales = Nothing
-    tempMaxAirNormales = Nothing
-    tempMinAirNormales = Nothing
-    tempMoyAirNormales = Nothing
-    précipNormales = Nothing
-    
-    With gTabStationsMétéoChoisies(noStation)
-        nomFichNormales = .nomFichNormales
-        ' Without a normals file name no normal row is appended.
-        If nomFichNormales = "" Then Exit Sub
-        latitude = .latitude
-        longitude = .longitude
-    End With
-    
-    ' ouverture de la BD normales
-    açaMarche = OuvrirBdNormalesEnLectureSeulement(cnBdNormales, nomFichNormales)
-    If Not açaMarche Then Exit Sub
-    
-    'lire la date de l'année courante puis lire les enregistrements de la table Normales de cet année
-    'trouver le #Site du site normale le plus proche pour la lecture des données dans la table Normales
-    açaMarche = TrouverNoSiteLePlusProcheDansBdNormales(cnBdNormales, latitude, longitude, noSiteNormaleLePlusProche)
-    ' Without a nearest normals site the database is closed and nothing is appended.
-    If Not açaMarche Then
-        Call FermerBdNormales(cnBdNormales)
-        Exit Sub
-    End If
-    
-    'Déterminer la date/heure limite d'utilisation des données Normales
-    'Déterminer la date/heure début des données Normales
-    dateHeureFinNormales = New Date(ANNÉE_COURANTE, 12, 31, 23, 0, 0)
-    If TableauAContientDonnées() Then
-    
-        ' Normals start at the hour after the last row already in the table.
-        dateHeureDébutNormales = tableauA(UBound(tableauA)).dateHeure.AddHours(1)
-        If dateHeureDébutNormales > dateHeureFinNormales Then
-            Call FermerBdNormales(cnBdNormales)
+        'Détermine le début et la fin de l'année courante
+        DatesHeuresDébutEtFinAnnée(ANNÉE_COURANTE, dateDébutAnnée, dateFinCalc)
+
+        ' Erased before the file is opened, so a failed open leaves an empty table rather than the
+        ' previous station's rows.
+        Erase tableauA
+
+        'Ouvre le fichier CIPRA concerné par la station choisie.
+        fichierCip = FreeFile()
+        ' On success the file stays open and this routine must close it. On failure
+        ' OuvrirFichCipra has already logged the cause and closed it.
+        continuerLecture = OuvrirFichCipra(nomStation, fichierCip)
+
+        If Not continuerLecture Then
             Exit Sub
         End If
-        
-    Else
-        
-        ' With an empty table, the start follows the same date/hour convention as the file
-        ' readers. With a date but no hour, it is midnight of that day.
-        Select Case True
-            Case dateDébut = #12:00:00 AM# And heureDébut = -1
-                dateHeureDébutNormales = New Date(ANNÉE_COURANTE, 1, 1, 0, 0, 0)
-            Case dateDébut = #12:00:00 AM# And heureDébut <> -1
-                dateHeureDébutNormales = New Date(ANNÉE_COURANTE, 1, 1, heureDébut, 0, 0)
-            Case dateDébut <> #12:00:00 AM# And heureDébut <> -1
-                dateHeureDébutNormales = dateDébut.AddHours(heureDébut)
-            Case dateDébut <> #12:00:00 AM# And heureDébut = -1
-                dateHeureDébutNormales = dateDébut.AddHours(0)
-        End Select
-    
-    End If
-    
-    'lire la table Normales
-    açaMarche = LireNormalesHoraires(cnBdNormales, _
-                                     noSiteNormaleLePlusProche, _
-                                     dateHeureDébutNormales, _
-                                     dateHeureFinNormales, _
-                                     tempMaxAirNormales, _
-                                     tempMinAirNormales, _
-                                     tempMoyAirNormales, _
-                                     humRelNormales, _
-                                     précipNormales)
-    If Not açaMarche Then
-        Call FermerBdNormales(cnBdNormales)
+
+        ' Reset because the start search below must set it again. True from the open step only
+        ' means the file is usable.
+        continuerLecture = False
+        'Met en mémoire l'entête du fichier 
+        positionCurseurDansFichier = 1
+        ' Record 1 is the header. Data record positions are the hour offset from the header's
+        ' start hour plus 2.
+        FileGet(fichierCip, ptabEnTêteCip, positionCurseurDansFichier)
+
+        '---------------------------------------------------------------------------------------------------------
+        'Trouver la position dans le fichier cip de la première donnée à mettre dans le tableauA
+        If EOF(fichierCip) Then '(pas de données dans le fichier cip)
+            continuerLecture = False
+        Else
+
+            ' #12:00:00 AM# is the default Date value and stands for "no date"; -1 stands for "no
+            ' hour". The four cases cover every combination of the two.
+            Select Case True
+
+                Case dateDébut = #12:00:00 AM# And heureDébut = -1
+                    'Tester si une données existe à la date entrée avec #0:00:00# comme date et -1 comme heure
+                    'C'est la première donnée à mettre dans le tableauA
+                    positionCurseurDansFichier = 2 'on saute l'en-tête
+                    ' A file holding only its header reaches end of file here and gives no start.
+                    Seek(fichierCip, positionCurseurDansFichier)
+                    If EOF(fichierCip) Then
+                        continuerLecture = False
+                    Else
+                        FileGet(fichierCip, ptabCipra, positionCurseurDansFichier)
+                        continuerLecture = True
+                    End If
+
+
+                ' Midnight date with an hour: scans forward from the first data record to the
+                ' first one whose clock hour equals heureDébut, on any day. If none matches, the
+                ' scan ends at end of file and the cause is logged.
+                Case dateDébut = #12:00:00 AM# And heureDébut <> -1
+                    'Tester si une données existe à la date entrée avec #0:00:00# comme date et l'heure correspondante 
+                    'c'est la première donnée à mettre dans le tableauA
+                    positionCurseurDansFichier = 2 'on saute l'en-tête
+                    Seek(fichierCip, positionCurseurDansFichier)
+                    Do While Not EOF(fichierCip)
+                        FileGet(fichierCip, ptabCipra, positionCurseurDansFichier)
+                        If ptabCipra.dateHeure.Hour = heureDébut Then
+                            continuerLecture = True
+                            Exit Do
+                        End If
+                        positionCurseurDansFichier += 1
+                    Loop
+                    If Not continuerLecture Then
+                        nomFichier = Path.Combine(gstrDossierAnnée, gTabStationsMétéoChoisies(nomStation).nomFichMétéoCipra)
+                        msg = NOM_STATION_PARENTHÈSES_Msg1(gintLangue)
+                        msg = ResolveResString(msg, "|1", gTabStationsMétéoChoisies(nomStation).nomStation)
+                        msg &= ControlChars.NewLine
+                        msg &= ResolveResString(ORGANISMBAS_MettreFichCipOuPrvDansTableauA_Msg1(gintLangue), "|1", heureDébut)
+                        ÉcrireTexteDansFichierLog(nomFichier & msg)
+                        ÉcrireSéparateurMsgDansFichierLog()
+                    End If
+
+                Case dateDébut <> #12:00:00 AM# And heureDébut <> -1
+                    'Tester si une données existe à la date entrée avec l'heure correspondante 
+                    'C'est la première donnée à mettre dans le tableauA
+                    dateDébutCherchée = dateDébut.AddHours(heureDébut)
+                    ' Direct positioning, which holds only if the file has one record per hour
+                    ' with no gap after its header. Example: header start Jan 1 00:00 and wanted
+                    ' Jan 3 05:00 give 53 hours, so record 55.
+                    positionCurseurDansFichier = DateDiff(DateInterval.Hour, ptabEnTêteCip.dateHeureDébut, 
+                                                          dateDébutCherchée) + 2
+                    ' A position below 2 means the wanted hour is earlier than the file's first
+                    ' record.
+                    If positionCurseurDansFichier < 2 Then
+                        continuerLecture = False
+                    Else
+                        Seek(fichierCip, positionCurseurDansFichier)
+                        If EOF(fichierCip) Then
+                            continuerLecture = False
+                        Else
+                            FileGet(fichierCip, ptabCipra, positionCurseurDansFichier)
+                            continuerLecture = True
+                        End If
+                    End If
+                    If Not continuerLecture Then
+                        nomFichier = Path.Combine(gstrDossierAnnée, gTabStationsMétéoChoisies(nomStation).nomFichMétéoCipra)
+                        msg = NOM_STATION_PARENTHÈSES_Msg1(gintLangue)
+                        msg = ResolveResString(msg, "|1", gTabStationsMétéoChoisies(nomStation).nomStation)
+                        msg &= ControlChars.NewLine
+                        msg &= ResolveResString(ORGANISMBAS_MettreFichCipOuPrvDansTableauA_Msg2(gintLangue), 
+                                                "|1", LaDateJourMoisAuLong(dateDébutCherchée), 
+                                                "|2", heureDébut)
+                        ÉcrireTexteDansFichierLog(nomFichier & msg)
+                        ÉcrireSéparateurMsgDansFichierLog()
+                    End If
+
+                ' Tries hours 0 to 23 of dateDébut and stops at the first one inside the file. An
+                ' hour before the file start is skipped. An hour past the end stops the search,
+                ' since later hours would be past it too.
+                Case dateDébut <> #12:00:00 AM# And heureDébut = -1
+                    'Tester s'il existe une donnée ayant dans date= dateDébut + le no. de l'heure désirée 
+                    'On ajoute une donnée dans le tableauA lorsque cette donnée se produit dans une des 24 heures 
+                    'désirées de la date entrée et que aucune donnée horaire n'avait déjà été mise pour la date à  
+                    'l'heure en cours.
+                    For i = 0 To 23
+                        dateDébutCherchée = dateDébut.AddHours(i)
+                        positionCurseurDansFichier = DateDiff(DateInterval.Hour, ptabEnTêteCip.dateHeureDébut,
+                                                              dateDébutCherchée) + 2
+                        If positionCurseurDansFichier < 2 Then
+                            continuerLecture = False
+                        Else
+                            Seek(fichierCip, positionCurseurDansFichier)
+                            If EOF(fichierCip) Then
+                                continuerLecture = False
+                                Exit For
+                            Else
+                                FileGet(fichierCip, ptabCipra, positionCurseurDansFichier)
+                                continuerLecture = True
+                                Exit For
+                            End If
+                        End If
+                    Next i
+                    If Not continuerLecture Then
+                        nomFichier = Path.Combine(gstrDossierAnnée, gTabStationsMétéoChoisies(nomStation).nomFichMétéoCipra)
+                        msg = NOM_STATION_PARENTHÈSES_Msg1(gintLangue)
+                        msg = ResolveResString(msg, "|1", gTabStationsMétéoChoisies(nomStation).nomStation)
+                        msg &= ControlChars.NewLine
+                        msg &= ResolveResString(ORGANISMBAS_MettreFichCipOuPrvDansTableauA_Msg3(gintLangue), 
+                                                "|1", LaDateJourMoisAuLong(dateDébutCherchée))
+                        ÉcrireTexteDansFichierLog(nomFichier & msg)
+                        ÉcrireSéparateurMsgDansFichierLog()
+                    End If
+
+            End Select
+        End If
+
+        ' The start search failed. The file is closed and the table stays empty because it was
+        ' erased above.
+        If Not continuerLecture Then
+            'Fermer les fichiers ouverts
+            FileClose(fichierCip)
+            Exit Sub
+        End If
+
+        ' Fixed capacity of 9001 rows, above the 8784 hours of a leap year. It is trimmed to the
+        ' rows actually read after the loop.
+        ReDim tableauA(NB_DONNÉES_DANS_TABLEAU_A - 1)
+
+        '---------------------------------------------------------------------------------------------------------
+        'Mettre les données horaires dans le tableauA
+        pn = -1
+        ' Restarts at the located record, which becomes the first row.
+        Seek(fichierCip, positionCurseurDansFichier)
+        Do While Not EOF(fichierCip)
+            FileGet(fichierCip, ptabCipra, positionCurseurDansFichier)
+            'Sort de la boucle lorsque la date de la donnée lue dépasse dateFinCalc
+            If ptabCipra.dateHeure > dateFinCalc Then
+                Exit Do
+            End If
+
+            pn += 1
+            'Ajouter les données disponibles dans tableauA
+            tableauA(pn).codeDonnée = "M" 'Donnée mesurée
+            tableauA(pn).dateHeure = ptabCipra.dateHeure
+            tableauA(pn).températureMaxAir = ptabCipra.températureMaxAir
+            tableauA(pn).températureMinAir = ptabCipra.températureMinAir
+            tableauA(pn).températureMoyAir = ptabCipra.températureMoyAir
+            tableauA(pn).humiditéRelative = ptabCipra.humiditéRelative
+            tableauA(pn).précipitations = ptabCipra.précipitations
+            tableauA(pn).débutPluieHeureMinute = ptabCipra.débutPluieHeureMinute
+            tableauA(pn).radiationSolaire = ptabCipra.radiationSolaire
+            tableauA(pn).températureDuSol5cm = ptabCipra.températureDuSol5cm
+            tableauA(pn).températureDuSol10cm = ptabCipra.températureDuSol10cm
+            tableauA(pn).températureDuSol20cm = ptabCipra.températureDuSol20cm
+            tableauA(pn).vitesseVent = ptabCipra.vitesseVent
+            tableauA(pn).mouillureFeuillageIndiceRelatif = ptabCipra.mouillureFeuillageIndiceRelatif
+            tableauA(pn).mouillureFeuillageNbMinutes = ptabCipra.mouillureFeuillageNbMinAuDessusSeuil
+
+            positionCurseurDansFichier += 1
+        Loop
+
+        'Fermer les fichiers ouverts
+        FileClose(fichierCip)
+
+        ' The empty table is an erased array, not a zero-length one. The other routines detect it
+        ' by letting UBound fail under On Error Resume Next.
+        If pn = -1 Then 'pas de donnée
+            Erase tableauA
+        Else
+            ReDim Preserve tableauA(pn) 'No. de la dernière donnée dans le tableauA devient le nouveau Ubound
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Appends forecast rows after the last row of tableauA. If the table is empty, the start is
+    ''' chosen by dateDébut and heureDébut exactly as for the CIP file. Fields the forecast file
+    ''' does not carry are -991. Nothing happens when the station has no forecast file name or the
+    ''' table already reaches the year end.
+    ''' </summary>
+    Public Sub MettreFichPrvDansTableauA(ByVal noStation As Integer, ByVal dateDébut As Date, ByVal heureDébut As Integer)
+
+        '--------------------------------------------------------------------------------------------------
+        ' MODIFICATIONS:
+        '
+        ' 28/11/06 (v1.95.8) Remplacé les boucles qui interpolent par des appels à la
+        '                    subroutine InterpolationLinéaire()
+        ' 00/00/10 (v2.05.06) Rendre le champ débutPuieHeureMinute=-991 pour données prévisionnelles.
+        ' 29/07/11 (v2.2.8)  Corrigé humiditéRelative prévisionnelle lorsque la donnée
+        '                    prévue est pluvieuse : humidité relative à 100 %
+        '--------------------------------------------------------------------------------------------------
+
+        'Cette subroutine transfère les données du fichier prévisionnel du no. de station choisie 
+        'dans le tableauA. Les données sont ajoutées par ordre croissant de dates jusqu'à la dernière date incluse. Les 
+        'éléments non disponibles sont assignés à -991.
+        'Paramètres de MettreFichPrvDansTableauA: 
+        ' no. de station,
+        '  + jour,
+        '  + heure où débutera les données du transfert du fichier prévisionnel lorsque le tableauA est vide.
+
+        'Structure où est mis l'enregistrement du fichier prv lu, lorsqu'il sera transféré dans le tableauA
+        Dim ptabPrv As enrFichPrévMétéoCipra
+        Dim ptabEnTêtePrv As enrEntêteFichPrévMétéoCipra
+        Dim nomStation As Integer
+        Dim i As Integer
+        Dim fichierPrv As Integer 'no. du fichier PRV
+        Dim nomFichierPrv As String
+        Dim dateNormale As Date
+        Dim dateNormale1erHeurePrévue As Date
+        Dim continuerLecture As Boolean '=True si les données peuvent être mises dans le tableauA
+        Dim dateCalculDébutDate As Date
+        Dim dateCalculFinDate As Date
+        Dim msg As String 'message utilisé pour informer l'utilisateur d'une permutation dans l'alternative des cas
+        Dim pn As Integer
+        Dim positionPremièreDonnée As Integer
+        Dim positionDonnéeCherchée As Integer
+        Dim positionDernièreDonnée As Integer
+        Dim nbHeuresAInterpoler As Integer
+        Dim noHeure As Integer
+        Dim nOIndex_tabHoraireA As Integer
+        Dim xA As Integer
+        Dim xB As Integer
+        Dim xiA As Integer
+        Dim pyA As Single
+        Dim pyB As Single
+        Dim yiA As Double
+        Dim positionCurseurDansFichier As Long
+
+
+        Const NB_DONNÉES_DANS_TABLEAU_A As Integer = 9001 'nbe de lignes réservées dans tableauA
+
+        nomStation = noStation
+
+        If gTabStationsMétéoChoisies(nomStation).nomFichPrévMétéoCipra = "" Then
+            Exit Sub
+        End If
+
+        'Obtenir les dates de début et de fin de l'année choisie
+        DatesHeuresDébutEtFinAnnée(ANNÉE_COURANTE, dateCalculDébutDate, dateCalculFinDate)
+
+        'Obtenir le nb de données dans tableauA
+        pn = 0 : On Error Resume Next : pn = UBound(tableauA) - LBound(tableauA) + 1 : On Error GoTo 0
+        ' With existing rows, forecasts must begin exactly one hour after the last row, so the
+        ' hourly series has no gap.
+        If pn > 0 Then
+            'Les données prévisionnelles suivront la dernière donnée observée de tableauA
+            dateNormale1erHeurePrévue = tableauA(UBound(tableauA)).dateHeure.AddHours(1)
+
+            'Vérifier que la date suivante fait partie de l'année
+            If dateNormale1erHeurePrévue > dateCalculFinDate Then
+                Exit Sub
+            End If
+        End If
+
+        nomFichierPrv = Path.Combine(gstrDossierAnnée, gTabStationsMétéoChoisies(nomStation).nomFichPrévMétéoCipra)
+        fichierPrv = FreeFile()
+        ' Only FileOpen goes to the handler. Errors after On Error GoTo 0 reach the caller.
+        On Error GoTo ErreurOuvrirFichier
+        FileOpen(fichierPrv, nomFichierPrv, 
+                 OpenMode.Random, OpenAccess.Read, OpenShare.LockWrite, Len(ptabPrv))
+        On Error GoTo 0
+
+        'Vérifier que le fichier ouvert n'est pas vide
+        If LOF(fichierPrv) = 0 Then
+            msg = nomFichierPrv & ResolveResString(NOM_STATION_PARENTHÈSES_Msg1(gintLangue), 
+                                                   "|1", gTabStationsMétéoChoisies(nomStation).nomStation)
+            msg &= ControlChars.NewLine & FICH_VIDE_Msg2(gintLangue)
+            ÉcrireTexteDansFichierLog(msg)
+            ÉcrireSéparateurMsgDansFichierLog()
+            FileClose(fichierPrv)
+            Exit Sub
+        End If
+
+        'Vérifier que la version du fichier est celle utilisée par cet utilitaire
+        continuerLecture = VérifierVersionFichPrv(fichierPrv)
+        If Not continuerLecture Then
+            msg = MSG_ERREUR(gintLangue) & vbNewLine & nomFichierPrv & vbNewLine _
+                            & MSG_FORMAT_FICHIER_INCORRECT(gintLangue)
+            ÉcrireTexteDansFichierLog(msg)
+            ÉcrireSéparateurMsgDansFichierLog()
+            FileClose(fichierPrv)
+            Exit Sub
+        End If
+
+        'Vérifier que l'année du fichier prv==Année_Courante
+        FileGet(fichierPrv, ptabEnTêtePrv, 1)
+
+        If ptabEnTêtePrv.année <> ANNÉE_COURANTE Then
+            msg = MSG_ERREUR(gintLangue) & vbNewLine & nomFichierPrv & vbNewLine _
+                            & ResolveResString(FICH_NE_CONTIENT_PAS_LA_BONNE_ANNÉE_Msg2(gintLangue), 
+                                               "|1", ptabEnTêtePrv.année, 
+                                               "|2", gstrDossierAnnée)
+            ÉcrireTexteDansFichierLog(msg)
+            ÉcrireSéparateurMsgDansFichierLog()
+            FileClose(fichierPrv)
+            Exit Sub
+        End If
+
+        '---------------------------------------------------------------------------------------------------------
+        ' Trouver la position dans le fichier prv de la première donnée à mettre dans le tableauA
+        '---------------------------------------------------------------------------------------------------------
+        continuerLecture = False
+        If pn = 0 Then '(pas de données dans tableauA)
+            Select Case True
+                Case dateDébut = #12:00:00 AM# And heureDébut = -1
+                    'Tester si une données existe à la date entrée avec #0:00:00# comme date et -1 comme heure
+                    'C'est la première donnée à mettre dans le tableauA
+                    positionCurseurDansFichier = 2 'on saute l'en-tête
+                    Seek(fichierPrv, positionCurseurDansFichier)
+
+                    If EOF(fichierPrv) Then
+                        continuerLecture = False
+                    Else
+                        FileGet(fichierPrv, ptabPrv, positionCurseurDansFichier)
+                        continuerLecture = True
+                    End If
+                Case dateDébut = #12:00:00 AM# And heureDébut <> -1
+                    'Tester si une données existe à la date entrée avec #0:00:00# comme date et l'heure correspondante 
+                    'c'est la première donnée à mettre dans le tableauA
+                    positionCurseurDansFichier = 2 'on saute l'en-tête
+                    Seek(fichierPrv, positionCurseurDansFichier)
+                    Do While Not EOF(fichierPrv)
+                        FileGet(fichierPrv, ptabPrv, positionCurseurDansFichier)
+                        If ptabPrv.dateHeure.Hour = heureDébut Then
+                            continuerLecture = True
+                            Exit Do
+                        End If
+                        positionCurseurDansFichier += 1
+                    Loop
+
+                    If Not continuerLecture Then
+                        msg = nomFichierPrv & ResolveResString(NOM_STATION_PARENTHÈSES_Msg1(gintLangue), 
+                                                               "|1", gTabStationsMétéoChoisies(nomStation).nomStation)
+                        msg &= ControlChars.NewLine
+                        msg &= ResolveResString(ORGANISMBAS_MettreFichCipOuPrvDansTableauA_Msg1(gintLangue), 
+                                                "|1", heureDébut)
+                        ÉcrireTexteDansFichierLog(msg)
+                        ÉcrireSéparateurMsgDansFichierLog()
+                    End If
+                Case dateDébut <> #12:00:00 AM# And heureDébut <> -1
+                    'Tester si une données existe à la date entrée avec l'heure correspondante 
+                    'C'est la première donnée à mettre dans le tableauA
+                    dateNormale = dateDébut.AddHours(heureDébut)
+                    positionCurseurDansFichier = DateDiff(DateInterval.Hour, ptabEnTêtePrv.dateHeureDébut, 
+                                                          dateNormale) + 2
+                    If positionCurseurDansFichier < 2 Then
+                        continuerLecture = False
+                    Else
+                        Seek(fichierPrv, positionCurseurDansFichier)
+                        If EOF(fichierPrv) Then
+                            continuerLecture = False
+                        Else
+                            FileGet(fichierPrv, ptabPrv, positionCurseurDansFichier)
+                            continuerLecture = True
+                        End If
+                    End If
+                    If Not continuerLecture Then
+                        msg = nomFichierPrv & ResolveResString(NOM_STATION_PARENTHÈSES_Msg1(gintLangue), 
+                                                               "|1", gTabStationsMétéoChoisies(nomStation).nomStation)
+                        msg &= ControlChars.NewLine & ResolveResString(ORGANISMBAS_MettreFichCipOuPrvDansTableauA_Msg2(gintLangue), 
+                                                                       "|1", LaDateJourMoisAuLong(dateNormale), 
+                                                                       "|2", heureDébut)
+                        ÉcrireTexteDansFichierLog(msg)
+                        ÉcrireSéparateurMsgDansFichierLog()
+                    End If
+
+                Case dateDébut <> #12:00:00 AM# And heureDébut = -1
+                    'Tester s'il existe une donnée ayant dans date= dateDébut + le no. de l'heure désirée 
+                    'On ajoute une donnée dans le tableauA lorsque cette donnée se produit dans une des 24 heures 
+                    'désirées de la date entrée et que aucune donnée horaire n'avait déjà été mise pour la date à  
+                    'l'heure en cours.
+                    For i = 0 To 23
+                        dateNormale = dateDébut.AddHours(i)
+                        positionCurseurDansFichier = DateDiff(DateInterval.Hour, ptabEnTêtePrv.dateHeureDébut, 
+                                                              dateNormale) + 2
+                        If positionCurseurDansFichier < 2 Then
+                            continuerLecture = False
+                        Else
+                            Seek(fichierPrv, positionCurseurDansFichier)
+                            If EOF(fichierPrv) Then
+                                continuerLecture = False
+                                Exit For
+                            Else
+                                FileGet(fichierPrv, ptabPrv, positionCurseurDansFichier)
+                                continuerLecture = True
+                                Exit For
+                            End If
+                        End If
+                    Next i
+                    If Not continuerLecture Then
+                        msg = nomFichierPrv & ResolveResString(NOM_STATION_PARENTHÈSES_Msg1(gintLangue), 
+                                                               "|1", gTabStationsMétéoChoisies(nomStation).nomStation)
+                        msg &= ControlChars.NewLine & ResolveResString(ORGANISMBAS_MettreFichCipOuPrvDansTableauA_Msg3(gintLangue), 
+                                                                       "|1", LaDateJourMoisAuLong(dateNormale))
+                        ÉcrireTexteDansFichierLog(msg)
+                        ÉcrireSéparateurMsgDansFichierLog()
+                    End If
+            End Select
+        Else '(il y a déjà des données observées dans tableauA)
+            'Position dans le fichier prv de l'heure qui suit la dernière donnée de tableauA
+            positionPremièreDonnée = 2
+            ' Positions are counted as for the CIP file: hour offset from the header start, plus
+            ' 2. The last position comes from the header's end hour, not from the file length.
+            positionDonnéeCherchée = CInt(DateDiff(DateInterval.Hour, ptabEnTêtePrv.dateHeureDébut, 
+                                                   dateNormale1erHeurePrévue) + 2)
+            positionDernièreDonnée = CInt(DateDiff(DateInterval.Hour, ptabEnTêtePrv.dateHeureDébut, 
+                                                   ptabEnTêtePrv.dateHeureFin) + 2)
+            ' The hour after the last row lies inside the file, so reading starts there and
+            ' earlier forecast hours are skipped.
+            If positionPremièreDonnée <= positionDonnéeCherchée And positionDonnéeCherchée <= positionDernièreDonnée Then
+                positionCurseurDansFichier = positionDonnéeCherchée
+                continuerLecture = True
+            ElseIf positionDonnéeCherchée < positionPremièreDonnée Then
+                'Le fichier prv débute après l'heure qui suit la dernière donnée observée
+                positionCurseurDansFichier = positionPremièreDonnée
+                ' The forecast file starts later than the hour after the last row.
+                ' nbHeuresAInterpoler counts the missing hours. Example: last row at 12:00 and
+                ' file start at 15:00 give a wanted position of 0, so 2 hours (13:00 and 14:00) to
+                ' interpolate. Gaps of more than 3 hours are refused and no forecast is appended.
+                nbHeuresAInterpoler = positionPremièreDonnée - positionDonnéeCherchée
+                If nbHeuresAInterpoler <= 3 Then
+                    continuerLecture = True
+                    ' The first forecast record is the right end point of every interpolation
+                    ' below. If the file has no data record, no hour is added.
+                    Seek(fichierPrv, positionCurseurDansFichier)
+                    If Not EOF(fichierPrv) Then
+                        FileGet(fichierPrv, ptabPrv, positionCurseurDansFichier)
+                        'Interpoler les heures manquantes entre la dernière donnée observée et la première donnée prévue
+                        nOIndex_tabHoraireA = UBound(tableauA)
+                        ReDim Preserve tableauA(UBound(tableauA) + nbHeuresAInterpoler)
+                        ' Each pass fills the next hour by interpolating at x=1 between the row
+                        ' just written (x=0) and the first forecast record (x=noHeure+1), so the
+                        ' interval shrinks by one hour each time. Example: 10 at 12:00 and 16 at
+                        ' 15:00 give 12 at 13:00; then 12 at 13:00 and 16 at 15:00 give 14 at
+                        ' 14:00.
+                        For noHeure = nbHeuresAInterpoler To 1 Step -1
+                            nOIndex_tabHoraireA += 1
+                            tableauA(nOIndex_tabHoraireA).codeDonnée = "P" 'Donnée prévue
+                            tableauA(nOIndex_tabHoraireA).dateHeure = tableauA(nOIndex_tabHoraireA - 1).dateHeure.AddHours(1)
+                            xA = 0
+                            xiA = xA + 1
+                            xB = xA + noHeure + 1
+
+                            pyA = tableauA(nOIndex_tabHoraireA - 1).températureMaxAir
+                            pyB = ptabPrv.températureMaxAir
+                            InterpolationLinéaire(xA, pyA, xB, pyB, xiA, yiA)
+                            ' Rounded to three decimals by formatting and parsing back.
+                            tableauA(nOIndex_tabHoraireA).températureMaxAir = CSng(Format(yiA, "0.000"))
+
+                            pyA = tableauA(nOIndex_tabHoraireA - 1).températureMinAir
+                            pyB = ptabPrv.températureMinAir
+                            InterpolationLinéaire(xA, pyA, xB, pyB, xiA, yiA)
+                            tableauA(nOIndex_tabHoraireA).températureMinAir = CSng(Format(yiA, "0.000"))
+
+                            pyA = tableauA(nOIndex_tabHoraireA - 1).températureMoyAir
+                            pyB = ptabPrv.températureMoyAir
+                            InterpolationLinéaire(xA, pyA, xB, pyB, xiA, yiA)
+                            tableauA(nOIndex_tabHoraireA).températureMoyAir = CSng(Format(yiA, "0.000"))
+
+                            pyA = tableauA(nOIndex_tabHoraireA - 1).humiditéRelative
+                            pyB = ptabPrv.humiditéRelative
+                            InterpolationLinéaire(xA, pyA, xB, pyB, xiA, yiA)
+                            tableauA(nOIndex_tabHoraireA).humiditéRelative = CSng(Format(yiA, "0.000"))
+
+                            pyA = tableauA(nOIndex_tabHoraireA - 1).précipitations
+                            pyB = ptabPrv.précipitations
+                            InterpolationLinéaire(xA, pyA, xB, pyB, xiA, yiA)
+                            tableauA(nOIndex_tabHoraireA).précipitations = CSng(Format(yiA, "0.000"))
+
+                            ' The forecast file has none of these fields, so they are marked -991.
+                            ' RemplacerHreMinDébutPluieManquantDansTableauA replaces a -991 rain
+                            ' start.
+                            tableauA(nOIndex_tabHoraireA).débutPluieHeureMinute = -991
+                            tableauA(nOIndex_tabHoraireA).radiationSolaire = -991
+                            tableauA(nOIndex_tabHoraireA).températureDuSol5cm = -991
+                            tableauA(nOIndex_tabHoraireA).températureDuSol10cm = -991
+                            tableauA(nOIndex_tabHoraireA).températureDuSol20cm = -991
+
+                            pyA = tableauA(nOIndex_tabHoraireA - 1).vitesseVent
+                            pyB = ptabPrv.vitesseVent
+                            ' Wind is interpolated only when both end points are present.
+                            ' Otherwise the hour gets -991 rather than a value pulled toward the
+                            ' sentinel.
+                            If pyA <> -991 And pyB <> -991 Then
+                                InterpolationLinéaire(xA, pyA, xB, pyB, xiA, yiA)
+                            Else
+                                yiA = -991
+                            End If
+                            tableauA(nOIndex_tabHoraireA).vitesseVent = CSng(Format(yiA, "0.000"))
+
+                            tableauA(nOIndex_tabHoraireA).mouillureFeuillageIndiceRelatif = -991
+                            tableauA(nOIndex_tabHoraireA).mouillureFeuillageNbMinutes = -991
+                        Next noHeure
+                    End If
+                Else
+                    ' Gap over 3 hours: logged, the file is closed below and the table is
+                    ' unchanged.
+                    continuerLecture = False
+                    msg = ResolveResString(ORGANISMBAS_MettreFichPrvDansTableauA_Msg1(gintLangue), "|1", nomFichierPrv)
+                    ÉcrireTexteDansFichierLog(msg)
+                    ÉcrireSéparateurMsgDansFichierLog()
+                End If
+            Else
+                ' The hour after the last row is past the file's last record: logged, nothing
+                ' appended.
+                continuerLecture = False
+                msg = ResolveResString(ORGANISMBAS_MettreFichPrvDansTableauA_Msg2(gintLangue), "|1", nomFichierPrv)
+                ÉcrireTexteDansFichierLog(msg)
+                ÉcrireSéparateurMsgDansFichierLog()
+            End If
+        End If
+
+        If Not continuerLecture Then
+            'Fermer les fichiers ouverts
+            FileClose(fichierPrv)
+            Exit Sub
+        End If
+
+        ' Mettre après les données horaires dans tableauA les données prévisionnelles du fichier prv
+        '---------------------------------------------------------------------------------------------------------
+        nOIndex_tabHoraireA = -1 : On Error Resume Next : nOIndex_tabHoraireA = UBound(tableauA) : On Error GoTo 0
+        ' Grown to the fixed capacity before appending, then trimmed after the loop to the last
+        ' row written.
+        ReDim Preserve tableauA(NB_DONNÉES_DANS_TABLEAU_A - 1)
+
+        Seek(fichierPrv, positionCurseurDansFichier)
+        Do While Not EOF(fichierPrv)
+            FileGet(fichierPrv, ptabPrv, positionCurseurDansFichier)
+            'Sort de la boucle aussitôt qu'un enr. du fichier prv a une date > à dateCalculFinDate
+            If ptabPrv.dateHeure > dateCalculFinDate Then
+                Exit Do
+            End If
+            'Ajouter les données dans tableauA
+            nOIndex_tabHoraireA += 1
+            tableauA(nOIndex_tabHoraireA).codeDonnée = "P" 'Donnée prévue
+            tableauA(nOIndex_tabHoraireA).dateHeure = ptabPrv.dateHeure
+            tableauA(nOIndex_tabHoraireA).températureMaxAir = ptabPrv.températureMaxAir
+            tableauA(nOIndex_tabHoraireA).températureMinAir = ptabPrv.températureMinAir
+            tableauA(nOIndex_tabHoraireA).températureMoyAir = ptabPrv.températureMoyAir
+            tableauA(nOIndex_tabHoraireA).humiditéRelative = ptabPrv.humiditéRelative
+            tableauA(nOIndex_tabHoraireA).précipitations = ptabPrv.précipitations
+            tableauA(nOIndex_tabHoraireA).débutPluieHeureMinute = -991
+            tableauA(nOIndex_tabHoraireA).radiationSolaire = -991
+            tableauA(nOIndex_tabHoraireA).températureDuSol5cm = -991
+            tableauA(nOIndex_tabHoraireA).températureDuSol10cm = -991
+            tableauA(nOIndex_tabHoraireA).températureDuSol20cm = -991
+            tableauA(nOIndex_tabHoraireA).vitesseVent = ptabPrv.vitesseVent
+            tableauA(nOIndex_tabHoraireA).mouillureFeuillageIndiceRelatif = -991
+            tableauA(nOIndex_tabHoraireA).mouillureFeuillageNbMinutes = -991
+            positionCurseurDansFichier += 1
+        Loop
+
+        'Fermer le fichier ouvert
+        FileClose(fichierPrv)
+
+        'On met à jour le nb. d'enr. dans tableauA
+        If nOIndex_tabHoraireA = -1 Then
+            Erase tableauA
+        Else
+            ReDim Preserve tableauA(nOIndex_tabHoraireA)
+        End If
+
+        'Mettre à la colonne humiditéRelativePrévSansPluie des lignes prévues la valeur de humiditéRelative
+        '--------------------------------------------------------------------------------------
+        pn = 0 : On Error Resume Next : pn = UBound(tableauA) - LBound(tableauA) + 1 : On Error GoTo 0
+        ' Walks back from the last row and stops at the first row that is not "P", so only the
+        ' trailing forecast block is touched, including interpolated hours. Each of those rows
+        ' keeps its forecast humidity in humiditéRelativePrévSansPluie before any change below.
+        If pn > 0 Then
+            'Parcourir tableauA de son dernier enr. vers son 1er enr.
+            For nOIndex_tabHoraireA = UBound(tableauA) To LBound(tableauA) Step -1
+                If tableauA(nOIndex_tabHoraireA).codeDonnée = "P" Then
+                    tableauA(nOIndex_tabHoraireA).humiditéRelativePrévSansPluie = tableauA(nOIndex_tabHoraireA).humiditéRelative
+                    ' Precipitation of 1 or more forces humidity to 100. Smaller amounts keep the
+                    ' forecast value.
+                    If tableauA(nOIndex_tabHoraireA).précipitations >= 1 Then
+                        tableauA(nOIndex_tabHoraireA).humiditéRelative = 100
+                    End If
+
+                Else
+                    'Sortir de la boucle aussitôt que l'enr. n'est pas une donnée prévue
+                    Exit For
+                End If
+            Next nOIndex_tabHoraireA
+        End If
+
         Exit Sub
-    End If
-    
-    'fermer la table Normales
-    Call FermerBdNormales(cnBdNormales)
-    
-    'préparation du tableau A avec remplissage de l'index "final"
-    If TableauAContientDonnées() Then
-        indexFinTabA = UBound(tableauA) + 1
-    Else
-        indexFinTabA = 0 'no emplacement de tableau A
-    End If
-    ' One row per value returned by LireNormalesHoraires.
-    nbEnrNormaleÀRemplir = UBound(tempMaxAirNormales) - LBound(tempMaxAirNormales) + 1
-    
-    ' Last index after growing. A table ending at index 4999 with 100 normal hours gives rows 5000
-    ' to 5099.
-    indexTabNormales = indexFinTabA + nbEnrNormaleÀRemplir - 1
-    ReDim Preserve tableauA(indexTabNormales)
-    
-    'déterminer l'index de départ à lire à partir du tableau
-    'des normales avec la dateHeure du no d'emplacement courante de
-    'du tableau A
-    indexNormaleDébut = LBound(tempMaxAirNormales)
-    
-    dateHeureNormaleCourante = dateHeureDébutNormales
-    
-    
-    ' remplissage du tableau A par les données Normales
-    For i = indexFinTabA To indexTabNormales
-        
-        ' données Normales
-        tableauA(i).codeDonnée = "N"
-        ' Row hours are computed from dateHeureDébutNormales, not read. The normal arrays must
-        ' therefore be hourly and start at that hour.
-        tableauA(i).dateHeure = dateHeureNormaleCourante
-        tableauA(i).températureMaxAir = tempMaxAirNormales(indexNormaleDébut)
-        tableauA(i).températureMinAir = tempMinAirNormales(indexNormaleDébut)
-        tableauA(i).températureMoyAir = tempMoyAirNormales(indexNormaleDébut)
-        tableauA(i).humiditéRelative = humRelNormales(indexNormaleDébut)
-        tableauA(i).précipitations = précipNormales(indexNormaleDébut)
-        
-        ' données Normales sans information
-        tableauA(i).débutPluieHeureMinute = -991
-        tableauA(i).radiationSolaire = -991
-        tableauA(i).températureDuSol5cm = -991
-        tableauA(i).températureDuSol10cm = -991
-        tableauA(i).températureDuSol20cm = -991
-        tableauA(i).vitesseVent = -991
-        tableauA(i).mouillureFeuillageIndiceRelatif = -991
-        tableauA(i).mouillureFeuillageNbMinutes = -991
-        
-        indexNormaleDébut = indexNormaleDébut + 1
-        dateHeureNormaleCourante = dateHeureNormaleCourante.AddHours(1)
-    Next i
-    
-    
-End Sub
 
-''' <summary>
-''' Gives every row a rain start, so no row keeps -991 here.
-''' </summary>
-Public Sub RemplacerHreMinDébutPluieManquantDansTableauA()
-    
-    Dim i As Integer
-    Dim nbLigneTableauA As Integer = 0
-    
-    On Error Resume Next
-    nbLigneTableauA = UBound(tableauA) - LBound(tableauA) + 1
-    On Error GoTo 0
-    ' UBound raises on an empty table, leaving the count at 0.
-    If nbLigneTableauA = 0 Then Exit Sub
-    
-    For i = LBound(tableauA) To UBound(tableauA)
-        If tableauA(i).débutPluieHeureMinute = -991 Then
-            If tableauA(i).précipitations > 0 Then
-                ' A rainy hour with no known start is taken to start at half past the previous
-                ' hour. The row for 14:00 gets 1330, and the row for 00:00 gets 2330.
-                tableauA(i).débutPluieHeureMinute = (tableauA(i).dateHeure.AddMinutes(-30).Hour * 100) + 30
-            Else
-                tableauA(i).débutPluieHeureMinute = tableauA(i).dateHeure.Hour * 100
+' Reached only from FileOpen, so no file is open here. Error 70 is the Visual Basic "permission
+' denied" error, for example a conflicting share lock.
+ErreurOuvrirFichier:
+        Select Case Err.Number
+            Case 70
+                msg = MSG_ERREUR(gintLangue) & vbNewLine & nomFichierPrv _
+                    & vbNewLine & ERR_FICHIER_Msg8(gintLangue)
+                ÉcrireTexteDansFichierLog(msg)
+                ÉcrireSéparateurMsgDansFichierLog()
+            Case Else
+                msg = MSG_ERREUR(gintLangue) & vbNewLine & ResolveResString(MSG_ERREUR_NO(gintLangue), 
+                                                                            "|1", Err.Number) _
+                    & vbNewLine & Err.Description
+                ÉcrireTexteDansFichierLog(msg)
+                ÉcrireSéparateurMsgDansFichierLog()
+        End Select
+
+    End Sub
+
+    ''' <summary>
+    ''' Appends one "N" row per hour through dateFinCalc inclusive. The first row is the hour after
+    ''' the last existing row, or the start given by dateDébut and heureDébut when the table is
+    ''' empty. A variable whose flag is False gets -991, as does every field without a normal. On an
+    ''' error from the temperature or humidity normals, the table is cut back to the rows it held
+    ''' before the call.
+    ''' </summary>
+    Public Sub MettreNormalesDansTableauA(ByVal noStation As Integer, 
+                                          ByVal dateDébut As Date, ByVal heureDébut As Integer, 
+                                          ByVal blnTempMax As Boolean, ByVal blnTempMin As Boolean, 
+                                          ByVal blnTempMoy As Boolean, ByVal blnHumRel As Boolean, 
+                                          ByVal blnPréc As Boolean)
+
+        '--------------------------------------------------------------------------------------------------
+        ' MODIFICATIONS:
+        '
+        ' 00/00/10 (v2.05.06) Rendre le champ débutPuieHeureMinute=-991 pour données normales.
+        '--------------------------------------------------------------------------------------------------
+
+        'Cette subroutine transfère les données normales du no. de station choisie dans le tableauA. Les données sont 
+        'ajoutées par ordre croissant de dates jusqu'à la fin de l'année (31 décembre). Les éléments 
+        'non disponibles sont assignés à -991.
+        'Paramètres de MettreNormalesDansTableauA: 
+        ' no. de station,
+        '  + date et heure où débuteront les données normales lorsque le tableauA est vide,
+        '  + choix des variables normales à calculer.
+        'Si tableauA contient déjà des données (observées ou prévues), les données normales sont ajoutées à partir  
+        'de l'heure qui suit la dernière donnée de tableauA.
+        'Autrement, tableauA est vide et toutes les données normales sont mises dans celui-ci.
+
+        Dim dateFinCalc As Date 'date de la dernière donnée à mettre dans le tableauA
+        Dim dateDébutCalc As Date
+        Dim dateDernièreDonnéeCalc As Date
+        Dim ptabHumRel() As Single
+        Dim ptabTempMax() As Single
+        Dim ptabTempMin() As Single
+        Dim ptabTempMoy() As Single
+        Dim longitude As Single
+        Dim latitude As Single
+        Dim fuseauHoraire As Single
+        Dim nomStation As Integer
+        Dim msgErr As String
+        Dim i As Integer
+        Dim j As Integer
+        Dim pdate As Date
+        Dim nDonnéesDéjàDansTab As Integer
+        Dim index_tabHoraireA As Integer
+        Dim NbHeuresDonnéesAPrévoir As Integer
+        Dim NoPosition As Integer
+
+
+        'Initialisation
+        nomStation = noStation
+        ' The location is the station's own. The normals come from the normal site found for it
+        ' below.
+        latitude = gTabStationsMétéoChoisies(nomStation).latitude
+        longitude = gTabStationsMétéoChoisies(nomStation).longitude
+        fuseauHoraire = gTabStationsMétéoChoisies(nomStation).fuseauHoraire
+
+        'Obtenir les dates de début et de fin de l'année choisie
+        DatesHeuresDébutEtFinAnnée(ANNÉE_COURANTE, dateDébutCalc, dateFinCalc)
+
+        'Obtenir le nb de données dans tableauA
+        nDonnéesDéjàDansTab = 0 : On Error Resume Next : nDonnéesDéjàDansTab = UBound(tableauA) - LBound(tableauA) + 1 : On Error GoTo 0
+        ' With existing rows, normals start one hour after the last row. If that hour is past
+        ' dateFinCalc, nothing is added.
+        If nDonnéesDéjàDansTab > 0 Then
+            dateDernièreDonnéeCalc = tableauA(UBound(tableauA)).dateHeure.AddHours(1)
+
+            'Vérifier que la date suivante fait partie de l'année
+            If dateDernièreDonnéeCalc > dateFinCalc Then
+                Exit Sub
             End If
-        ElseIf tableauA(i).précipitations > 0 Then
-            ' A rain start at the very top of the row's hour is moved back to half past the
-            ' previous hour, so only the last 30 minutes count.
-            If tableauA(i).débutPluieHeureMinute = tableauA(i).dateHeure.Hour * 100 Then
-                'ajuster la valeur de l'hre/min précédente à 00 et n'utiliser
-                'que les 30 dernières minutes de cette heure
-                tableauA(i).débutPluieHeureMinute = ((tableauA(i).dateHeure.AddMinutes(-30).Hour * 100) + 30)
-            End If
-        Else
-            'pas de précip.Réajuter le début de pluie
-            If tableauA(i).débutPluieHeureMinute <> tableauA(i).dateHeure.Hour * 100 Then
-                ' Dry hours always get the top of their own hour, e.g. 1400.
-                tableauA(i).débutPluieHeureMinute = tableauA(i).dateHeure.Hour * 100
-            End If
+
+        Else 'nDonnéesDéjàDansTab <= 0
+            Select Case True
+                ' Empty table with both sentinels: normals start at the first hour of the year.
+                Case dateDébut = #12:00:00 AM# And heureDébut = -1
+                    dateDernièreDonnéeCalc = dateDébutCalc
+                Case dateDébut = #12:00:00 AM# And heureDébut <> -1
+                    dateDernièreDonnéeCalc = dateDébutCalc.AddHours(heureDébut)
+                Case dateDébut <> #12:00:00 AM# And heureDébut <> -1
+                    dateDernièreDonnéeCalc = dateDébut.AddHours(heureDébut)
+                ' A date without an hour starts the normals at midnight of that date.
+                Case dateDébut <> #12:00:00 AM# And heureDébut = -1
+                    dateDernièreDonnéeCalc = dateDébut.AddHours(0)
+            End Select
         End If
-    Next i
 
-End Sub
+        ' Inclusive count of hours. Example: from 22:00 to 23:00 of the same day gives 1 + 1 = 2
+        ' rows.
+        NbHeuresDonnéesAPrévoir = 
+            DateDiff(DateInterval.Hour, dateDernièreDonnéeCalc, dateFinCalc) + 1
 
-Public Sub RemplirTableauA( _
-            ByVal blnMétéo As Boolean, _
-            ByVal blnPrévMétéo As Boolean, _
-            ByVal blnNormales As Boolean, _
-            ByVal noStation As Integer, _
-            ByVal dateDébut As Date, _
-            ByVal heureDébut As Integer)
-    
-    ' Order matters. Forecasts are appended after the last observed hour and normals after the
-    ' last row present, so each source only fills hours the earlier ones left empty.
-    tableauA = Nothing
-    
-    If blnMétéo Then Call MettreFichierCipDansTableauA(noStation, dateDébut, heureDébut)
-    If blnPrévMétéo Then Call MettreFichierPrvDansTableauA(noStation, dateDébut, heureDébut)
-    If blnNormales Then Call MettreNormalesDansTableauA(noStation, dateDébut, heureDébut)
-    
-End Sub
+        'Réserver de l'espace dans tableauA pour mettre les données normales
+        If nDonnéesDéjàDansTab = 0 Then
+            index_tabHoraireA = 0
+            ' Empty table: the normals make up the whole table, starting at row 0.
+            ReDim tableauA(NbHeuresDonnéesAPrévoir - 1)
+        Else
+            index_tabHoraireA = UBound(tableauA) + 1
+            ' Existing rows are kept. The normals start at index_tabHoraireA, just after them.
+            ReDim Preserve tableauA(UBound(tableauA) + NbHeuresDonnéesAPrévoir)
+        End If
 
-Public Function TableauAContientDonnées() As Boolean
-'-------
-' BUT : Déterminer si le tableau A contient des données.
-' INTRANTS : rien.
-' EXTRANTS : TRUE s'il y a des données; FALSE sinon.
-'-------
+        'Mettre les données dans le tableauA
+        pdate = dateDernièreDonnéeCalc
+        ' Codes and dates are set first. The value fields are filled below in the same row order.
+        For i = index_tabHoraireA To UBound(tableauA)
+            tableauA(i).codeDonnée = "N" 'Donnée normale
+            tableauA(i).dateHeure = pdate
+            pdate = pdate.AddHours(1)
+        Next
 
-Dim tailleTableauA As Integer = 0
+        'Rechercher le site normal utilisé ou le plus proche du site désiré
+        '---------------------------------------------------------------------------
+        InitialiserTableauCoefficientsNormales()
+        ' TrouverNoSiteLePlusProche picks the site from the station's latitude and longitude. It
+        ' relies on the coefficient table initialized on the line before.
+        NoPosition = TrouverNoSiteLePlusProche(latitude, longitude)
 
-    ' La fonction UBound renvoie le "plus grand indice utilisé dans la dimension spécifiée
-    ' d'un tableau " si le tableau utilise au moins un indice. Dans le cas contraire c-à-d
-    ' qu'il aucune dimension, on déclenche une erreur. On prévoit par défaut qu'il n'y
-    ' a aucune donnée dans le tableau.
-    On Error Resume Next
-    tailleTableauA = UBound(tableauA) - LBound(tableauA) + 1
-    On Error GoTo 0
-    
-    If tailleTableauA > 0 Then
-        TableauAContientDonnées = True
-    Else
-        TableauAContientDonnées = False
-    End If
-    
-End Function
+        'Remplacer les températures max et min dans le tableauA
+        '------------------------------------------------------
 
-Public Sub TransférerCodeDonnéeDeTableauAVersTabHoraire(ByRef codeDonnée() As String)
-
-Dim i As Integer
-Dim j As Integer
-Dim tailleTableauA As Integer = 0
-
-    ' La fonction UBound renvoie le "plus grand indice utilisé dans la dimension spécifiée
-    ' d'un tableau " si le tableau utilise au moins un indice. Dans le cas contraire c-à-d
-    ' qu'il aucune dimension, on déclenche une erreur. On prévoit par défaut qu'il n'y
-    ' a aucune donnée dans le tableau.
-    On Error Resume Next
-    tailleTableauA = UBound(tableauA) - LBound(tableauA) + 1
-    On Error GoTo 0
-
-    ' A size of n gives indices 0 to n-1.
-    ReDim codeDonnée(tailleTableauA - 1)
-    j = LBound(codeDonnée)
-    For i = LBound(tableauA) To UBound(tableauA)
-        codeDonnée(j) = tableauA(i).codeDonnée
-        j = j + 1
-    Next i
-        
-End Sub
-
-Public Sub TransférerCodeDonnéeDeTableauAVersTabQuot(ByRef codeDonnée() As String)
-'////////////////////////////////////////////////////////////////////////////////////////////
-' BUT : Transférer les codes des données du "tableauA" au "codeDonnée".
-' INTRANTS : tableauA().dateHeure, tableauA().codeDonnée
-' EXTRANTS : codeDonnée
-' NOTES : Pour chaque journée de données Quot, le codeDonnée retenu est le dernier de la
-'         journée donc le codeDonnée à 23:00.
-'////////////////////////////////////////////////////////////////////////////////////////////
-
-Dim i As Integer
-Dim indexTabQuot As Integer
-Dim dateDébutTABA  As Date
-Dim dateFinTABA As Date
-Dim tailleTABQUOT As Integer
-
-    ' The table must contain data, since its first and last rows are read directly.
-    dateDébutTABA = tableauA(LBound(tableauA)).dateHeure
-    dateFinTABA = tableauA(UBound(tableauA)).dateHeure
-    
-    ' One slot per calendar day touched, counted by date boundaries: 05:00 on January 1 to 02:00
-    ' on January 3 gives 2, hence 3 days.
-    tailleTABQUOT = DateDiff("d", dateDébutTABA, dateFinTABA) + 1
-    ReDim codeDonnée(tailleTABQUOT - 1)
-    
-    'On charge seulement les derniers codes données de la journée (@hre = 23)
-    i = LBound(tableauA)
-    indexTabQuot = LBound(codeDonnée)
-    Do Until (i > UBound(tableauA))
-        ' A day ends at its 23:00 row or at the table's last row, so the first and last days may
-        ' be partial. The rows must be consecutive hours for days and slots to line up.
-        Do Until (tableauA(i).dateHeure.Hour = 23 Or i = UBound(tableauA))
-            i += 1
-        Loop
-        ' The code kept for a day is the one on its last row. A day that switches from observed to
-        ' forecast at 15:00 is reported as "P".
-        codeDonnée(indexTabQuot) = tableauA(i).codeDonnée
-        indexTabQuot += 1
-        i += 1
-    Loop
-    
-End Sub
-
-Public Sub TransférerDateDeTableauAVersTabQuot(ByRef laDate() As Date)
-'////////////////////////////////////////////////////////////////////////////////////////////
-' BUT : Transférer la date de chaque journée du "tableauA" au "laDate".
-' INTRANTS : tableauA().dateHeure
-' EXTRANTS : laDate
-'////////////////////////////////////////////////////////////////////////////////////////////
-
-Dim i As Integer
-Dim indexTabQuot As Integer
-Dim dateDébutTABA As Date
-Dim dateFinTABA As Date
-Dim tailleTABQUOT As Integer
-
-    dateDébutTABA = tableauA(LBound(tableauA)).dateHeure
-    dateFinTABA = tableauA(UBound(tableauA)).dateHeure
-
-    tailleTABQUOT = DateDiff("d", dateDébutTABA, dateFinTABA) + 1
-    ReDim laDate(tailleTABQUOT - 1)
-
-    i = LBound(tableauA)
-    indexTabQuot = LBound(laDate)
-    Do Until (i > UBound(tableauA))
-        ' Same day-closing rule as the other daily transfers: the 23:00 row or the table's last row.
-        Do Until (tableauA(i).dateHeure.Hour = 23 Or i = UBound(tableauA))
-            i += 1
-        Loop
-        laDate(indexTabQuot) = tableauA(i).dateHeure.Date
-        indexTabQuot += 1
-        i += 1
-    Loop
-
-End Sub
-
-Public Sub TransférerDateHeureDeTableauAVersTabHoraire(ByRef dateHeure() As Date)
-
-Dim i As Integer
-Dim j As Integer
-Dim tailleTableauA As Integer = 0
-
-    ' La fonction UBound renvoie le "plus grand indice utilisé dans la dimension spécifiée
-    ' d'un tableau " si le tableau utilise au moins un indice. Dans le cas contraire c-à-d
-    ' qu'il aucune dimension, on déclenche une erreur. On prévoit par défaut qu'il n'y
-    ' a aucune donnée dans le tableau.
-    On Error Resume Next
-    tailleTableauA = UBound(tableauA) - LBound(tableauA) + 1
-    On Error GoTo 0
-
-    ReDim dateHeure(tailleTableauA - 1)
-    j = LBound(dateHeure)
-    For i = LBound(tableauA) To UBound(tableauA)
-        dateHeure(j) = tableauA(i).dateHeure
-        j += 1
-    Next i
-
-End Sub
-
-Public Sub TransférerFeuillageMouilléIndRelDeTableauAVersTabHoraire( _
-            ByRef feuillageMouilléIndRel() As Single)
-'-------
-' BUT : Transférer l'indictateur relatif de feuillage mouillé du "tableauA" au "feuillageMouilléIndRel".
-' INTRANTS : tableauA().mouillureFeuillageIndiceRelatif.
-' EXTRANTS : feuillageMouilléIndRel.
-'
-'-------
-
-Dim i As Integer
-Dim j As Integer
-Dim tailleTableauA As Integer = 0
-
-    ' La fonction UBound renvoie le "plus grand indice utilisé dans la dimension spécifiée
-    ' d'un tableau " si le tableau utilise au moins un indice. Dans le cas contraire c-à-d
-    ' qu'il aucune dimension, on déclenche une erreur. On prévoit par défaut qu'il n'y
-    ' a aucune donnée dans le tableau.
-    On Error Resume Next
-    tailleTableauA = UBound(tableauA) - LBound(tableauA) + 1
-    On Error GoTo 0
-    
-    ReDim feuillageMouilléIndRel(tailleTableauA - 1)
-    j = LBound(feuillageMouilléIndRel)
-    For i = LBound(tableauA) To UBound(tableauA)
-            feuillageMouilléIndRel(j) = tableauA(i).mouillureFeuillageIndiceRelatif
-        j = j + 1
-    Next i
-
-End Sub
-
-Public Sub TransférerFeuillageMouilléNbMinDeTableauAVersTabHoraire( _
-            ByRef feuillageMouilléNbMin() As Integer)
-'-------
-' BUT : Transférer le nombre de minutes de feuillage mouillé du "tableauA" au "feuillageMouilléNbMin".
-' INTRANTS : tableauA().mouillureFeuillageNbMinutes.
-' EXTRANTS : feuillageMouilléNbMin.
-'
-'-------
-
-Dim i As Integer
-Dim j As Integer
-Dim tailleTableauA As Integer = 0
-
-    ' La fonction UBound renvoie le "plus grand indice utilisé dans la dimension spécifiée
-    ' d'un tableau " si le tableau utilise au moins un indice. Dans le cas contraire c-à-d
-    ' qu'il aucune dimension, on déclenche une erreur. On prévoit par défaut qu'il n'y
-    ' a aucune donnée dans le tableau.
-    On Error Resume Next
-    tailleTableauA = UBound(tableauA) - LBound(tableauA) + 1
-    On Error GoTo 0
-    
-    ReDim feuillageMouilléNbMin(tailleTableauA - 1)
-    j = LBound(feuillageMouilléNbMin)
-    For i = LBound(tableauA) To UBound(tableauA)
-            feuillageMouilléNbMin(j) = tableauA(i).mouillureFeuillageNbMinutes
-        j = j + 1
-    Next i
-
-End Sub
-
-Public Sub TransférerHreMinDébutPluieDeTableauAVersTabHoraire( _
-            ByRef hreMinDébutPluie() As Short)
-'////////////////////////////////////////////////////////////////////////////////////////////////////
-' BUT : Transférer le début/fin de la pluie du tableauA au hreMinDébutPluie
-' INTRANTS : tableauA().débutPluieHeureMinute
-' EXTRANTS : hreMinDébutPluie
-'////////////////////////////////////////////////////////////////////////////////////////////////////
-Dim i As Integer
-Dim j As Integer
-Dim tailleTableauA As Integer = 0
-
-    ' La fonction UBound renvoie le "plus grand indice utilisé dans la dimension spécifiée
-    ' d'un tableau " si le tableau utilise au moins un indice. Dans le cas contraire c-à-d
-    ' qu'il aucune dimension, on déclenche une erreur. On prévoit par défaut qu'il n'y
-    ' a aucune donnée dans le tableau.
-    On Error Resume Next
-    tailleTableauA = UBound(tableauA) - LBound(tableauA) + 1
-    On Error GoTo 0
-    
-    ReDim hreMinDébutPluie(tailleTableauA - 1)
-    j = LBound(hreMinDébutPluie)
-    For i = LBound(tableauA) To UBound(tableauA)
-        hreMinDébutPluie(j) = tableauA(i).débutPluieHeureMinute
-        j = j + 1
-    Next i
-    
-End Sub
-
-Public Sub TransférerHumRelDeTableauAVersTabHoraire(ByRef humRel() As Single)
-'////////////////////////////////////////////////////////////////////////////////////////////
-' BUT : Transférer l'humidité relative du tableauA  au humRel
-' INTRANTS : tableauA().humiditéRelative
-' EXTRANTS : humRel
-'////////////////////////////////////////////////////////////////////////////////////////////
-
-Dim i As Integer
-Dim j As Integer
-Dim tailleTableauA As Integer = 0
-
-    ' La fonction UBound renvoie le "plus grand indice utilisé dans la dimension spécifiée
-    ' d'un tableau " si le tableau utilise au moins un indice. Dans le cas contraire c-à-d
-    ' qu'il aucune dimension, on déclenche une erreur. On prévoit par défaut qu'il n'y
-    ' a aucune donnée dans le tableau.
-    On Error Resume Next
-    tailleTableauA = UBound(tableauA) - LBound(tableauA) + 1
-    On Error GoTo 0
-    
-    ReDim humRel(tailleTableauA - 1)
-    j = LBound(humRel)
-    For i = LBound(tableauA) To UBound(tableauA)
-        humRel(j) = tableauA(i).humiditéRelative
-        j = j + 1
-    Next i
-
-End Sub
-
-Public Sub TransférerPrécipDeTableauAVersTabHoraire(ByRef précip() As Single)
-'////////////////////////////////////////////////////////////////////////////////////////////
-' BUT : Transférer les précipitations du tableauA  au précip
-' INTRANTS : tableauA().précipitations
-' EXTRANTS : précip
-'////////////////////////////////////////////////////////////////////////////////////////////
-Dim i As Integer
-Dim j As Integer
-Dim tailleTableauA As Integer = 0
-
-    ' La fonction UBound renvoie le "plus grand indice utilisé dans la dimension spécifiée
-    ' d'un tableau " si le tableau utilise au moins un indice. Dans le cas contraire c-à-d
-    ' qu'il aucune dimension, on déclenche une erreur. On prévoit par défaut qu'il n'y
-    ' a aucune donnée dans le tableau.
-    On Error Resume Next
-    tailleTableauA = UBound(tableauA) - LBound(tableauA) + 1
-    On Error GoTo 0
-    
-    ReDim précip(tailleTableauA - 1)
-    
-    j = LBound(précip)
-    For i = LBound(tableauA) To UBound(tableauA)
-        précip(j) = tableauA(i).précipitations
-        j += 1
-    Next i
-
-End Sub
-
-Public Sub TransférerRadSolaireDeTableauAVersTabQuot(ByVal noStation As Integer, ByRef radSolaire() As Single)
-'////////////////////////////////////////////////////////////////////////////////////////////
-' BUT : Transférer la radiation solaire du tableauA au radSolaire
-' INTRANTS : tableauA().radiationSolaire
-' EXTRANTS : radSolaire
-'////////////////////////////////////////////////////////////////////////////////////////////
-
-Dim joursAvecDonnéesIncomplètes As Boolean
-Dim dateDébutTABA As Date
-Dim dateFinTABA As Date
-Dim fuseauHoraire As Single
-Dim latitude As Single
-Dim longitude As Single
-Dim tempMaxAirDuJour As Single
-Dim tempMinAirDuJour As Single
-Dim précipDuJour As Single
-Dim i As Integer
-Dim j As Integer
-Dim k As AAC_CalculsMétéo3.clsRadiationSolaire
-Dim radSolaire1Jour As Single
-
-    k = New AAC_CalculsMétéo3.clsRadiationSolaire
-    
-    With gTabStationsMétéoChoisies(noStation)
-        latitude = .latitude
-        longitude = .longitude
-        fuseauHoraire = .fuseauHoraire
-    End With
-
-    ' The table must contain data, since its first and last rows are read directly.
-    dateDébutTABA = tableauA(LBound(tableauA)).dateHeure
-    dateFinTABA = tableauA(UBound(tableauA)).dateHeure
-    
-    ' The upper bound is the day difference, so there is one slot per calendar day, as in the
-    ' other daily transfers.
-    ReDim radSolaire(DateDiff("d", dateDébutTABA, dateFinTABA))
-    
-    i = LBound(tableauA)
-    j = LBound(radSolaire)
-    
-    'Traitement du contenu de tableauA jour par jour
-    Do While i <= UBound(tableauA)
-        
-        'Déterminer les températures max et min et la précip du jour
-        tempMaxAirDuJour = -99
-        tempMinAirDuJour = 99
-        précipDuJour = 0
-        radSolaire1Jour = 0
-        joursAvecDonnéesIncomplètes = False
-        Do
-            'Obtenir la temp max du jour
-            If tableauA(i).températureMaxAir > tempMaxAirDuJour Then
-                tempMaxAirDuJour = tableauA(i).températureMaxAir
-            End If
-            
-            'Obtenir la temp min du jour
-            If tableauA(i).températureMinAir < tempMinAirDuJour Then
-                tempMinAirDuJour = tableauA(i).températureMinAir
-            End If
-            
-            'Obtenir les précipitations du jour
-            précipDuJour += tableauA(i).précipitations
-    
-            ' A single hour without measured radiation marks the whole day for estimation; the
-            ' measured hours of that day are then not used.
-            If tableauA(i).radiationSolaire = -991 Then
-                joursAvecDonnéesIncomplètes = True
-            Else
-                radSolaire1Jour += tableauA(i).radiationSolaire
-            End If
-            
-            'Est-ce la fin de la journée???
-            If tableauA(i).dateHeure.Hour = 23 Or i = UBound(tableauA) Then Exit Do
-            i += 1
-        Loop
-        
-        'est-ce que la radiation solaire de la journée doit être calculée?
-        If joursAvecDonnéesIncomplètes Then
-            'Calculer la radiation solaire estimée de la journée
-            On Error GoTo Erreur
-
-
-            ' i is on the day's last row here, so its date gives the year and day of year.
-            radSolaire1Jour = k.RadiationSolaireEstiméeQuot(tableauA(i).dateHeure.Year, _
-                                                            tableauA(i).dateHeure.DayOfYear, _
-                                                            latitude, _
-                                                            longitude, _
-                                                            fuseauHoraire, _
-                                                            tempMaxAirDuJour, _
-                                                            tempMinAirDuJour, _
-                                                            précipDuJour)
+        If blnTempMax Or blnTempMin Or blnTempMoy Then
+            'Associer au tableaux de températures max, min et moy le site normal choisi
+            On Error GoTo ErreurCalcNormales
+            ' The loop below reads the returned arrays in step with the new rows, so each array
+            ' must hold one value per hour from dateDernièreDonnéeCalc to dateFinCalc, in that
+            ' order.
+            NormalesHorairesTMaxTMinTMoy(NoPosition, latitude, longitude, fuseauHoraire, dateDernièreDonnéeCalc, 
+                                         dateFinCalc, ptabTempMax, ptabTempMin, ptabTempMoy)
             On Error GoTo 0
-
-            radSolaire(j) = radSolaire1Jour
-                        
+            'Remplacer dans le tableauA les températures max, min et moy. par les données normales
+            j = LBound(ptabTempMax)
+            For i = index_tabHoraireA To UBound(tableauA)
+                'Remplacer chaque fois une par une les valeurs des tableaux de normales dans le tableauA
+                If blnTempMax Then
+                    tableauA(i).températureMaxAir = ptabTempMax(j)
+                Else
+                    tableauA(i).températureMaxAir = -991
+                End If
+                If blnTempMin Then
+                    tableauA(i).températureMinAir = ptabTempMin(j)
+                Else
+                    tableauA(i).températureMinAir = -991
+                End If
+                If blnTempMoy Then
+                    tableauA(i).températureMoyAir = ptabTempMoy(j)
+                Else
+                    tableauA(i).températureMoyAir = -991
+                End If
+                j += 1
+            Next
+            Erase ptabTempMax
+            Erase ptabTempMin
+            Erase ptabTempMoy
         Else
-            ' With every hour measured, the daily value is the hourly sum passed through
-            ' KiloÀMéga.
-            radSolaire(j) = ModuleConversion.KiloÀMéga(radSolaire1Jour)
-
+            For i = index_tabHoraireA To UBound(tableauA)
+                tableauA(i).températureMaxAir = -991
+                tableauA(i).températureMinAir = -991
+                tableauA(i).températureMoyAir = -991
+            Next
         End If
-        
-        i += 1
-        j += 1
-        
-    Loop
-    
-    k = Nothing
-    Exit Sub
 
-Erreur:
+        'Remplacer l'humidité relative dans le tableauA
+        '----------------------------------------------
 
-    k = Nothing
-    ' Releases the estimator before raising the same error number to the caller.
-    Err.Raise(Err.Number)
+        If blnHumRel Then
 
-End Sub
+            '---------------------------------------------------------------------------------------------------------
+            'Produire les données normales horaires humRel et mettre dans le tableauA
+            '---------------------------------------------------------------------------
+            On Error GoTo ErreurCalcNormales
+            NormalesHorairesHumRel(NoPosition, latitude, longitude, fuseauHoraire, dateDernièreDonnéeCalc, 
+                                   dateFinCalc, ptabHumRel)
+            On Error GoTo 0
+            'Remplacer dans le tableauA l'humidité relative par les données normales
+            j = LBound(ptabHumRel)
+            For i = index_tabHoraireA To UBound(tableauA)
+                tableauA(i).humiditéRelative = ptabHumRel(j)
+                j += 1
+            Next
+            Erase ptabHumRel
+        Else
+            For i = index_tabHoraireA To UBound(tableauA)
+                tableauA(i).humiditéRelative = -991
+            Next
+        End If
 
-Public Sub TransférerTempMaxAirDeTableauAVersTabHoraire(ByRef tempMaxAir() As Single)
-'////////////////////////////////////////////////////////////////////////////////////////////
-' BUT : Transférer la température max de l'air du tableauA  au tempMaxAir
-' INTRANTS : tableauA().températureMaxAir
-' EXTRANTS : tempMaxAir
-'////////////////////////////////////////////////////////////////////////////////////////////
+        'Remplacer les précipitations dans le tableauA
+        '-----------------------------------------------
 
-Dim i As Integer
-Dim j As Integer
-Dim tailleTableauA As Integer = 0
+        If blnPréc Then
 
-    ' La fonction UBound renvoie le "plus grand indice utilisé dans la dimension spécifiée
-    ' d'un tableau " si le tableau utilise au moins un indice. Dans le cas contraire c-à-d
-    ' qu'il aucune dimension, on déclenche une erreur. On prévoit par défaut qu'il n'y
-    ' a aucune donnée dans le tableau.
-    On Error Resume Next
-    tailleTableauA = UBound(tableauA) - LBound(tableauA) + 1
-    On Error GoTo 0
-    
-    ReDim tempMaxAir(tailleTableauA - 1)
-    j = LBound(tempMaxAir)
-    For i = LBound(tableauA) To UBound(tableauA)
-        tempMaxAir(j) = tableauA(i).températureMaxAir
-        j += 1
-    Next i
+            '---------------------------------------------------------------------------------------------------------
+            'Produire les données normales horaires précip et mettre dans le tableauA
+            '---------------------------------------------------------------------------
+            NormalesHorairesPrécip(NoPosition, dateDernièreDonnéeCalc, dateFinCalc, ptabHumRel)
+            'Remplacer dans le tableauA les précipitations par les données normales
+            j = LBound(ptabHumRel)
+            ' The precipitation normals come back in ptabHumRel, reused as the buffer, and are
+            ' copied the same way as humidity.
+            For i = index_tabHoraireA To UBound(tableauA)
+                tableauA(i).précipitations = ptabHumRel(j)
+                j += 1
+            Next
+            Erase ptabHumRel
+        Else
+            For i = index_tabHoraireA To UBound(tableauA)
+                tableauA(i).précipitations = -991
+            Next
+        End If
 
-End Sub
+        'Mettre -991 pour les autres champs de données
+        '---------------------------------------------
+        For i = index_tabHoraireA To UBound(tableauA)
+            tableauA(i).débutPluieHeureMinute = -991
+            tableauA(i).radiationSolaire = -991
+            tableauA(i).températureDuSol5cm = -991
+            tableauA(i).températureDuSol10cm = -991
+            tableauA(i).températureDuSol20cm = -991
+            tableauA(i).vitesseVent = -991
+            tableauA(i).mouillureFeuillageIndiceRelatif = -991
+            tableauA(i).mouillureFeuillageNbMinutes = -991
+        Next
 
-Public Sub TransférerTempMaxAirDeTableauAVersTabQuot(ByRef tempMaxAir() As Single)
-'////////////////////////////////////////////////////////////////////////////////////////////
-' BUT : Transférer la température max de l'air du tableauA  au tempMaxAir
-' INTRANTS : tableauA().températureMaxAir
-' EXTRANTS : tempMaxAir
-'////////////////////////////////////////////////////////////////////////////////////////////
+        Exit Sub
 
-Dim i As Integer
-Dim tempMaxAirDuJour As Single
-Dim j As Integer
-Dim dateDébutTABA As Date
-Dim dateFinTABA As Date
-Dim tailleTabQuot As Integer
+' The error is logged, then the table is restored to its size before this call. If it was empty it
+' is erased. Otherwise it is cut to its former length, which drops the normal rows added here.
+ErreurCalcNormales:
 
-    dateDébutTABA = tableauA(LBound(tableauA)).dateHeure
-    dateFinTABA = tableauA(UBound(tableauA)).dateHeure
-    
-    tailleTABQuot = DateDiff("d", dateDébutTABA, dateFinTABA) + 1
-    
-    ReDim tempMaxAir(tailleTABQuot - 1)
-    
-    i = LBound(tableauA)
-    j = LBound(tempMaxAir)
-    
-    'Identifier la temp max de chaque jour et la conserver
-    'dans tempMaxAir()
-    Do While i <= UBound(tableauA)
-        tempMaxAirDuJour = -99 'no de station qui a une valeur <= à -50, donc valeur invraisemblable juste au cas....
-        Do
-            If tableauA(i).températureMaxAir > tempMaxAirDuJour Then
-                tempMaxAirDuJour = tableauA(i).températureMaxAir
+        msgErr = MSG_ERREUR(gintLangue) & vbNewLine & 
+            ResolveResString(MSG_ERREUR_NO(gintLangue), "|1", Err.Number) & vbNewLine & 
+            Err.Description
+        ÉcrireTexteDansFichierLog(msgErr)
+        ÉcrireSéparateurMsgDansFichierLog()
+
+        If nDonnéesDéjàDansTab = 0 Then
+            Erase tableauA
+            Exit Sub
+        End If
+
+        ReDim Preserve tableauA(nDonnéesDéjàDansTab - 1)
+
+    End Sub
+
+    ''' <summary>
+    ''' Opens the station's CIP file under noFichCip, with the record length of enrFichMétéoCipra.
+    ''' It returns True only when the file is not empty, its version is accepted and its header year
+    ''' equals ANNÉE_COURANTE; the file then stays open. Every other outcome is logged and returns
+    ''' False with the file closed.
+    ''' </summary>
+    Private Function OuvrirFichCipra(ByVal noStation As Integer, ByVal noFichCip As Integer) As Boolean
+
+        '--------------------------------------------------------------------------------------------------
+        ' MODIFICATIONS:
+        '
+        ' 04/05/09 (v2.05)  Fonction au lieu de sub et retourne un code Boolean de réussite de l'ouverture
+        '--------------------------------------------------------------------------------------------------
+
+        Dim ptabCipra As enrFichMétéoCipra 'utilisée pour définir la longueur des enregistrements
+        Dim ptabEnTêteCip As enrEntêteFichMétéoCipra 'en-tête du fichier
+        Dim nomStation As Integer
+        Dim msg As String
+        Dim nomFichier As String
+
+        nomStation = noStation
+        nomFichier = Path.Combine(gstrDossierAnnée, gTabStationsMétéoChoisies(nomStation).nomFichMétéoCipra)
+        On Error GoTo ErreurOuvrirFichier
+        ' Same sharing as the forecast file: readers are allowed, writers are refused while it is
+        ' open.
+        FileOpen(noFichCip, nomFichier, 
+                 OpenMode.Random, OpenAccess.Read, OpenShare.LockWrite, Len(ptabCipra))
+        On Error GoTo 0
+
+        'Vérifier si le fichier contient des données
+        '-------------------------------------------
+        If LOF(noFichCip) = 0 Then 'fichier vide
+            msg = nomFichier & ResolveResString(NOM_STATION_PARENTHÈSES_Msg1(gintLangue), 
+                                                "|1", gTabStationsMétéoChoisies(nomStation).nomStation)
+            msg &= ControlChars.NewLine & FICH_VIDE_Msg2(gintLangue)
+            ÉcrireTexteDansFichierLog(msg)
+            ÉcrireSéparateurMsgDansFichierLog()
+            FileClose(noFichCip)
+            Return False
+        End If
+
+        If VérifierVersionFichCip(noFichCip) = False Then
+            msg = MSG_ERREUR(gintLangue) & vbNewLine & nomFichier & vbNewLine _
+                            & MSG_FORMAT_FICHIER_INCORRECT(gintLangue)
+            ÉcrireTexteDansFichierLog(msg)
+            ÉcrireSéparateurMsgDansFichierLog()
+            FileClose(noFichCip)
+            Return False
+        End If
+
+        ' The header is record 1.
+        FileGet(noFichCip, ptabEnTêteCip, 1)
+        If ptabEnTêteCip.année <> ANNÉE_COURANTE Then
+            msg = MSG_ERREUR(gintLangue) & vbNewLine & nomFichier & vbNewLine _
+                            & ResolveResString(FICH_NE_CONTIENT_PAS_LA_BONNE_ANNÉE_Msg2(gintLangue), 
+                                               "|1", ptabEnTêteCip.année, "|2", gstrDossierAnnée)
+            ÉcrireTexteDansFichierLog(msg)
+            ÉcrireSéparateurMsgDansFichierLog()
+            FileClose(noFichCip)
+            Return False
+        End If
+
+        Return True
+
+ErreurOuvrirFichier:
+        Select Case Err.Number
+            Case 70
+                msg = MSG_ERREUR(gintLangue) & vbNewLine & nomFichier _
+                    & vbNewLine & ERR_FICHIER_Msg8(gintLangue)
+                ÉcrireTexteDansFichierLog(msg)
+                ÉcrireSéparateurMsgDansFichierLog()
+            Case Else
+                msg = MSG_ERREUR(gintLangue) & vbNewLine & ResolveResString(MSG_ERREUR_NO(gintLangue), 
+                                                                            "|1", Err.Number) _
+                        & vbNewLine & Err.Description
+                ÉcrireTexteDansFichierLog(msg)
+                ÉcrireSéparateurMsgDansFichierLog()
+        End Select
+        FileClose(noFichCip)
+        Return False
+
+    End Function
+
+    ''' <summary>
+    ''' Gives every row a rain start as hour*100+minute. A row with rain and no known minute gets
+    ''' half an hour before its own hour. A row without rain gets its own hour with minute 0,
+    ''' replacing any value it had.
+    ''' </summary>
+    Public Sub RemplacerHreMinDébutPluieManquantDansTableauA()
+
+        Dim nOIndex_tabHoraireA As Integer
+        Dim pn As Integer
+
+        'Nb d'enr. du tableauA
+        pn = 0 : On Error Resume Next : pn = UBound(tableauA) - LBound(tableauA) + 1 : On Error GoTo 0
+        If pn = 0 Then Exit Sub
+
+        For nOIndex_tabHoraireA = LBound(tableauA) To UBound(tableauA)
+            'Si la donnée était manquante
+            If tableauA(nOIndex_tabHoraireA).débutPluieHeureMinute = -991 Then
+                ' -) Si précipitation présence de pluie
+                If tableauA(nOIndex_tabHoraireA).précipitations > 0 Then
+                    ' Rain start set to half an hour before the row's hour, as hhmm. Example: a
+                    ' 14:00 row gives 13:30, stored as 1330. A 00:00 row gives 23:30 of the
+                    ' previous day, stored as 2330.
+                    tableauA(nOIndex_tabHoraireA).débutPluieHeureMinute = 
+                        (tableauA(nOIndex_tabHoraireA).dateHeure.AddMinutes(-30).Hour) * 100 + 30
+                Else
+                    'Aucune précipitation => mettre l'heure de début à la bonne mn.
+                    tableauA(nOIndex_tabHoraireA).débutPluieHeureMinute = 
+                        tableauA(nOIndex_tabHoraireA).dateHeure.Hour * 100
+                End If
+            Else 'Donnée cip existe
+                ' -) Si précipitation y avait une présence de pluie 
+                If tableauA(nOIndex_tabHoraireA).précipitations > 0 Then
+                    'Mais la minute n'avait pas été précisée
+                    If tableauA(nOIndex_tabHoraireA).débutPluieHeureMinute = 
+                        tableauA(nOIndex_tabHoraireA).dateHeure.Hour * 100 Then
+                        ' A value equal to the row's hour with minute 0 is taken as "minute
+                        ' unknown" and replaced the same way. Any other value is kept as the
+                        ' recorded start.
+                        tableauA(nOIndex_tabHoraireA).débutPluieHeureMinute = 
+                            (tableauA(nOIndex_tabHoraireA).dateHeure.AddMinutes(-30).Hour) * 100 + 30
+                    End If 'Minute de la pluie est connue, donc l'heure est celle qu'il faut garder
+                Else
+                    ' Without rain, any recorded start is replaced by the row's hour with minute
+                    ' 0.
+                    If tableauA(nOIndex_tabHoraireA).débutPluieHeureMinute <> 
+                        tableauA(nOIndex_tabHoraireA).dateHeure.Hour * 100 Then
+                        tableauA(nOIndex_tabHoraireA).débutPluieHeureMinute = 
+                            tableauA(nOIndex_tabHoraireA).dateHeure.Hour * 100
+                    End If
+                End If
             End If
-            ' Same day-closing rule as the other daily transfers: the 23:00 row or the table's
-            ' last row.
-            If tableauA(i).dateHeure.Hour = 23 Or i = UBound(tableauA) Then Exit Do
-            i += 1
-        Loop
-        tempMaxAir(j) = tempMaxAirDuJour
-        i += 1
-        j += 1
-    Loop
+        Next nOIndex_tabHoraireA
 
-End Sub
+    End Sub
 
-Public Sub TransférerTempMinAirDeTableauAVersTabHoraire(ByRef tempMinAir() As Single)
-'////////////////////////////////////////////////////////////////////////////////////////////
-' BUT : Transférer la température min de l'air du tableauA  au tempMinAir
-' INTRANTS : tableauA().températureMinAir
-' EXTRANTS : tempMinAir
-'////////////////////////////////////////////////////////////////////////////////////////////
+    ''' <summary>
+    ''' True when the table holds at least one row. An erased table makes UBound fail, which leaves
+    ''' n at 0.
+    ''' </summary>
+    Public Function TableauAContientDonnées() As Boolean
 
-Dim i As Integer
-Dim j As Integer
-Dim tailleTableauA As Integer = 0
+        Dim n As Integer
 
-    ' La fonction UBound renvoie le "plus grand indice utilisé dans la dimension spécifiée
-    ' d'un tableau " si le tableau utilise au moins un indice. Dans le cas contraire c-à-d
-    ' qu'il aucune dimension, on déclenche une erreur. On prévoit par défaut qu'il n'y
-    ' a aucune donnée dans le tableau.
-    On Error Resume Next
-    tailleTableauA = UBound(tableauA) - LBound(tableauA) + 1
-    On Error GoTo 0
-    
-    ReDim tempMinAir(tailleTableauA - 1)
-    j = LBound(tempMinAir)
-    For i = LBound(tableauA) To UBound(tableauA)
-        tempMinAir(j) = tableauA(i).températureMinAir
-        j += 1
-    Next i
+        n = 0 : On Error Resume Next : n = UBound(tableauA) - LBound(tableauA) + 1 : On Error GoTo 0
+        If n > 0 Then
+            TableauAContientDonnées = True
+        Else
+            TableauAContientDonnées = False
+        End If
 
-End Sub
+    End Function
 
-Public Sub TransférerTempMinAirDeTableauAVersTabQuot(ByRef tempMinAir() As Single)
-'////////////////////////////////////////////////////////////////////////////////////////////
-' BUT : Transférer la température min de l'air du tableauA  au tempMinAir
-' INTRANTS : tableauA().températureMinAir
-' EXTRANTS : tempMinAir
-'////////////////////////////////////////////////////////////////////////////////////////////
+    ''' <summary>
+    ''' Each hourly Transférer routine copies one field of every row in row order, so index 0 of the
+    ''' result matches the first row of tableauA.
+    ''' </summary>
+    Public Sub TransférerCodeDonnéeDeTableauAVersTabHoraire(ByRef codeDonnée() As String)
 
-Dim i As Integer
-Dim tempMinAirDuJour As Single
-Dim j As Integer
-Dim dateDébutTABA As Date
-Dim dateFinTABA As Date
-Dim tailleTabQuot As Integer
+        '1 mai 2006
 
-    dateDébutTABA = tableauA(LBound(tableauA)).dateHeure
-    dateFinTABA = tableauA(UBound(tableauA)).dateHeure
-    
-    tailleTABQuot = DateDiff("d", dateDébutTABA, dateFinTABA) + 1
-    
-    ReDim tempMinAir(tailleTABQuot - 1)
-    
-    i = LBound(tableauA)
-    j = LBound(tempMinAir)
-    
-    'Identifier la temp min de chaque jour et la conserver
-    'dans tempMinAir()
-    Do While i <= UBound(tableauA)
-        tempMinAirDuJour = 99 'no de station qui a une valeur >= à 50, donc valeur invraisemblable juste au cas...
-        Do
-            If tableauA(i).températureMinAir < tempMinAirDuJour Then
-                tempMinAirDuJour = tableauA(i).températureMinAir
+        Dim nOIndex_tabHoraireA As Integer
+        Dim pNoDonnéeHoraire As Integer
+        Dim n As Integer
+
+        n = 0 : On Error Resume Next : n = UBound(tableauA) - LBound(tableauA) + 1 : On Error GoTo 0
+
+        ' ReDim without Preserve discards whatever the caller's array held.
+        ReDim codeDonnée(n - 1)
+        pNoDonnéeHoraire = LBound(codeDonnée)
+
+        For nOIndex_tabHoraireA = 0 To n - 1
+            codeDonnée(pNoDonnéeHoraire) = tableauA(nOIndex_tabHoraireA).codeDonnée
+            pNoDonnéeHoraire += 1
+        Next nOIndex_tabHoraireA
+
+    End Sub
+
+    ''' <summary>
+    ''' One code per day: the code of the day's last row. A day that switches from "M" to "P" is
+    ''' therefore labeled by its last hour. Requires a non-empty table.
+    ''' </summary>
+    Public Sub TransférerCodeDonnéeDeTableauAVersTabQuot(ByRef codeDonnée() As String)
+
+        '1 mai 2006
+
+        Dim ptabHoraireA As Integer
+        Dim ptabQuot As Integer
+        Dim n As Integer
+        Dim datePremDonnée As Date 'date de la 1ère donnée de tableauA
+        Dim dateDernDonnée As Date 'date de la dernière donnée de tableauA
+
+        datePremDonnée = tableauA(LBound(tableauA)).dateHeure
+        dateDernDonnée = tableauA(UBound(tableauA)).dateHeure
+        ' Days from first to last row, plus one. Example: Jan 1 00:00 to Jan 3 23:00 gives 2 + 1 =
+        ' 3 entries.
+        n = DateDiff(DateInterval.Day, datePremDonnée, dateDernDonnée) + 1
+        ReDim codeDonnée(n - 1)
+
+        ptabHoraireA = LBound(tableauA)
+        ptabQuot = LBound(codeDonnée)
+
+        Do While ptabHoraireA <= UBound(tableauA)
+            'La donnée quotidienne est celle de la dernière heure de la journée
+            If tableauA(ptabHoraireA).dateHeure.Hour = 23 Or ptabHoraireA = UBound(tableauA) Then
+                codeDonnée(ptabQuot) = tableauA(ptabHoraireA).codeDonnée
+                ptabHoraireA += 1
+                ptabQuot += 1
+            Else
+                ptabHoraireA += 1
             End If
-            If tableauA(i).dateHeure.Hour = 23 Or i = UBound(tableauA) Then Exit Do
-            i += 1
         Loop
-        tempMinAir(j) = tempMinAirDuJour
-        i += 1
-        j += 1
-    Loop
-    
-End Sub
 
-Public Sub TransférerTempMoyAirDeTableauAVersTabHoraire(ByRef tempMoyAir() As Single)
-'////////////////////////////////////////////////////////////////////////////////////////////
-' BUT : Transférer la température moy de l'air du tableauA  au tempMoyAir
-' INTRANTS : tableauA().températureMoyAir
-' EXTRANTS : tempMoyAir
-'////////////////////////////////////////////////////////////////////////////////////////////
+    End Sub
 
-Dim i As Integer
-Dim j As Integer
-Dim tailleTableauA As Integer = 0
+    Public Sub TransférerDateHeureDeTableauAVersTabHoraire(ByRef dateHeure() As Date)
 
-    ' La fonction UBound renvoie le "plus grand indice utilisé dans la dimension spécifiée
-    ' d'un tableau " si le tableau utilise au moins un indice. Dans le cas contraire c-à-d
-    ' qu'il aucune dimension, on déclenche une erreur. On prévoit par défaut qu'il n'y
-    ' a aucune donnée dans le tableau.
-    On Error Resume Next
-    tailleTableauA = UBound(tableauA) - LBound(tableauA) + 1
-    On Error GoTo 0
-    
-    ReDim tempMoyAir(tailleTableauA - 1)
-    j = LBound(tempMoyAir)
-    For i = LBound(tableauA) To UBound(tableauA)
-        tempMoyAir(j) = tableauA(i).températureMoyAir
-        j += 1
-    Next i
-    
-End Sub
+        '1 mai 2006
 
-Public Sub TransférerVitesseVentDeTableauAVersTabHoraire(ByRef vitesseVent() As Single)
-'////////////////////////////////////////////////////////////////////////////////////////////
-' BUT : Transférer la vitesse du vent du tableauA  au vitesseVent
-' INTRANTS : tableauA().vitesseVent
-' EXTRANTS : vitesseVent
-'////////////////////////////////////////////////////////////////////////////////////////////
+        Dim nOIndex_tabHoraireA As Integer
+        Dim pNoDonnéeHoraire As Integer
+        Dim n As Integer
+
+        n = 0 : On Error Resume Next : n = UBound(tableauA) - LBound(tableauA) + 1 : On Error GoTo 0
+
+        ReDim dateHeure(n - 1)
+        pNoDonnéeHoraire = LBound(dateHeure)
+
+        For nOIndex_tabHoraireA = 0 To n - 1
+            dateHeure(pNoDonnéeHoraire) = tableauA(nOIndex_tabHoraireA).dateHeure
+            pNoDonnéeHoraire += 1
+        Next nOIndex_tabHoraireA
+
+    End Sub
+
+    Public Sub TransférerFeuillageMouilléIndRelDeTableauAVersTabHoraire(ByRef feuillageMouilléIndRel() As Single)
+
+        '1 mai 2006
+
+        Dim nOIndex_tabHoraireA As Integer
+        Dim pNoDonnéeHoraire As Integer
+        Dim n As Integer
+
+        n = 0 : On Error Resume Next : n = UBound(tableauA) - LBound(tableauA) + 1 : On Error GoTo 0
+
+        ReDim feuillageMouilléIndRel(n - 1)
+        pNoDonnéeHoraire = LBound(feuillageMouilléIndRel)
+
+        For nOIndex_tabHoraireA = 0 To n - 1
+            feuillageMouilléIndRel(pNoDonnéeHoraire) = tableauA(nOIndex_tabHoraireA).mouillureFeuillageIndiceRelatif
+            pNoDonnéeHoraire += 1
+        Next nOIndex_tabHoraireA
+
+    End Sub
+
+    Public Sub TransférerFeuillageMouilléNbMinDeTableauAVersTabHoraire(ByRef feuillageMouilléNbMin() As Integer)
+
+        '1 mai 2006
+
+        Dim nOIndex_tabHoraireA As Integer
+        Dim pNoDonnéeHoraire As Integer
+        Dim n As Integer
+
+        n = 0 : On Error Resume Next : n = UBound(tableauA) - LBound(tableauA) + 1 : On Error GoTo 0
+
+        ReDim feuillageMouilléNbMin(n - 1)
+        pNoDonnéeHoraire = LBound(feuillageMouilléNbMin)
+
+        For nOIndex_tabHoraireA = 0 To n - 1
+            feuillageMouilléNbMin(pNoDonnéeHoraire) = 
+                tableauA(nOIndex_tabHoraireA).mouillureFeuillageNbMinutes
+            pNoDonnéeHoraire += 1
+        Next nOIndex_tabHoraireA
+
+    End Sub
+
+    Public Sub TransférerHreMinDébutPluieDeTableauAVersTabHoraire(ByRef hreMinDébutPluie() As Short)
+
+        '1 mai 2006
+
+        Dim nOIndex_tabHoraireA As Integer
+        Dim pNoDonnéeHoraire As Integer
+        Dim n As Integer
+
+        n = 0 : On Error Resume Next : n = UBound(tableauA) - LBound(tableauA) + 1 : On Error GoTo 0
+
+        ' Rain starts in hhmm form (at most 2359) and -991 fit in Short.
+        ReDim hreMinDébutPluie(n - 1)
+        pNoDonnéeHoraire = LBound(hreMinDébutPluie)
+
+        For nOIndex_tabHoraireA = 0 To n - 1
+            hreMinDébutPluie(pNoDonnéeHoraire) = 
+                tableauA(nOIndex_tabHoraireA).débutPluieHeureMinute
+            pNoDonnéeHoraire += 1
+        Next nOIndex_tabHoraireA
+
+    End Sub
+
+    Public Sub TransférerHumRelDeTableauAVersTabHoraire(ByRef humRel() As Single)
+
+        '1 mai 2006
+
+        Dim nOIndex_tabHoraireA As Integer
+        Dim pNoDonnéeHoraire As Integer
+        Dim n As Integer
+
+        n = 0 : On Error Resume Next : n = UBound(tableauA) - LBound(tableauA) + 1 : On Error GoTo 0
+
+        ReDim humRel(n - 1)
+        pNoDonnéeHoraire = LBound(humRel)
+
+        For nOIndex_tabHoraireA = 0 To n - 1
+            humRel(pNoDonnéeHoraire) = tableauA(nOIndex_tabHoraireA).humiditéRelative
+            pNoDonnéeHoraire += 1
+        Next nOIndex_tabHoraireA
+
+    End Sub
+
+    Public Sub TransférerPrécipDeTableauAVersTabHoraire(ByRef précip() As Single)
+
+        '1 mai 2006
+
+        Dim nOIndex_tabHoraireA As Integer
+        Dim pNoDonnéeHoraire As Integer
+        Dim n As Integer
+
+        n = 0 : On Error Resume Next : n = UBound(tableauA) - LBound(tableauA) + 1 : On Error GoTo 0
+
+        ReDim précip(n - 1)
+        pNoDonnéeHoraire = LBound(précip)
+
+        For nOIndex_tabHoraireA = 0 To n - 1
+            précip(pNoDonnéeHoraire) = tableauA(nOIndex_tabHoraireA).précipitations
+            pNoDonnéeHoraire += 1
+        Next nOIndex_tabHoraireA
+
+    End Sub
+
+    ''' <summary>
+    ''' Daily solar radiation, one value per day, with days grouped as in
+    ''' TransférerCodeDonnéeDeTableauAVersTabQuot. If a day has all hours present, its hourly sum is
+    ''' converted by KiloÀMéga. If any hour is -991, the day is estimated from the date, location,
+    ''' time zone, daily max and min temperature and summed precipitation. Requires a non-empty
+    ''' table.
+    ''' </summary>
+    Public Sub TransférerRadSolaireDeTableauAVersTabQuot(ByVal noStation As Integer, 
+                                                         ByRef radSolaire() As Single)
+
+        '1 mai 2006
+
+        Dim bmissingData As Boolean
+        Dim datePremDonnée As Date 'date de la 1ère donnée de tableauA
+        Dim dateDernDonnée As Date 'date de la dernière donnée de tableauA
+        Dim latitude As Single 'latitude du site sélectionné par l'utilisateur
+        Dim longitude As Single 'longitude du site sélectionné par l'utilisateur
+        Dim v_T_max As Single 'Température max du jour
+        Dim v_T_min As Single 'Température min du jour
+        Dim v_Precip As Single 'Cumul des précipitations du jour
+        Dim v_RadSol As Single
+        Dim nOIndex_tabHoraireA As Integer
+        Dim nOIndex_radSolaire As Integer
+        Dim n As Integer
+        Dim fuseauHoraire As Single
+
+        Dim aRadSol As AAC_CalculsMétéo3.clsRadiationSolaire = 
+                New AAC_CalculsMétéo3.clsRadiationSolaireClass()
+
+        latitude = gTabStationsMétéoChoisies(noStation).latitude
+        longitude = gTabStationsMétéoChoisies(noStation).longitude
+        fuseauHoraire = gTabStationsMétéoChoisies(noStation).fuseauHoraire
+        datePremDonnée = tableauA(LBound(tableauA)).dateHeure
+        dateDernDonnée = tableauA(UBound(tableauA)).dateHeure
+        ' Days from first to last row, plus one, as in TransférerCodeDonnéeDeTableauAVersTabQuot.
+        n = DateDiff(DateInterval.Day, datePremDonnée, dateDernDonnée) + 1
+        ReDim radSolaire(n - 1)
+        nOIndex_tabHoraireA = LBound(tableauA)
+        nOIndex_radSolaire = LBound(radSolaire)
+
+        Do While nOIndex_tabHoraireA <= UBound(tableauA)
+            ' The start values -99 and 99 are replaced by the first hour's temperatures whenever
+            ' those lie between them.
+            v_T_max = -99
+            v_T_min = 99
+            v_Precip = 0
+            v_RadSol = 0
+            bmissingData = False
+
+            Do
+                If tableauA(nOIndex_tabHoraireA).températureMaxAir > v_T_max Then _
+                    v_T_max = tableauA(nOIndex_tabHoraireA).températureMaxAir
+                ' A missing minimum or precipitation (-991) is left out of the day's values.
+                If tableauA(nOIndex_tabHoraireA).températureMinAir < v_T_min And tableauA(nOIndex_tabHoraireA).températureMinAir <> -991 Then _
+                    v_T_min = tableauA(nOIndex_tabHoraireA).températureMinAir
+                If tableauA(nOIndex_tabHoraireA).précipitations <> -991 Then v_Precip += tableauA(nOIndex_tabHoraireA).précipitations
+                ' One missing hour is enough to discard the measured sum for the whole day.
+                If tableauA(nOIndex_tabHoraireA).radiationSolaire = -991 Then
+                    bmissingData = True
+                Else
+                    v_RadSol += tableauA(nOIndex_tabHoraireA).radiationSolaire
+                End If
+                If tableauA(nOIndex_tabHoraireA).dateHeure.Hour = 23 Or nOIndex_tabHoraireA = UBound(tableauA) Then
+                    Exit Do
+                Else
+                    nOIndex_tabHoraireA += 1
+                End If
+            Loop
+
+            If bmissingData Then
+                On Error GoTo ErreurRadSol
+                ' After the inner loop the index sits on the day's last row, whose date gives the
+                ' year and day of year.
+                v_RadSol = aRadSol.RadiationSolaireEstiméeQuot(CShort(tableauA(nOIndex_tabHoraireA).dateHeure.Year), 
+                                                               CShort(tableauA(nOIndex_tabHoraireA).dateHeure.DayOfYear), 
+                                                               latitude, longitude, fuseauHoraire, v_T_max, v_T_min, 
+                                                               v_Precip)
+                On Error GoTo 0
+                radSolaire(nOIndex_radSolaire) = v_RadSol
+            Else
+                ' Only the measured sum goes through KiloÀMéga. The estimate is stored as
+                ' returned.
+                radSolaire(nOIndex_radSolaire) = KiloÀMéga(v_RadSol)
+            End If
+            nOIndex_tabHoraireA += 1
+            nOIndex_radSolaire += 1
+        Loop
+        aRadSol = Nothing
+        Exit Sub
 
 
-Dim i As Integer
-Dim j As Integer
-Dim tailleTableauA As Integer = 0
+' Releases the radiation object, then raises the error again so the caller sees it.
+ErreurRadSol:
+        aRadSol = Nothing
+        ' Only the error number is passed on.
+        Err.Raise(Err.Number)
 
-    ' La fonction UBound renvoie le "plus grand indice utilisé dans la dimension spécifiée
-    ' d'un tableau " si le tableau utilise au moins un indice. Dans le cas contraire c-à-d
-    ' qu'il aucune dimension, on déclenche une erreur. On prévoit par défaut qu'il n'y
-    ' a aucune donnée dans le tableau.
-    On Error Resume Next
-    tailleTableauA = UBound(tableauA) - LBound(tableauA) + 1
-    On Error GoTo 0
-    
-    ReDim vitesseVent(tailleTableauA - 1)
-    j = LBound(vitesseVent)
-    For i = LBound(tableauA) To UBound(tableauA)
-        vitesseVent(j) = tableauA(i).vitesseVent
-        j += 1
-    Next i
-    
-End Sub
+    End Sub
+
+    Public Sub TransférerTempMaxAirDeTableauAVersTabHoraire(ByRef tempMaxAir() As Single)
+
+        '1 mai 2006
+
+        Dim nOIndex_tabHoraireA As Integer
+        Dim pNoDonnéeHoraire As Integer
+        Dim n As Integer
+
+        n = 0 : On Error Resume Next : n = UBound(tableauA) - LBound(tableauA) + 1 : On Error GoTo 0
+
+        ReDim tempMaxAir(n - 1)
+        pNoDonnéeHoraire = LBound(tempMaxAir)
+
+        For nOIndex_tabHoraireA = 0 To n - 1
+            tempMaxAir(pNoDonnéeHoraire) = tableauA(nOIndex_tabHoraireA).températureMaxAir
+            pNoDonnéeHoraire += 1
+        Next nOIndex_tabHoraireA
+
+    End Sub
+
+    ''' <summary>
+    ''' Daily maximum of the hourly maxima, with days grouped as in
+    ''' TransférerCodeDonnéeDeTableauAVersTabQuot. Requires a non-empty table.
+    ''' </summary>
+    Public Sub TransférerTempMaxAirDeTableauAVersTabQuot(ByRef tempMaxAir() As Single)
+
+        '1 mai 2006
+
+        Dim nOIndex_tabHoraireA As Integer
+        Dim nOIndex_tempMaxAir As Integer
+        Dim n As Integer
+        Dim datePremDonnée As Date 'date de la 1ère donnée de tableauA
+        Dim dateDernDonnée As Date 'date de la dernière donnée de tableauA
+        Dim v_TempMaxAir As Single 'Température max du jour
+
+        datePremDonnée = tableauA(LBound(tableauA)).dateHeure
+        dateDernDonnée = tableauA(UBound(tableauA)).dateHeure
+        n = DateDiff(DateInterval.Day, datePremDonnée, dateDernDonnée) + 1
+        ReDim tempMaxAir(n - 1)
+        nOIndex_tabHoraireA = LBound(tableauA)
+        nOIndex_tempMaxAir = LBound(tempMaxAir)
+
+        Do While nOIndex_tabHoraireA <= UBound(tableauA)
+            ' A day keeps -99 if none of its hourly values is above it.
+            v_TempMaxAir = -99
+            Do
+                If tableauA(nOIndex_tabHoraireA).températureMaxAir > v_TempMaxAir Then _
+                    v_TempMaxAir = tableauA(nOIndex_tabHoraireA).températureMaxAir
+                If tableauA(nOIndex_tabHoraireA).dateHeure.Hour = 23 Or nOIndex_tabHoraireA = UBound(tableauA) Then
+                    Exit Do
+                Else
+                    nOIndex_tabHoraireA += 1
+                End If
+            Loop
+            tempMaxAir(nOIndex_tempMaxAir) = v_TempMaxAir
+            nOIndex_tabHoraireA += 1
+            nOIndex_tempMaxAir += 1
+        Loop
+
+    End Sub
+
+    Public Sub TransférerTempMinAirDeTableauAVersTabHoraire(ByRef tempMinAir() As Single)
+
+        '1 mai 2006
+
+        Dim nOIndex_tabHoraireA As Integer
+        Dim pNoDonnéeHoraire As Integer
+        Dim n As Integer
+
+        n = 0 : On Error Resume Next : n = UBound(tableauA) - LBound(tableauA) + 1 : On Error GoTo 0
+
+        ReDim tempMinAir(n - 1)
+        pNoDonnéeHoraire = LBound(tempMinAir)
+
+        For nOIndex_tabHoraireA = 0 To n - 1
+            tempMinAir(pNoDonnéeHoraire) = tableauA(nOIndex_tabHoraireA).températureMinAir
+            pNoDonnéeHoraire += 1
+        Next nOIndex_tabHoraireA
+
+    End Sub
+
+    ''' <summary>
+    ''' Daily minimum of the hourly minima, with days grouped as in
+    ''' TransférerCodeDonnéeDeTableauAVersTabQuot. Requires a non-empty table.
+    ''' </summary>
+    Public Sub TransférerTempMinAirDeTableauAVersTabQuot(ByRef tempMinAir() As Single)
+
+        '1 mai 2006
+
+        Dim nOIndex_tabHoraireA As Integer
+        Dim nOIndex_tempMinAir As Integer
+        Dim n As Integer
+        Dim datePremDonnée As Date 'date de la 1ère donnée de tableauA
+        Dim dateDernDonnée As Date 'date de la dernière donnée de tableauA
+        Dim v_TempMinAir As Single 'Température min du jour
+
+        datePremDonnée = tableauA(LBound(tableauA)).dateHeure
+        dateDernDonnée = tableauA(UBound(tableauA)).dateHeure
+        n = DateDiff(DateInterval.Day, datePremDonnée, dateDernDonnée) + 1
+        ReDim tempMinAir(n - 1)
+        nOIndex_tabHoraireA = LBound(tableauA)
+        nOIndex_tempMinAir = LBound(tempMinAir)
+
+        Do While nOIndex_tabHoraireA <= UBound(tableauA)
+            ' A day keeps 99 if none of its hourly values is below it.
+            v_TempMinAir = 99
+            Do
+                If tableauA(nOIndex_tabHoraireA).températureMinAir < v_TempMinAir Then _
+                    v_TempMinAir = tableauA(nOIndex_tabHoraireA).températureMinAir
+                If tableauA(nOIndex_tabHoraireA).dateHeure.Hour = 23 Or nOIndex_tabHoraireA = UBound(tableauA) Then
+                    Exit Do
+                Else
+                    nOIndex_tabHoraireA += 1
+                End If
+            Loop
+            tempMinAir(nOIndex_tempMinAir) = v_TempMinAir
+            nOIndex_tabHoraireA += 1
+            nOIndex_tempMinAir += 1
+        Loop
+
+    End Sub
+
+    Public Sub TransférerTempMoyAirDeTableauAVersTabHoraire(ByRef tempMoyAir() As Single)
+
+        '1 mai 2006
+
+        Dim nOIndex_tabHoraireA As Integer
+        Dim pNoDonnéeHoraire As Integer
+        Dim n As Integer
+
+        n = 0 : On Error Resume Next : n = UBound(tableauA) - LBound(tableauA) + 1 : On Error GoTo 0
+
+        ReDim tempMoyAir(n - 1)
+        pNoDonnéeHoraire = LBound(tempMoyAir)
+
+        For nOIndex_tabHoraireA = 0 To n - 1
+            tempMoyAir(pNoDonnéeHoraire) = tableauA(nOIndex_tabHoraireA).températureMoyAir
+            pNoDonnéeHoraire += 1
+        Next nOIndex_tabHoraireA
+
+    End Sub
+
+    Public Sub TransférerVitesseVentDeTableauAVersTabHoraire(ByRef vitesseVent() As Single)
+
+        '1 mai 2006
+
+        Dim nOIndex_tabHoraireA As Integer
+        Dim pNoDonnéeHoraire As Integer
+        Dim n As Integer
+
+        n = 0 : On Error Resume Next : n = UBound(tableauA) - LBound(tableauA) + 1 : On Error GoTo 0
+
+        ReDim vitesseVent(n - 1)
+        pNoDonnéeHoraire = LBound(vitesseVent)
+
+        For nOIndex_tabHoraireA = 0 To n - 1
+            vitesseVent(pNoDonnéeHoraire) = tableauA(nOIndex_tabHoraireA).vitesseVent
+            pNoDonnéeHoraire += 1
+        Next nOIndex_tabHoraireA
+
+    End Sub
 
 End Module
