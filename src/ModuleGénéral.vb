@@ -54,7 +54,7 @@ Module ModuleGénéral
 
     Private Const SOUS_DOSSIER_TORLELIN_ET_NOM_PROGRAMME As String = "TORLELIN\CipraPommierAutomatique"
 
-    Friend f1 As FormExécutionAutomatique
+    Friend gFormExécutionAutomatique As FormExécutionAutomatique
 
 
     Public gstrDossierPrincipal As String
@@ -225,14 +225,14 @@ Module ModuleGénéral
         End With
 
         If gblnModeAutomatique Then
-            ' f1 exists only in automatic mode, because Main creates it before this call. Every
-            ' use of f1 must therefore stay behind gblnModeAutomatique.
-            f1.Label1.Text = MSG_INITIALISATION(gintLangue)
-            f1.Label2.Text = ""
+            ' gFormExécutionAutomatique exists only in automatic mode, because Main creates it
+            ' before this call. Every use of it must therefore stay behind gblnModeAutomatique.
+            gFormExécutionAutomatique.Label1.Text = MSG_INITIALISATION(gintLangue)
+            gFormExécutionAutomatique.Label2.Text = ""
             ' Lets the window repaint so the status text appears before the slow steps that
             ' follow.
             System.Windows.Forms.Application.DoEvents()
-            f1.Refresh()
+            gFormExécutionAutomatique.Refresh()
         End If
 
 
@@ -821,13 +821,13 @@ L3:
             ÉcrireDateHeureDansFichierLog()
             ÉcrireSéparateurMsgDansFichierLog()
 
-            f1 = New FormExécutionAutomatique 'création de la fenêtre mais AVANT l'initialisation
-            f1.Show()
+            gFormExécutionAutomatique = New FormExécutionAutomatique 'création de la fenêtre mais AVANT l'initialisation
+            gFormExécutionAutomatique.Show()
             System.Windows.Forms.Application.DoEvents()
-            f1.Refresh()
+            gFormExécutionAutomatique.Refresh()
 
-            ' Must run after f1 is created, because Initialisations writes its status into f1's
-            ' labels.
+            ' Must run after gFormExécutionAutomatique is created, because Initialisations writes
+            ' its status into that window's labels.
             reussite = Initialisations()
             If reussite Then
                 ' These run only after a successful initialisation, and none of their results are
@@ -840,8 +840,8 @@ L3:
 
             ' The window is closed only after every report, and before the end-of-session
             ' separator is written and the log is closed.
-            f1.Close()
-            f1.Dispose()
+            gFormExécutionAutomatique.Close()
+            gFormExécutionAutomatique.Dispose()
 
             ÉcrireSéparateurFinSessionDansFichierLog()
             FermerFichierLog()

@@ -2239,14 +2239,14 @@ InitTabStationsPourMÀJPrévMétéoErr:
         Dim blnPrécipitationsÉlevées As Boolean
 
         Cursor.Current = Cursors.WaitCursor
-        f1.Label1.Text = MÀJ_DONNÉES_MÉTÉO(gintLangue)
-        f1.ProgressBar1.Value = 0
-        f1.Label2.Text = ""
+        gFormExécutionAutomatique.Label1.Text = MÀJ_DONNÉES_MÉTÉO(gintLangue)
+        gFormExécutionAutomatique.ProgressBar1.Value = 0
+        gFormExécutionAutomatique.Label2.Text = ""
         DoEvents()
         ' Cursor.Current does not survive message processing, so the wait cursor is set again
         ' after each DoEvents.
         Cursor.Current = Cursors.WaitCursor
-        f1.Refresh()
+        gFormExécutionAutomatique.Refresh()
 
         '-------------------------------------------------------------------
         'Inscrire dans le fichier des messages le début du processus de
@@ -2272,17 +2272,17 @@ InitTabStationsPourMÀJPrévMétéoErr:
         End If
 
         i = 0
-        f1.ProgressBar1.Minimum = 0
+        gFormExécutionAutomatique.ProgressBar1.Minimum = 0
         ' One step per station, so the bar reaches its maximum with the last station.
-        f1.ProgressBar1.Maximum = UBound(mTabStationsPourMÀJDonnéesMétéo) - LBound(mTabStationsPourMÀJDonnéesMétéo) + 1
+        gFormExécutionAutomatique.ProgressBar1.Maximum = UBound(mTabStationsPourMÀJDonnéesMétéo) - LBound(mTabStationsPourMÀJDonnéesMétéo) + 1
 
         For mNoStation = LBound(mTabStationsPourMÀJDonnéesMétéo) To UBound(mTabStationsPourMÀJDonnéesMétéo)
             i = i + 1
-            f1.ProgressBar1.Value = i
-            f1.Label2.Text = mTabStationsPourMÀJDonnéesMétéo(mNoStation).nomStation & "..."
+            gFormExécutionAutomatique.ProgressBar1.Value = i
+            gFormExécutionAutomatique.Label2.Text = mTabStationsPourMÀJDonnéesMétéo(mNoStation).nomStation & "..."
             DoEvents()
             Cursor.Current = Cursors.WaitCursor
-            f1.Refresh()
+            gFormExécutionAutomatique.Refresh()
 
             msg = mTabStationsPourMÀJDonnéesMétéo(mNoStation).nomStation & "..."
             ÉcrireTexteDansFichierLog(msg)
@@ -2299,7 +2299,7 @@ InitTabStationsPourMÀJPrévMétéoErr:
 
                 DoEvents()
                 Cursor.Current = Cursors.WaitCursor
-                f1.Refresh()
+                gFormExécutionAutomatique.Refresh()
 
                 If erreur = True Then
                     'Déterminer s'il s'agit d'un nouveau fichier
@@ -2313,14 +2313,14 @@ InitTabStationsPourMÀJPrévMétéoErr:
 
                     DoEvents()
                     Cursor.Current = Cursors.WaitCursor
-                    f1.Refresh()
+                    gFormExécutionAutomatique.Refresh()
 
                     If erreur = True Then
                         'Lire les données de fichMétéoBrut à partir de la prochaine donnée
                         erreur = RemplirTableau(indexProchaineDonnée)
                         DoEvents()
                         Cursor.Current = Cursors.WaitCursor
-                        f1.Refresh()
+                        gFormExécutionAutomatique.Refresh()
 
                         If erreur = True Then
                             ' Must run before CorrigerDonnéesExtrêmeHorsLimite. Otherwise that
@@ -2385,12 +2385,12 @@ InitTabStationsPourMÀJPrévMétéoErr:
         Dim nomFichPrévMétéoCipra As String
 
         Cursor.Current = Cursors.WaitCursor
-        f1.Label1.Text = MÀJ_PRÉV_MÉTÉO(gintLangue)
-        f1.ProgressBar1.Value = 0
-        f1.Label2.Text = ""
+        gFormExécutionAutomatique.Label1.Text = MÀJ_PRÉV_MÉTÉO(gintLangue)
+        gFormExécutionAutomatique.ProgressBar1.Value = 0
+        gFormExécutionAutomatique.Label2.Text = ""
         DoEvents()
         Cursor.Current = Cursors.WaitCursor
-        f1.Refresh()
+        gFormExécutionAutomatique.Refresh()
 
         '-------------------------------------------------------------------
         'Inscrire dans le fichier des messages le début du processus de
@@ -2409,15 +2409,15 @@ InitTabStationsPourMÀJPrévMétéoErr:
         End If
 
         i = 0
-        f1.ProgressBar1.Minimum = 0
-        f1.ProgressBar1.Maximum = UBound(mTabStationsPourMÀJPrévMétéo) - LBound(mTabStationsPourMÀJPrévMétéo) + 1
+        gFormExécutionAutomatique.ProgressBar1.Minimum = 0
+        gFormExécutionAutomatique.ProgressBar1.Maximum = UBound(mTabStationsPourMÀJPrévMétéo) - LBound(mTabStationsPourMÀJPrévMétéo) + 1
         For mNoStation = LBound(mTabStationsPourMÀJPrévMétéo) To UBound(mTabStationsPourMÀJPrévMétéo)
             i = i + 1
-            f1.ProgressBar1.Value = i
-            f1.Label2.Text = mTabStationsPourMÀJPrévMétéo(mNoStation).nomFichPrévMétéoDownloadé & "..."
+            gFormExécutionAutomatique.ProgressBar1.Value = i
+            gFormExécutionAutomatique.Label2.Text = mTabStationsPourMÀJPrévMétéo(mNoStation).nomFichPrévMétéoDownloadé & "..."
             DoEvents()
             Cursor.Current = Cursors.WaitCursor
-            f1.Refresh()
+            gFormExécutionAutomatique.Refresh()
 
             msg = mTabStationsPourMÀJPrévMétéo(mNoStation).nomFichPrévMétéoDownloadé & "..."
             ÉcrireTexteDansFichierLog(msg)
@@ -2433,14 +2433,14 @@ InitTabStationsPourMÀJPrévMétéoErr:
 
                 DoEvents()
                 Cursor.Current = Cursors.WaitCursor
-                f1.Refresh()
+                gFormExécutionAutomatique.Refresh()
                 If erreur = True Then
 
                     'Lire toutes les données dans fichPrévMétéoBrut
                     erreur = RemplirTableauPrévMétéo()
                     DoEvents()
                     Cursor.Current = Cursors.WaitCursor
-                    f1.Refresh()
+                    gFormExécutionAutomatique.Refresh()
                     If erreur = True Then
                         'Vérifier si les valeurs lues sont valides
                         erreur = VérifierValeursPrévMétéo()

@@ -486,13 +486,13 @@ GestionErreur:
 
         Cursor.Current = Cursors.WaitCursor
 
-        f1.Label1.Text = PRODUCTION_RAPPORT_MÉTÉO(gintLangue)
-        f1.ProgressBar1.Value = 0
-        f1.Label2.Text = ""
+        gFormExécutionAutomatique.Label1.Text = PRODUCTION_RAPPORT_MÉTÉO(gintLangue)
+        gFormExécutionAutomatique.ProgressBar1.Value = 0
+        gFormExécutionAutomatique.Label2.Text = ""
         Application.DoEvents()
 
         Cursor.Current = Cursors.WaitCursor
-        f1.Refresh()
+        gFormExécutionAutomatique.Refresh()
 
         Dim texte As String = PRODUCTION_RAPPORT_MÉTÉO(gintLangue)
         ÉcrireTexteDansFichierLog(texte)
@@ -558,18 +558,18 @@ GestionErreur:
             End If
 
             compteur = 0
-            f1.ProgressBar1.Minimum = 0
+            gFormExécutionAutomatique.ProgressBar1.Minimum = 0
             ' The value is set to the 1-based count, so the bar reaches Maximum on the last
             ' station.
-            f1.ProgressBar1.Maximum = intNbStations
+            gFormExécutionAutomatique.ProgressBar1.Maximum = intNbStations
             For i = 0 To intNbStations - 1
                 compteur = compteur + 1
-                f1.ProgressBar1.Value = compteur
-                f1.Label2.Text = mTabStationsPourRapMétéo(i).nomStation & "..."
+                gFormExécutionAutomatique.ProgressBar1.Value = compteur
+                gFormExécutionAutomatique.Label2.Text = mTabStationsPourRapMétéo(i).nomStation & "..."
                 ' Lets the form repaint between stations. The wait cursor is set again afterwards.
                 Application.DoEvents()
                 Cursor.Current = Cursors.WaitCursor
-                f1.Refresh()
+                gFormExécutionAutomatique.Refresh()
 
                 texte = mTabStationsPourRapMétéo(i).nomStation & "..."
                 ÉcrireTexteDansFichierLog(texte)

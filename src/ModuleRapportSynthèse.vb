@@ -1759,12 +1759,12 @@ ERREUR:
         Dim intOrganisme As Integer
 
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
-        f1.Label1.Text = PRODUCTION_RAPPORT_SYNTHÈSE(gintLangue)
-        f1.ProgressBar1.Value = 0
-        f1.Label2.Text = ""
+        gFormExécutionAutomatique.Label1.Text = PRODUCTION_RAPPORT_SYNTHÈSE(gintLangue)
+        gFormExécutionAutomatique.ProgressBar1.Value = 0
+        gFormExécutionAutomatique.Label2.Text = ""
         Application.DoEvents()
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
-        f1.Refresh()
+        gFormExécutionAutomatique.Refresh()
 
         ÉcrireTexteDansFichierLog(PRODUCTION_RAPPORT_SYNTHÈSE(gintLangue))
         ÉcrireSéparateurMsgDansFichierLog()
@@ -1833,17 +1833,17 @@ ERREUR:
 
             intOrganisme = 0
 
-            f1.ProgressBar1.Minimum = 0
-            f1.ProgressBar1.Maximum = arlListeOrganismes.Count
+            gFormExécutionAutomatique.ProgressBar1.Minimum = 0
+            gFormExécutionAutomatique.ProgressBar1.Maximum = arlListeOrganismes.Count
 
             For Each clsOrg In arlListeOrganismes
 
                 intOrganisme = intOrganisme + 1
-                f1.ProgressBar1.Value = intOrganisme
-                f1.Label2.Text = NomOrganisme(clsOrg) & "..."
+                gFormExécutionAutomatique.ProgressBar1.Value = intOrganisme
+                gFormExécutionAutomatique.Label2.Text = NomOrganisme(clsOrg) & "..."
                 Application.DoEvents()
                 System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
-                f1.Refresh()
+                gFormExécutionAutomatique.Refresh()
 
                 ÉcrireTexteDansFichierLog(NomOrganisme(clsOrg) & "...")
                 ÉcrireSéparateurMsgDansFichierLog()

@@ -409,12 +409,12 @@ ErrorHandler:
 		Dim indexStation As Integer
 		
 		System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
-		f1.Label1.Text = PRODUCTION_RAPPORT_MÉTÉO(gintLangue)
-		f1.ProgressBar1.Value = 0
-		f1.Label2.Text = ""
+		gFormExécutionAutomatique.Label1.Text = PRODUCTION_RAPPORT_MÉTÉO(gintLangue)
+		gFormExécutionAutomatique.ProgressBar1.Value = 0
+		gFormExécutionAutomatique.Label2.Text = ""
 		System.Windows.Forms.Application.DoEvents()
 		System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
-		f1.Refresh()
+		gFormExécutionAutomatique.Refresh()
 		
 		strMsg = PRODUCTION_RAPPORT_MÉTÉO(gintLangue)
 		ÉcrireTexteDansFichierLog(strMsg)
@@ -467,17 +467,17 @@ ErrorHandler:
 			If mblnChoisiDonnéesPrécipÀCumuler Then PrintLine(mNoFichRapMétéo, ResolveResString(RAP_M_DateDébutCumul(gintLangue), New String() {"|1", LaDateJourMoisAnnéeAuLong(mDateHeureDébutCumulPrécip), "|2", CStr(mDateHeureDébutCumulPrécip.Hour)}) & vbCrLf)
 			
 			indexStation = 0
-			f1.ProgressBar1.Minimum = 0
-			f1.ProgressBar1.Maximum = nombreDeStations
+			gFormExécutionAutomatique.ProgressBar1.Minimum = 0
+			gFormExécutionAutomatique.ProgressBar1.Maximum = nombreDeStations
             ' The bar is set to 1..n before each station, so it reaches its maximum at the last
             ' one. DoEvents lets the form repaint during the loop.
             For i = 0 To nombreDeStations - 1
                 indexStation = indexStation + 1
-                f1.ProgressBar1.Value = indexStation
-                f1.Label2.Text = mTabStationsPourRapMétéo(i).nomStation & "..."
+                gFormExécutionAutomatique.ProgressBar1.Value = indexStation
+                gFormExécutionAutomatique.Label2.Text = mTabStationsPourRapMétéo(i).nomStation & "..."
                 System.Windows.Forms.Application.DoEvents()
                 System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
-                f1.Refresh()
+                gFormExécutionAutomatique.Refresh()
                 strMsg = mTabStationsPourRapMétéo(i).nomStation & "..."
                 ÉcrireTexteDansFichierLog(strMsg)
                 ÉcrireSéparateurMsgDansFichierLog()

@@ -59,15 +59,15 @@ Friend Module Installation
         InitTraductionTextesEtMessages()
         CréerDossierPourLesDonnéesDeLApplication()
         OuvrirFichierLog()
-        f1 = New FormExécutionAutomatique
-        f1.Show()
+        gFormExécutionAutomatique = New FormExécutionAutomatique
+        gFormExécutionAutomatique.Show()
         Return Initialisations()
     End Function
 
     ''' <summary>What Main does at the end of automatic mode; returns the log's text.</summary>
     Friend Function TerminerModeAutomatique() As String
-        f1.Close()
-        f1.Dispose()
+        gFormExécutionAutomatique.Close()
+        gFormExécutionAutomatique.Dispose()
         ÉcrireSéparateurFinSessionDansFichierLog()
         FermerFichierLog()
         Return File.ReadAllText(Path.Combine(CheminPourLesDonnéesDeLApplication(), gNOM_FICH_LOG), Encoding.Default)
