@@ -626,73 +626,73 @@ Module ModuleMÀJDonnéesMétéo
                             ' -991 counts as a usable bound for the rain start and every field
                             ' after it. It does not count for the air temperatures, humidity or
                             ' precipitation above.
-                            ElseIf .débutPluieHeureMinute = -991 Then
+                            ElseIf .débutPluieHeureMinute = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT Then
                                 bonneDonnéeTrouvée = True
                             End If
                         Case EnumMétéo.gintSOLEIL
                             If EstValideRadiationSolaire(.radiationSolaire) Then
                                 bonneDonnéeTrouvée = True
-                            ElseIf .radiationSolaire = -991 Then
+                            ElseIf .radiationSolaire = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT Then
                                 bonneDonnéeTrouvée = True
                             End If
                         Case EnumMétéo.gintTEMP_AIR_5_CM
                             If EstValideTempératureAir(.températureAir5cm) Then
                                 bonneDonnéeTrouvée = True
-                            ElseIf .températureAir5cm = -991 Then
+                            ElseIf .températureAir5cm = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT Then
                                 bonneDonnéeTrouvée = True
                             End If
                         Case EnumMétéo.gintTEMP_SOL_5_CM
                             If EstValideTempératureSol(.températureDuSol5cm) Then
                                 bonneDonnéeTrouvée = True
-                            ElseIf .températureDuSol5cm = -991 Then
+                            ElseIf .températureDuSol5cm = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT Then
                                 bonneDonnéeTrouvée = True
                             End If
                         Case EnumMétéo.gintTEMP_SOL_10_CM
                             If EstValideTempératureSol(.températureDuSol10cm) Then
                                 bonneDonnéeTrouvée = True
-                            ElseIf .températureDuSol10cm = -991 Then
+                            ElseIf .températureDuSol10cm = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT Then
                                 bonneDonnéeTrouvée = True
                             End If
                         Case EnumMétéo.gintTEMP_SOL_20_CM
                             If EstValideTempératureSol(.températureDuSol20cm) Then
                                 bonneDonnéeTrouvée = True
-                            ElseIf .températureDuSol20cm = -991 Then
+                            ElseIf .températureDuSol20cm = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT Then
                                 bonneDonnéeTrouvée = True
                             End If
                         Case EnumMétéo.gintTEMP_SOL_50_CM
                             If EstValideTempératureSol(.températureDuSol50cm) Then
                                 bonneDonnéeTrouvée = True
-                            ElseIf .températureDuSol50cm = -991 Then
+                            ElseIf .températureDuSol50cm = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT Then
                                 bonneDonnéeTrouvée = True
                             End If
                         Case EnumMétéo.gintVITESSE_VENT
                             If EstValideVitesseVent(.vitesseVent) Then
                                 bonneDonnéeTrouvée = True
-                            ElseIf .vitesseVent = -991 Then
+                            ElseIf .vitesseVent = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT Then
                                 bonneDonnéeTrouvée = True
                             End If
                         Case EnumMétéo.gintDIRECTION_VENT
                             If EstValideDirectionVent(.directionVent) Then
                                 bonneDonnéeTrouvée = True
-                            ElseIf .directionVent = -991 Then
+                            ElseIf .directionVent = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT Then
                                 bonneDonnéeTrouvée = True
                             End If
                         Case EnumMétéo.gintPRESSION_ATMOS
                             If EstValidePressionAtmosphérique(.pressionAtmos) Then
                                 bonneDonnéeTrouvée = True
-                            ElseIf .pressionAtmos = -991 Then
+                            ElseIf .pressionAtmos = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT Then
                                 bonneDonnéeTrouvée = True
                             End If
                         Case EnumMétéo.gintMOUILLURE_FEUILLAGE_INDICE_RELATIF
                             If EstValideMouillureFeuillageIndiceRelatif(.mouillureFeuillageIndiceRelatif) Then
                                 bonneDonnéeTrouvée = True
-                            ElseIf .mouillureFeuillageIndiceRelatif = -991 Then
+                            ElseIf .mouillureFeuillageIndiceRelatif = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT Then
                                 bonneDonnéeTrouvée = True
                             End If
                         Case EnumMétéo.gintMOUILLURE_FEUILLAGE_MIN_AU_DESSUS_SEUIL
                             If EstValideMouillureFeuillageNbMinutes(.mouillureFeuillageNbMinAuDessusSeuil) Then
                                 bonneDonnéeTrouvée = True
-                            ElseIf .mouillureFeuillageNbMinAuDessusSeuil = -991 Then
+                            ElseIf .mouillureFeuillageNbMinAuDessusSeuil = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT Then
                                 bonneDonnéeTrouvée = True
                             End If
                     End Select
@@ -763,7 +763,7 @@ Module ModuleMÀJDonnéesMétéo
                         valeurDébutPluieA = mTabDonnéesMétéoBrutes(indiceBorneInférieure).débutPluieHeureMinute
                         valeurDébutPluieB = mTabDonnéesMétéoBrutes(indiceBorneSupérieure).débutPluieHeureMinute
                         ' If either bound holds -991, this row gets -991 too.
-                        If valeurDébutPluieA <> -991 And valeurDébutPluieB <> -991 Then
+                        If valeurDébutPluieA <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT And valeurDébutPluieB <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT Then
                             ' The rain start is not blended. It is rebuilt from the row's own hour
                             ' and its precipitation, which was already corrected, since
                             ' precipitation is checked first. With rain at 14h it becomes 1330;
@@ -776,7 +776,7 @@ Module ModuleMÀJDonnéesMétéo
                                 noHreMinute = mTabDonnéesMétéoBrutes(indiceValeurInvalide).dateHeure.Hour * 100
                             End If
                         Else
-                            noHreMinute = -991
+                            noHreMinute = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT
                         End If
                         mTabDonnéesMétéoBrutes(indiceValeurInvalide).débutPluieHeureMinute = noHreMinute
                         tempo = noHreMinute
@@ -785,112 +785,112 @@ Module ModuleMÀJDonnéesMétéo
                         valeurB = mTabDonnéesMétéoBrutes(indiceBorneSupérieure).radiationSolaire
                         ' When either bound holds -991, the row gets -991 instead of a blend. The
                         ' same rule applies to every field below.
-                        If valeurA <> -991 And valeurB <> -991 Then
+                        If valeurA <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT And valeurB <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT Then
                             ModuleGénéral.InterpolationLinéaire(indexDébut, valeurA, indexFin, valeurB, indexIntermédiaire, ValeurCorrigé)
                         Else
-                            ValeurCorrigé = -991
+                            ValeurCorrigé = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT
                         End If
                         mTabDonnéesMétéoBrutes(indiceValeurInvalide).radiationSolaire = CSng(Format(ValeurCorrigé, "0.000"))
                         tempo = CSng(ValeurCorrigé)
                     Case EnumMétéo.gintTEMP_AIR_5_CM
                         valeurA = mTabDonnéesMétéoBrutes(indiceBorneInférieure).températureAir5cm
                         valeurB = mTabDonnéesMétéoBrutes(indiceBorneSupérieure).températureAir5cm
-                        If valeurA <> -991 And valeurB <> -991 Then
+                        If valeurA <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT And valeurB <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT Then
                             ModuleGénéral.InterpolationLinéaire(indexDébut, valeurA, indexFin, valeurB, indexIntermédiaire, ValeurCorrigé)
                         Else
-                            ValeurCorrigé = -991
+                            ValeurCorrigé = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT
                         End If
                         mTabDonnéesMétéoBrutes(indiceValeurInvalide).températureAir5cm = CSng(Format(ValeurCorrigé, "0.000"))
                         tempo = CSng(ValeurCorrigé)
                     Case EnumMétéo.gintTEMP_SOL_5_CM
                         valeurA = mTabDonnéesMétéoBrutes(indiceBorneInférieure).températureDuSol5cm
                         valeurB = mTabDonnéesMétéoBrutes(indiceBorneSupérieure).températureDuSol5cm
-                        If valeurA <> -991 And valeurB <> -991 Then
+                        If valeurA <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT And valeurB <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT Then
                             ModuleGénéral.InterpolationLinéaire(indexDébut, valeurA, indexFin, valeurB, indexIntermédiaire, ValeurCorrigé)
                         Else
-                            ValeurCorrigé = -991
+                            ValeurCorrigé = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT
                         End If
                         mTabDonnéesMétéoBrutes(indiceValeurInvalide).températureDuSol5cm = CSng(Format(ValeurCorrigé, "0.000"))
                         tempo = CSng(ValeurCorrigé)
                     Case EnumMétéo.gintTEMP_SOL_10_CM
                         valeurA = mTabDonnéesMétéoBrutes(indiceBorneInférieure).températureDuSol10cm
                         valeurB = mTabDonnéesMétéoBrutes(indiceBorneSupérieure).températureDuSol10cm
-                        If valeurA <> -991 And valeurB <> -991 Then
+                        If valeurA <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT And valeurB <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT Then
                             ModuleGénéral.InterpolationLinéaire(indexDébut, valeurA, indexFin, valeurB, indexIntermédiaire, ValeurCorrigé)
                         Else
-                            ValeurCorrigé = -991
+                            ValeurCorrigé = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT
                         End If
                         mTabDonnéesMétéoBrutes(indiceValeurInvalide).températureDuSol10cm = CSng(Format(ValeurCorrigé, "0.000"))
                         tempo = CSng(ValeurCorrigé)
                     Case EnumMétéo.gintTEMP_SOL_20_CM
                         valeurA = mTabDonnéesMétéoBrutes(indiceBorneInférieure).températureDuSol20cm
                         valeurB = mTabDonnéesMétéoBrutes(indiceBorneSupérieure).températureDuSol20cm
-                        If valeurA <> -991 And valeurB <> -991 Then
+                        If valeurA <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT And valeurB <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT Then
                             ModuleGénéral.InterpolationLinéaire(indexDébut, valeurA, indexFin, valeurB, indexIntermédiaire, ValeurCorrigé)
                         Else
-                            ValeurCorrigé = -991
+                            ValeurCorrigé = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT
                         End If
                         mTabDonnéesMétéoBrutes(indiceValeurInvalide).températureDuSol20cm = CSng(Format(ValeurCorrigé, "0.000"))
                         tempo = CSng(ValeurCorrigé)
                     Case EnumMétéo.gintTEMP_SOL_50_CM
                         valeurA = mTabDonnéesMétéoBrutes(indiceBorneInférieure).températureDuSol50cm
                         valeurB = mTabDonnéesMétéoBrutes(indiceBorneSupérieure).températureDuSol50cm
-                        If valeurA <> -991 And valeurB <> -991 Then
+                        If valeurA <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT And valeurB <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT Then
                             ModuleGénéral.InterpolationLinéaire(indexDébut, valeurA, indexFin, valeurB, indexIntermédiaire, ValeurCorrigé)
                         Else
-                            ValeurCorrigé = -991
+                            ValeurCorrigé = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT
                         End If
                         mTabDonnéesMétéoBrutes(indiceValeurInvalide).températureDuSol50cm = CSng(Format(ValeurCorrigé, "0.000"))
                         tempo = CSng(ValeurCorrigé)
                     Case EnumMétéo.gintVITESSE_VENT
                         valeurA = mTabDonnéesMétéoBrutes(indiceBorneInférieure).vitesseVent
                         valeurB = mTabDonnéesMétéoBrutes(indiceBorneSupérieure).vitesseVent
-                        If valeurA <> -991 And valeurB <> -991 Then
+                        If valeurA <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT And valeurB <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT Then
                             ModuleGénéral.InterpolationLinéaire(indexDébut, valeurA, indexFin, valeurB, indexIntermédiaire, ValeurCorrigé)
                         Else
-                            ValeurCorrigé = -991
+                            ValeurCorrigé = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT
                         End If
                         mTabDonnéesMétéoBrutes(indiceValeurInvalide).vitesseVent = CSng(Format(ValeurCorrigé, "0.000"))
                         tempo = CSng(ValeurCorrigé)
                     Case EnumMétéo.gintDIRECTION_VENT
                         valeurA = mTabDonnéesMétéoBrutes(indiceBorneInférieure).directionVent
                         valeurB = mTabDonnéesMétéoBrutes(indiceBorneSupérieure).directionVent
-                        If valeurA <> -991 And valeurB <> -991 Then
+                        If valeurA <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT And valeurB <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT Then
                             ' Wind direction goes through its own interpolation routine, not the
                             ' plain linear one.
                             ModuleGénéral.InterpolationLinéaireDirectionVent(indexDébut, valeurA, indexFin, valeurB, indexIntermédiaire, ValeurCorrigé)
                         Else
-                            ValeurCorrigé = -991
+                            ValeurCorrigé = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT
                         End If
                         mTabDonnéesMétéoBrutes(indiceValeurInvalide).directionVent = CSng(Format(ValeurCorrigé, "0.000"))
                         tempo = CSng(ValeurCorrigé)
                     Case EnumMétéo.gintPRESSION_ATMOS
                         valeurA = mTabDonnéesMétéoBrutes(indiceBorneInférieure).pressionAtmos
                         valeurB = mTabDonnéesMétéoBrutes(indiceBorneSupérieure).pressionAtmos
-                        If valeurA <> -991 And valeurB <> -991 Then
+                        If valeurA <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT And valeurB <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT Then
                             ModuleGénéral.InterpolationLinéaire(indexDébut, valeurA, indexFin, valeurB, indexIntermédiaire, ValeurCorrigé)
                         Else
-                            ValeurCorrigé = -991
+                            ValeurCorrigé = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT
                         End If
                         mTabDonnéesMétéoBrutes(indiceValeurInvalide).pressionAtmos = CSng(Format(ValeurCorrigé, "0.000"))
                         tempo = CSng(ValeurCorrigé)
                     Case EnumMétéo.gintMOUILLURE_FEUILLAGE_INDICE_RELATIF
                         valeurA = mTabDonnéesMétéoBrutes(indiceBorneInférieure).mouillureFeuillageIndiceRelatif
                         valeurB = mTabDonnéesMétéoBrutes(indiceBorneSupérieure).mouillureFeuillageIndiceRelatif
-                        If valeurA <> -991 And valeurB <> -991 Then
+                        If valeurA <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT And valeurB <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT Then
                             ModuleGénéral.InterpolationLinéaire(indexDébut, valeurA, indexFin, valeurB, indexIntermédiaire, ValeurCorrigé)
                         Else
-                            ValeurCorrigé = -991
+                            ValeurCorrigé = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT
                         End If
                         mTabDonnéesMétéoBrutes(indiceValeurInvalide).mouillureFeuillageIndiceRelatif = CSng(Format(ValeurCorrigé, "0.000"))
                         tempo = CSng(ValeurCorrigé)
                     Case EnumMétéo.gintMOUILLURE_FEUILLAGE_MIN_AU_DESSUS_SEUIL
                         valeurA = mTabDonnéesMétéoBrutes(indiceBorneInférieure).mouillureFeuillageNbMinAuDessusSeuil
                         valeurB = mTabDonnéesMétéoBrutes(indiceBorneSupérieure).mouillureFeuillageNbMinAuDessusSeuil
-                        If valeurA <> -991 And valeurB <> -991 Then
+                        If valeurA <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT And valeurB <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT Then
                             ModuleGénéral.InterpolationLinéaire(indexDébut, valeurA, indexFin, valeurB, indexIntermédiaire, ValeurCorrigé)
                         Else
-                            ValeurCorrigé = -991
+                            ValeurCorrigé = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT
                         End If
                         ' Stored as whole minutes. CInt rounds a .5 to the even value, so 30.5
                         ' becomes 30.
@@ -978,7 +978,7 @@ Module ModuleMÀJDonnéesMétéo
                     ' From here on, -991 is left as it is. For the five fields above, -991 is out
                     ' of range and goes through correction.
                     If EstValideDébutPluieHeureMinute(.débutPluieHeureMinute, .dateHeure.Hour) = False And _
-                        .débutPluieHeureMinute <> -991 Then
+                        .débutPluieHeureMinute <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT Then
                         gintMétéo = EnumMétéo.gintHRE_MINUTE_DÉBUT_PLUIE
                         valeurMétéo = CorrigerDonnéeExtrême(compteur)
                         If valeurMétéo = False Then
@@ -986,7 +986,7 @@ Module ModuleMÀJDonnéesMétéo
                             Exit Function
                         End If
                     End If
-                    If EstValideRadiationSolaire(.radiationSolaire) = False And .radiationSolaire <> -991 Then
+                    If EstValideRadiationSolaire(.radiationSolaire) = False And .radiationSolaire <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT Then
                         gintMétéo = EnumMétéo.gintSOLEIL
                         valeurMétéo = CorrigerDonnéeExtrême(compteur)
                         If valeurMétéo = False Then
@@ -994,7 +994,7 @@ Module ModuleMÀJDonnéesMétéo
                             Exit Function
                         End If
                     End If
-                    If EstValideTempératureAir(.températureAir5cm) = False And .températureAir5cm <> -991 Then
+                    If EstValideTempératureAir(.températureAir5cm) = False And .températureAir5cm <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT Then
                         gintMétéo = EnumMétéo.gintTEMP_AIR_5_CM
                         valeurMétéo = CorrigerDonnéeExtrême(compteur)
                         If valeurMétéo = False Then
@@ -1002,7 +1002,7 @@ Module ModuleMÀJDonnéesMétéo
                             Exit Function
                         End If
                     End If
-                    If EstValideTempératureSol(.températureDuSol5cm) = False And .températureDuSol5cm <> -991 Then
+                    If EstValideTempératureSol(.températureDuSol5cm) = False And .températureDuSol5cm <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT Then
                         gintMétéo = EnumMétéo.gintTEMP_SOL_5_CM
                         valeurMétéo = CorrigerDonnéeExtrême(compteur)
                         If valeurMétéo = False Then
@@ -1010,7 +1010,7 @@ Module ModuleMÀJDonnéesMétéo
                             Exit Function
                         End If
                     End If
-                    If EstValideTempératureSol(.températureDuSol10cm) = False And .températureDuSol10cm <> -991 Then
+                    If EstValideTempératureSol(.températureDuSol10cm) = False And .températureDuSol10cm <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT Then
                         gintMétéo = EnumMétéo.gintTEMP_SOL_10_CM
                         valeurMétéo = CorrigerDonnéeExtrême(compteur)
                         If valeurMétéo = False Then
@@ -1018,7 +1018,7 @@ Module ModuleMÀJDonnéesMétéo
                             Exit Function
                         End If
                     End If
-                    If EstValideTempératureSol(.températureDuSol20cm) = False And .températureDuSol20cm <> -991 Then
+                    If EstValideTempératureSol(.températureDuSol20cm) = False And .températureDuSol20cm <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT Then
                         gintMétéo = EnumMétéo.gintTEMP_SOL_20_CM
                         valeurMétéo = CorrigerDonnéeExtrême(compteur)
                         If valeurMétéo = False Then
@@ -1026,7 +1026,7 @@ Module ModuleMÀJDonnéesMétéo
                             Exit Function
                         End If
                     End If
-                    If EstValideTempératureSol(.températureDuSol50cm) = False And .températureDuSol50cm <> -991 Then
+                    If EstValideTempératureSol(.températureDuSol50cm) = False And .températureDuSol50cm <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT Then
                         gintMétéo = EnumMétéo.gintTEMP_SOL_50_CM
                         valeurMétéo = CorrigerDonnéeExtrême(compteur)
                         If valeurMétéo = False Then
@@ -1034,7 +1034,7 @@ Module ModuleMÀJDonnéesMétéo
                             Exit Function
                         End If
                     End If
-                    If EstValideVitesseVent(.vitesseVent) = False And .vitesseVent <> -991 Then
+                    If EstValideVitesseVent(.vitesseVent) = False And .vitesseVent <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT Then
                         gintMétéo = EnumMétéo.gintVITESSE_VENT
                         valeurMétéo = CorrigerDonnéeExtrême(compteur)
                         If valeurMétéo = False Then
@@ -1042,7 +1042,7 @@ Module ModuleMÀJDonnéesMétéo
                             Exit Function
                         End If
                     End If
-                    If EstValideDirectionVent(.directionVent) = False And .directionVent <> -991 Then
+                    If EstValideDirectionVent(.directionVent) = False And .directionVent <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT Then
                         gintMétéo = EnumMétéo.gintDIRECTION_VENT
                         valeurMétéo = CorrigerDonnéeExtrême(compteur)
                         If valeurMétéo = False Then
@@ -1050,7 +1050,7 @@ Module ModuleMÀJDonnéesMétéo
                             Exit Function
                         End If
                     End If
-                    If EstValidePressionAtmosphérique(.pressionAtmos) = False And .pressionAtmos <> -991 Then
+                    If EstValidePressionAtmosphérique(.pressionAtmos) = False And .pressionAtmos <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT Then
                         gintMétéo = EnumMétéo.gintPRESSION_ATMOS
                         valeurMétéo = CorrigerDonnéeExtrême(compteur)
                         If valeurMétéo = False Then
@@ -1059,7 +1059,7 @@ Module ModuleMÀJDonnéesMétéo
                         End If
                     End If
                     If EstValideMouillureFeuillageIndiceRelatif(.mouillureFeuillageIndiceRelatif) = False And _
-                        .mouillureFeuillageIndiceRelatif <> -991 Then
+                        .mouillureFeuillageIndiceRelatif <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT Then
                         gintMétéo = EnumMétéo.gintMOUILLURE_FEUILLAGE_INDICE_RELATIF
                         valeurMétéo = CorrigerDonnéeExtrême(compteur)
                         If valeurMétéo = False Then
@@ -1068,7 +1068,7 @@ Module ModuleMÀJDonnéesMétéo
                         End If
                     End If
                     If EstValideMouillureFeuillageNbMinutes(.mouillureFeuillageNbMinAuDessusSeuil) = False And _
-                        .mouillureFeuillageNbMinAuDessusSeuil <> -991 Then
+                        .mouillureFeuillageNbMinAuDessusSeuil <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT Then
                         gintMétéo = EnumMétéo.gintMOUILLURE_FEUILLAGE_MIN_AU_DESSUS_SEUIL
                         valeurMétéo = CorrigerDonnéeExtrême(compteur)
                         If valeurMétéo = False Then
@@ -2631,7 +2631,7 @@ InitTabStationsPourMÀJPrévMétéoErr:
                 valB = mTabDonnéesMétéoBrutes(plafond).débutPluieHeureMinute
                 ' The rain start is rebuilt rather than blended, with the same rule as in
                 ' CorrigerDonnéeExtrême.
-                If valA <> -991 And valB <> -991 Then
+                If valA <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT And valB <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT Then
                     ' précipitations was filled just above, so this test uses the interpolated
                     ' amount.
                     If mTabDonnéesMétéoBrutes(i).précipitations > 0 Then
@@ -2641,7 +2641,7 @@ InitTabStationsPourMÀJPrévMétéoErr:
                         de2dt = mTabDonnéesMétéoBrutes(i).dateHeure.Hour * 100
                     End If
                 Else
-                    de2dt = -991
+                    de2dt = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT
                 End If
                 mTabDonnéesMétéoBrutes(i).débutPluieHeureMinute = CInt(de2dt)
 
@@ -2649,111 +2649,111 @@ InitTabStationsPourMÀJPrévMétéoErr:
                 valA = mTabDonnéesMétéoBrutes(plancher).radiationSolaire
                 valB = mTabDonnéesMétéoBrutes(plafond).radiationSolaire
                 ' From here on, -991 at either bound is carried over as -991.
-                If valA <> -991 And valB <> -991 Then
+                If valA <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT And valB <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT Then
                     ModuleGénéral.InterpolationLinéaire(indexDébut, valA, indexFin, valB, indexIntermédiaire, de2dt)
                 Else
-                    de2dt = -991
+                    de2dt = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT
                 End If
                 mTabDonnéesMétéoBrutes(i).radiationSolaire = CSng(Format(de2dt, "0.000"))
 
                 'Température de l'air à 5 cm
                 valA = mTabDonnéesMétéoBrutes(plancher).températureAir5cm
                 valB = mTabDonnéesMétéoBrutes(plafond).températureAir5cm
-                If valA <> -991 And valB <> -991 Then
+                If valA <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT And valB <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT Then
                     ModuleGénéral.InterpolationLinéaire(indexDébut, valA, indexFin, valB, indexIntermédiaire, de2dt)
                 Else
-                    de2dt = -991
+                    de2dt = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT
                 End If
                 mTabDonnéesMétéoBrutes(i).températureAir5cm = CSng(Format(de2dt, "0.000"))
 
                 'Température du sol à 5 cm
                 valA = mTabDonnéesMétéoBrutes(plancher).températureDuSol5cm
                 valB = mTabDonnéesMétéoBrutes(plafond).températureDuSol5cm
-                If valA <> -991 And valB <> -991 Then
+                If valA <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT And valB <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT Then
                     ModuleGénéral.InterpolationLinéaire(indexDébut, valA, indexFin, valB, indexIntermédiaire, de2dt)
                 Else
-                    de2dt = -991
+                    de2dt = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT
                 End If
                 mTabDonnéesMétéoBrutes(i).températureDuSol5cm = CSng(Format(de2dt, "0.000"))
 
                 'Température du sol à 10 cm
                 valA = mTabDonnéesMétéoBrutes(plancher).températureDuSol10cm
                 valB = mTabDonnéesMétéoBrutes(plafond).températureDuSol10cm
-                If valA <> -991 And valB <> -991 Then
+                If valA <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT And valB <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT Then
                     ModuleGénéral.InterpolationLinéaire(indexDébut, valA, indexFin, valB, indexIntermédiaire, de2dt)
                 Else
-                    de2dt = -991
+                    de2dt = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT
                 End If
                 mTabDonnéesMétéoBrutes(i).températureDuSol10cm = CSng(Format(de2dt, "0.000"))
 
                 'Température du sol à 20 cm
                 valA = mTabDonnéesMétéoBrutes(plancher).températureDuSol20cm
                 valB = mTabDonnéesMétéoBrutes(plafond).températureDuSol20cm
-                If valA <> -991 And valB <> -991 Then
+                If valA <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT And valB <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT Then
                     ModuleGénéral.InterpolationLinéaire(indexDébut, valA, indexFin, valB, indexIntermédiaire, de2dt)
                 Else
-                    de2dt = -991
+                    de2dt = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT
                 End If
                 mTabDonnéesMétéoBrutes(i).températureDuSol20cm = CSng(Format(de2dt, "0.000"))
 
                 'Température du sol à 50 cm
                 valA = mTabDonnéesMétéoBrutes(plancher).températureDuSol50cm
                 valB = mTabDonnéesMétéoBrutes(plafond).températureDuSol50cm
-                If valA <> -991 And valB <> -991 Then
+                If valA <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT And valB <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT Then
                     ModuleGénéral.InterpolationLinéaire(indexDébut, valA, indexFin, valB, indexIntermédiaire, de2dt)
                 Else
-                    de2dt = -991
+                    de2dt = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT
                 End If
                 mTabDonnéesMétéoBrutes(i).températureDuSol50cm = CSng(Format(de2dt, "0.000"))
 
                 'Vitesse du vent
                 valA = mTabDonnéesMétéoBrutes(plancher).vitesseVent
                 valB = mTabDonnéesMétéoBrutes(plafond).vitesseVent
-                If valA <> -991 And valB <> -991 Then
+                If valA <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT And valB <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT Then
                     ModuleGénéral.InterpolationLinéaire(indexDébut, valA, indexFin, valB, indexIntermédiaire, de2dt)
                 Else
-                    de2dt = -991
+                    de2dt = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT
                 End If
                 mTabDonnéesMétéoBrutes(i).vitesseVent = CSng(Format(de2dt, "0.000"))
 
                 'Direction du vent
                 valA = mTabDonnéesMétéoBrutes(plancher).directionVent
                 valB = mTabDonnéesMétéoBrutes(plafond).directionVent
-                If valA <> -991 And valB <> -991 Then
+                If valA <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT And valB <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT Then
                     ' Wind direction uses its own interpolation routine.
                     ModuleGénéral.InterpolationLinéaireDirectionVent(indexDébut, valA, indexFin, valB, indexIntermédiaire, de2dt)
                 Else
-                    de2dt = -991
+                    de2dt = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT
                 End If
                 mTabDonnéesMétéoBrutes(i).directionVent = CSng(Format(de2dt, "0.000"))
 
                 'Pression atmosphérique
                 valA = mTabDonnéesMétéoBrutes(plancher).pressionAtmos
                 valB = mTabDonnéesMétéoBrutes(plafond).pressionAtmos
-                If valA <> -991 And valB <> -991 Then
+                If valA <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT And valB <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT Then
                     ModuleGénéral.InterpolationLinéaire(indexDébut, valA, indexFin, valB, indexIntermédiaire, de2dt)
                 Else
-                    de2dt = -991
+                    de2dt = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT
                 End If
                 mTabDonnéesMétéoBrutes(i).pressionAtmos = CSng(Format(de2dt, "0.000"))
 
                 'Mouillure du feuillage, indice relatif
                 valA = mTabDonnéesMétéoBrutes(plancher).mouillureFeuillageIndiceRelatif
                 valB = mTabDonnéesMétéoBrutes(plafond).mouillureFeuillageIndiceRelatif
-                If valA <> -991 And valB <> -991 Then
+                If valA <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT And valB <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT Then
                     ModuleGénéral.InterpolationLinéaire(indexDébut, valA, indexFin, valB, indexIntermédiaire, de2dt)
                 Else
-                    de2dt = -991
+                    de2dt = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT
                 End If
                 mTabDonnéesMétéoBrutes(i).mouillureFeuillageIndiceRelatif = CSng(Format(de2dt, "0.000"))
 
                 'Mouillure du feuillage, nombre de minutes au-dessus du seuil
                 valA = mTabDonnéesMétéoBrutes(plancher).mouillureFeuillageNbMinAuDessusSeuil
                 valB = mTabDonnéesMétéoBrutes(plafond).mouillureFeuillageNbMinAuDessusSeuil
-                If valA <> -991 And valB <> -991 Then
+                If valA <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT And valB <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT Then
                     ModuleGénéral.InterpolationLinéaire(indexDébut, valA, indexFin, valB, indexIntermédiaire, de2dt)
                 Else
-                    de2dt = -991
+                    de2dt = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT
                 End If
                 mTabDonnéesMétéoBrutes(i).mouillureFeuillageNbMinAuDessusSeuil = CInt(de2dt)
 
@@ -2778,7 +2778,7 @@ InitTabStationsPourMÀJPrévMétéoErr:
         For i = LBound(mTabDonnéesMétéoBrutes) To UBound(mTabDonnéesMétéoBrutes)
             If mTabDonnéesMétéoBrutes(i).donnéeManquante <> True Then
                 curPrécipitation = mTabDonnéesMétéoBrutes(i).précipitations
-                If curPrécipitation <> -991 Then
+                If curPrécipitation <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT Then
                     If curPrécipitation > 50 Then
                         msg = Combine(gstrDossierAnnée, mTabStationsPourMÀJDonnéesMétéo(mNoStation).nomFichMétéoDownloadé) & Space(2) & _
                             LaDateJourMoisAnnéeAuLong(mTabDonnéesMétéoBrutes(i).dateHeure) & ", " & _
@@ -2883,7 +2883,7 @@ InitTabStationsPourMÀJPrévMétéoErr:
                     End Select
 
                     ' A triple that contains -991 is skipped.
-                    If valeurA <> -991 And valeurB <> -991 And valeurC <> -991 Then
+                    If valeurA <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT And valeurB <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT And valeurC <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT Then
                         variation = Math.Abs(valeurB - (valeurA + valeurC) / 2)
                         If variation > variationMax Then
                             msg = Combine(gstrDossierAnnée, mTabStationsPourMÀJDonnéesMétéo(mNoStation).nomFichMétéoDownloadé) & vbCrLf & _
@@ -3402,8 +3402,8 @@ ErreurPréréquisPrévMétéo:
             enrFichier.pressionAtmos = mTabDonnéesMétéoBrutes(i).pressionAtmos
             enrFichier.mouillureFeuillageIndiceRelatif = mTabDonnéesMétéoBrutes(i).mouillureFeuillageIndiceRelatif
             enrFichier.mouillureFeuillageNbMinAuDessusSeuil = CShort(mTabDonnéesMétéoBrutes(i).mouillureFeuillageNbMinAuDessusSeuil)
-            enrFichier.réservé1 = -991
-            enrFichier.réservé2 = -991
+            enrFichier.réservé1 = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT
+            enrFichier.réservé2 = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT
             ' A record number of -1 writes at the current position, right after the previous
             ' record.
             FilePut(mNoFichMétéoCipra, enrFichier, -1)

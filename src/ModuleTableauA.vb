@@ -525,18 +525,18 @@ Private Sub MettreFichierPrvDansTableauA( _
                             
                             ' Forecasts supply no rain start, radiation, soil temperatures or leaf
                             ' wetness, so these get -991.
-                            tableauA(indiceTabDonnéesA).débutPluieHeureMinute = -991
-                            tableauA(indiceTabDonnéesA).radiationSolaire = -991
+                            tableauA(indiceTabDonnéesA).débutPluieHeureMinute = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT
+                            tableauA(indiceTabDonnéesA).radiationSolaire = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT
                             
-                            tableauA(indiceTabDonnéesA).températureDuSol5cm = -991
-                            tableauA(indiceTabDonnéesA).températureDuSol10cm = -991
-                            tableauA(indiceTabDonnéesA).températureDuSol20cm = -991
+                            tableauA(indiceTabDonnéesA).températureDuSol5cm = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT
+                            tableauA(indiceTabDonnéesA).températureDuSol10cm = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT
+                            tableauA(indiceTabDonnéesA).températureDuSol20cm = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT
                             
                             yVal1 = tableauA(indiceTabDonnéesA - 1).vitesseVent
                             yVal2 = donnéesPrvMétéo.vitesseVent
                             ' Wind is interpolated only when both ends are present; otherwise the
                             ' filled hour also gets -991.
-                            If yVal1 <> -991 And yVal2 <> -991 Then
+                            If yVal1 <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT And yVal2 <> gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT Then
                                 InterpolationLinéaire(xVal1, _
                                         yVal1, _
                                         xVal2, _
@@ -544,12 +544,12 @@ Private Sub MettreFichierPrvDansTableauA( _
                                         xVal, _
                                         val)
                             Else
-                                val = -991
+                                val = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT
                             End If
                             tableauA(indiceTabDonnéesA).vitesseVent = Format(val, "0.000")
                             
-                            tableauA(indiceTabDonnéesA).mouillureFeuillageIndiceRelatif = -991
-                            tableauA(indiceTabDonnéesA).mouillureFeuillageNbMinutes = -991
+                            tableauA(indiceTabDonnéesA).mouillureFeuillageIndiceRelatif = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT
+                            tableauA(indiceTabDonnéesA).mouillureFeuillageNbMinutes = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT
                         Next indiceTabPrévTemp
                 
                     End If
@@ -604,14 +604,14 @@ Private Sub MettreFichierPrvDansTableauA( _
             .températureMoyAir = donnéesPrvMétéo.températureMoyAir
             .humiditéRelative = donnéesPrvMétéo.humiditéRelative
             .précipitations = donnéesPrvMétéo.précipitations
-            .débutPluieHeureMinute = -991
-            .radiationSolaire = -991
-            .températureDuSol5cm = -991
-            .températureDuSol10cm = -991
-            .températureDuSol20cm = -991
+            .débutPluieHeureMinute = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT
+            .radiationSolaire = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT
+            .températureDuSol5cm = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT
+            .températureDuSol10cm = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT
+            .températureDuSol20cm = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT
             .vitesseVent = donnéesPrvMétéo.vitesseVent
-            .mouillureFeuillageIndiceRelatif = -991
-            .mouillureFeuillageNbMinutes = -991
+            .mouillureFeuillageIndiceRelatif = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT
+            .mouillureFeuillageNbMinutes = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT
         End With
         numOct = numOct + 1
     Loop
@@ -791,14 +791,14 @@ Private Sub MettreNormalesDansTableauA( _
         tableauA(i).précipitations = précipNormales(indexNormaleDébut)
         
         ' données Normales sans information
-        tableauA(i).débutPluieHeureMinute = -991
-        tableauA(i).radiationSolaire = -991
-        tableauA(i).températureDuSol5cm = -991
-        tableauA(i).températureDuSol10cm = -991
-        tableauA(i).températureDuSol20cm = -991
-        tableauA(i).vitesseVent = -991
-        tableauA(i).mouillureFeuillageIndiceRelatif = -991
-        tableauA(i).mouillureFeuillageNbMinutes = -991
+        tableauA(i).débutPluieHeureMinute = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT
+        tableauA(i).radiationSolaire = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT
+        tableauA(i).températureDuSol5cm = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT
+        tableauA(i).températureDuSol10cm = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT
+        tableauA(i).températureDuSol20cm = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT
+        tableauA(i).vitesseVent = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT
+        tableauA(i).mouillureFeuillageIndiceRelatif = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT
+        tableauA(i).mouillureFeuillageNbMinutes = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT
         
         indexNormaleDébut = indexNormaleDébut + 1
         dateHeureNormaleCourante = dateHeureNormaleCourante.AddHours(1)
@@ -822,7 +822,7 @@ Public Sub RemplacerHreMinDébutPluieManquantDansTableauA()
     If nbLigneTableauA = 0 Then Exit Sub
     
     For i = LBound(tableauA) To UBound(tableauA)
-        If tableauA(i).débutPluieHeureMinute = -991 Then
+        If tableauA(i).débutPluieHeureMinute = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT Then
             If tableauA(i).précipitations > 0 Then
                 ' A rainy hour with no known start is taken to start at half past the previous
                 ' hour. The row for 14:00 gets 1330, and the row for 00:00 gets 2330.
@@ -1223,7 +1223,7 @@ Dim radSolaire1Jour As Single
     
             ' A single hour without measured radiation marks the whole day for estimation; the
             ' measured hours of that day are then not used.
-            If tableauA(i).radiationSolaire = -991 Then
+            If tableauA(i).radiationSolaire = gintCODE_STATION_MÉTÉO_CAPTEUR_INEXISTANT Then
                 joursAvecDonnéesIncomplètes = True
             Else
                 radSolaire1Jour += tableauA(i).radiationSolaire
