@@ -155,12 +155,12 @@ Module ModuleRapportMétéo
 
         ' The first title line holds the weather label and the second holds the station name. Both
         ' are cut and padded to the width of the weather columns.
-        Dim ligneNomStation As String = Space(longueur) & " " & AlignerTexteÀGauche(Mid(RAP_M_Météo(gintLangue), 1, longueurMétéo), longueurMétéo)
-        Dim ligneNomColonnes As String = Space(longueur) & " " & AlignerTexteÀGauche(Mid(nomStation, 1, longueurMétéo), longueurMétéo)
+        Dim ligneTitreMétéo As String = Space(longueur) & " " & AlignerTexteÀGauche(Mid(RAP_M_Météo(gintLangue), 1, longueurMétéo), longueurMétéo)
+        Dim ligneNomStation As String = Space(longueur) & " " & AlignerTexteÀGauche(Mid(nomStation, 1, longueurMétéo), longueurMétéo)
         Dim ligneTirets As String = Space(longueur) & " " & New String("-"c, longueurMétéo)
 
-        PrintLine(mNoFichRapMétéo, ligneNomStation & vbCrLf & _
-                                   ligneNomColonnes & vbCrLf & _
+        PrintLine(mNoFichRapMétéo, ligneTitreMétéo & vbCrLf & _
+                                   ligneNomStation & vbCrLf & _
                                    ligneTirets & vbCrLf & _
                                    ligne1 & vbCrLf & _
                                    ligne2 & vbCrLf & _
@@ -175,39 +175,38 @@ Module ModuleRapportMétéo
     Private Sub ÉcrireLigneDonnéesMétéo(ByVal indiceTableau As Integer)
 
         Dim ligneÀÉcrire As String
-        Dim i As Integer = indiceTableau
 
         ' Day of year with three digits, followed by day and month, then the hour.
-        ligneÀÉcrire = AlignerTexteÀDroite(Format(mTableauRapportMétéo(i).dateHeure.DayOfYear, "000"), 4)
-        ligneÀÉcrire = ligneÀÉcrire & " " & AlignerTexteÀDroite(Format(mTableauRapportMétéo(i).dateHeure.Day, "00") & " " & _
-                                                                Format(mTableauRapportMétéo(i).dateHeure.Month, "00"), 6)
-        ligneÀÉcrire = ligneÀÉcrire & " " & AlignerTexteÀDroite(CStr(mTableauRapportMétéo(i).dateHeure.Hour), 6)
+        ligneÀÉcrire = AlignerTexteÀDroite(Format(mTableauRapportMétéo(indiceTableau).dateHeure.DayOfYear, "000"), 4)
+        ligneÀÉcrire = ligneÀÉcrire & " " & AlignerTexteÀDroite(Format(mTableauRapportMétéo(indiceTableau).dateHeure.Day, "00") & " " & _
+                                                                Format(mTableauRapportMétéo(indiceTableau).dateHeure.Month, "00"), 6)
+        ligneÀÉcrire = ligneÀÉcrire & " " & AlignerTexteÀDroite(CStr(mTableauRapportMétéo(indiceTableau).dateHeure.Hour), 6)
 
         If mblnTempMin Then
-            ligneÀÉcrire = ligneÀÉcrire & " " & AlignerTexteÀDroite(Format(mTableauRapportMétéo(i).tempMin, "0.0"), 8)
+            ligneÀÉcrire = ligneÀÉcrire & " " & AlignerTexteÀDroite(Format(mTableauRapportMétéo(indiceTableau).tempMin, "0.0"), 8)
         End If
 
         If mblnTempMax Then
-            ligneÀÉcrire = ligneÀÉcrire & " " & AlignerTexteÀDroite(Format(mTableauRapportMétéo(i).tempMax, "0.0"), 8)
+            ligneÀÉcrire = ligneÀÉcrire & " " & AlignerTexteÀDroite(Format(mTableauRapportMétéo(indiceTableau).tempMax, "0.0"), 8)
         End If
 
         If mblnTempMoy Then
-            ligneÀÉcrire = ligneÀÉcrire & " " & AlignerTexteÀDroite(Format(mTableauRapportMétéo(i).tempMoy, "0.0"), 8)
+            ligneÀÉcrire = ligneÀÉcrire & " " & AlignerTexteÀDroite(Format(mTableauRapportMétéo(indiceTableau).tempMoy, "0.0"), 8)
         End If
 
         If mblnHumRel Then
-            ligneÀÉcrire = ligneÀÉcrire & " " & AlignerTexteÀDroite(Format(mTableauRapportMétéo(i).humRel, "0.0"), 8)
+            ligneÀÉcrire = ligneÀÉcrire & " " & AlignerTexteÀDroite(Format(mTableauRapportMétéo(indiceTableau).humRel, "0.0"), 8)
         End If
 
         If mblnPrécip Then
-            ligneÀÉcrire = ligneÀÉcrire & " " & AlignerTexteÀDroite(Format(mTableauRapportMétéo(i).précip, "0.0"), 8)
+            ligneÀÉcrire = ligneÀÉcrire & " " & AlignerTexteÀDroite(Format(mTableauRapportMétéo(indiceTableau).précip, "0.0"), 8)
         End If
 
         If mblnPrécipCum Then
             ' Rows before the cumulation start hold the null code and are padded with spaces to
             ' keep the column aligned.
-            If mTableauRapportMétéo(i).précipCum <> mCODE_VALEUR_NULLE Then
-                ligneÀÉcrire = ligneÀÉcrire & " " & AlignerTexteÀDroite(Format(mTableauRapportMétéo(i).précipCum, "0.0"), 8)
+            If mTableauRapportMétéo(indiceTableau).précipCum <> mCODE_VALEUR_NULLE Then
+                ligneÀÉcrire = ligneÀÉcrire & " " & AlignerTexteÀDroite(Format(mTableauRapportMétéo(indiceTableau).précipCum, "0.0"), 8)
             Else
                 ligneÀÉcrire = ligneÀÉcrire & " " & Space(8)
             End If
@@ -231,7 +230,7 @@ Module ModuleRapportMétéo
         Dim msg As String
         Dim maBd As Database = Nothing
         Dim i As Integer
-        Dim nouvelleStation As Boolean
+        Dim stationDéjàDansListe As Boolean
         Dim j As Integer
         Dim compteur As Integer = 0
         Dim nbGroupe As Integer
@@ -329,23 +328,23 @@ Module ModuleRapportMétéo
 
                                     'Déterminer si on est en présence d'une première station ou non
                                     If (mTabStationsPourRapMétéo Is Nothing) Then
-                                        nouvelleStation = False
+                                        stationDéjàDansListe = False
                                     Else
-                                        ' nouvelleStation becomes True when the name is already in
+                                        ' stationDéjàDansListe becomes True when the name is already in
                                         ' the list, and the station is added only when it stays
                                         ' False.
-                                        nouvelleStation = False
+                                        stationDéjàDansListe = False
                                         intBorneInférieure = LBound(mTabStationsPourRapMétéo)
                                         intBorneSupérieure = UBound(mTabStationsPourRapMétéo)
                                         For j = intBorneInférieure To intBorneSupérieure
                                             If mTabStationsPourRapMétéo(j).nomStation = strNomStation Then
-                                                nouvelleStation = True
+                                                stationDéjàDansListe = True
                                                 Exit For
                                             End If
                                         Next
                                     End If
 
-                                    If Not nouvelleStation Then
+                                    If Not stationDéjàDansListe Then
                                         ' ReDim Preserve grows the list by one and keeps the
                                         ' stations already stored.
                                         ReDim Preserve mTabStationsPourRapMétéo(compteur)
@@ -408,20 +407,20 @@ Module ModuleRapportMétéo
 
                         'Déterminer si on est en présence d'une première station ou non
                         If (mTabStationsPourRapMétéo Is Nothing) Then
-                            nouvelleStation = False
+                            stationDéjàDansListe = False
                         Else
-                            nouvelleStation = False
+                            stationDéjàDansListe = False
                             intBorneInférieure = LBound(mTabStationsPourRapMétéo)
                             intBorneSupérieure = UBound(mTabStationsPourRapMétéo)
                             For j = intBorneInférieure To intBorneSupérieure
                                 If mTabStationsPourRapMétéo(j).nomStation = strNomStation Then
-                                    nouvelleStation = True
+                                    stationDéjàDansListe = True
                                     Exit For
                                 End If
                             Next
                         End If
 
-                        If Not nouvelleStation Then
+                        If Not stationDéjàDansListe Then
                             ReDim Preserve mTabStationsPourRapMétéo(compteur)
                             mTabStationsPourRapMétéo(compteur).nomStation = CStr(.Fields("NomStation").Value)
                             mTabStationsPourRapMétéo(compteur).latitude = CSng(.Fields("Latitude").Value)
@@ -654,16 +653,14 @@ GestionErreur:
         ' Clears the rows of the previous station.
         Erase mTableauRapportMétéo
 
-        Dim blnRep As Boolean = OuvrirFichierCipEnLecture(nomStation, nomFichMétéoCipra, ANNÉE_COURANTE, noFichMétéoCip)
         ' The open failure is handled in OuvrirFichierCipEnLecture, and nothing is written for
         ' this station.
-        If Not blnRep Then
+        If Not OuvrirFichierCipEnLecture(nomStation, nomFichMétéoCipra, ANNÉE_COURANTE, noFichMétéoCip) Then
             Exit Sub
         End If
 
         ' Whole records only, since integer division drops a partial record at the end.
-        Dim nbEnregs As Long = LOF(noFichMétéoCip) \ Len(variableEnrFichMétéoCipra)
-        Dim n2 As Long = nbEnregs
+        Dim n2 As Long = LOF(noFichMétéoCip) \ Len(variableEnrFichMétéoCipra)
         ' Keep only the last 48 hourly records. For example, 100 records gives n1 = 53, so records
         ' 53 to 100 are read. Record 1 is the header, so n1 is never allowed below 2.
         Dim n1 As Long = n2 - 48 + 1
@@ -707,8 +704,8 @@ GestionErreur:
 
         ' One array row per record from n1 to n2. With only the header in the file, n1 = 2 > n2
         ' and the array is empty, so no data rows are written.
-        Dim TailleDuFichier As Long = n2 - n1 + 1
-        ReDim mTableauRapportMétéo(TailleDuFichier - 1)
+        Dim nbEnregsÀCharger As Long = n2 - n1 + 1
+        ReDim mTableauRapportMétéo(nbEnregsÀCharger - 1)
 
         Dim compteur As Integer = 0
         ' The array index is 0-based while the file record numbers start at n1.
@@ -892,28 +889,28 @@ GestionErreur:
 
             PrintLine(mNoFichRapMétéo)
 
-            Dim DureeDif As Integer
+            Dim températureBase As Integer
 
             If mblnDjCumBase5 Then
-                DureeDif = 5
+                températureBase = 5
                 If cumulDJulienBase5 <> mCODE_VALEUR_NULLE Then
-                    s = ResolveResString(RAP_M_DegrésJoursCumulé(gintLangue), {"|1", CStr(DureeDif)}) & _
+                    s = ResolveResString(RAP_M_DegrésJoursCumulé(gintLangue), {"|1", CStr(températureBase)}) & _
                         Format(cumulDJulienBase5, "0.0") & " " & _
                         RAP_O_DegrésJoursAbrégé(gintLangue)
                 Else
-                    s = ResolveResString(RAP_M_DegrésJoursCumulé(gintLangue), {"|1", CStr(DureeDif)})
+                    s = ResolveResString(RAP_M_DegrésJoursCumulé(gintLangue), {"|1", CStr(températureBase)})
                 End If
                 PrintLine(mNoFichRapMétéo, s)
             End If
 
             If mblnDjCumBase10 Then
-                DureeDif = 10
+                températureBase = 10
                 If cumulDJulienBase10 <> mCODE_VALEUR_NULLE Then
-                    s = ResolveResString(RAP_M_DegrésJoursCumulé(gintLangue), {"|1", CStr(DureeDif)}) & _
+                    s = ResolveResString(RAP_M_DegrésJoursCumulé(gintLangue), {"|1", CStr(températureBase)}) & _
                         Format(cumulDJulienBase10, "0.0") & " " & _
                         RAP_O_DegrésJoursAbrégé(gintLangue)
                 Else
-                    s = ResolveResString(RAP_M_DegrésJoursCumulé(gintLangue), {"|1", CStr(DureeDif)})
+                    s = ResolveResString(RAP_M_DegrésJoursCumulé(gintLangue), {"|1", CStr(températureBase)})
                 End If
                 PrintLine(mNoFichRapMétéo, s)
             End If
