@@ -173,15 +173,14 @@ Module ModuleRapportSynthèse
 
         Dim blnSuccès As Boolean, blnFichierTmpOuvertAvecSuccès As Boolean
         Dim blnTableauAContientDonnées As Boolean
-        Dim blnInverseHtoTsiTmaxInf0 As Boolean, blnUtiliserTsiHinf0OuHsup3xTsup10 As Boolean
-        Dim blnNormales As Boolean
+        Dim blnMétéo As Boolean, blnPrévMétéo As Boolean
         Dim enrDonnée As enrInsecteDjOuPhénologieFichTmp
         Dim noFichTmp As Integer
         Dim pathEtNomFichTmp As String = vbNullString
         Dim retour As Array
         Dim i As Integer, j As Integer
         Dim intIndex As Integer
-        Dim intJJOuHeurePeutÊtreNon0 As Integer
+        Dim intHreDébutModèle As Integer
 
         Dim tempMinDeTableauA() As Single
         Dim tempMaxDeTableauA() As Single
@@ -200,10 +199,9 @@ Module ModuleRapportSynthèse
         Dim stationsNew() As stationMétéo
         tempMaxDeTableauA = Nothing
         tempMinDeTableauA = Nothing
-        blnInverseHtoTsiTmaxInf0 = True
-        blnUtiliserTsiHinf0OuHsup3xTsup10 = True
-        blnNormales = bNormales
-        intJJOuHeurePeutÊtreNon0 = 0
+        blnMétéo = True
+        blnPrévMétéo = True
+        intHreDébutModèle = 0
         intIndex = 0
         stationsNew = Nothing
 
@@ -217,7 +215,7 @@ Module ModuleRapportSynthèse
 
             If blnFichierTmpOuvertAvecSuccès = True Then
 
-                RemplirTableauA(blnInverseHtoTsiTmaxInf0, blnUtiliserTsiHinf0OuHsup3xTsup10, blnNormales, i, dateDébutModèle, intJJOuHeurePeutÊtreNon0)
+                RemplirTableauA(blnMétéo, blnPrévMétéo, bNormales, i, dateDébutModèle, intHreDébutModèle)
 
                 blnTableauAContientDonnées = TableauAContientDonnées()
 
@@ -401,7 +399,7 @@ Module ModuleRapportSynthèse
 
         Dim blnSuccès As Boolean, blnFichierTmpOuvertAvecSuccès As Boolean
         Dim blnTableauAContientDonnées As Boolean
-        Dim blnRelocaliserDérivéeEntrePasDeTempsAdjacents As Boolean, blnCalculerTangenteHyperbolique As Boolean
+        Dim blnMétéo As Boolean, blnPrévMétéo As Boolean
         Dim blnNormales As Boolean
         Dim bErreur As Boolean
         Dim enrDonnée As enrPommierBrunisFichTmp
@@ -412,7 +410,7 @@ Module ModuleRapportSynthèse
         Dim i As Integer, j As Integer
         Dim snglesValeurs() As Single
         Dim intIndex As Integer
-        Dim intJJDeuxièmePériodeEstMoinsUn As Integer
+        Dim intHreDébutModèle As Integer
         Dim tempMaxDeTableauA() As Single
         Dim tempMinDeTableauA() As Single
         Dim datesDeTableauA() As Date
@@ -430,10 +428,10 @@ Module ModuleRapportSynthèse
         tempMaxDeTableauA = Nothing
         tempMinDeTableauA = Nothing
         snglesRadSolaire = Nothing
-        blnRelocaliserDérivéeEntrePasDeTempsAdjacents = True
-        blnCalculerTangenteHyperbolique = True
+        blnMétéo = True
+        blnPrévMétéo = True
         blnNormales = False
-        intJJDeuxièmePériodeEstMoinsUn = 0
+        intHreDébutModèle = 0
         intIndex = 0
         stationsNew = Nothing
 
@@ -445,7 +443,7 @@ Module ModuleRapportSynthèse
 
             If blnFichierTmpOuvertAvecSuccès = True Then
 
-                RemplirTableauA(blnRelocaliserDérivéeEntrePasDeTempsAdjacents, blnCalculerTangenteHyperbolique, blnNormales, i, dateDébutModèle, intJJDeuxièmePériodeEstMoinsUn)
+                RemplirTableauA(blnMétéo, blnPrévMétéo, blnNormales, i, dateDébutModèle, intHreDébutModèle)
 
                 blnTableauAContientDonnées = TableauAContientDonnées()
 
@@ -566,7 +564,7 @@ ERREUR:
         Dim i As Integer, j As Integer
         Dim snglesValeurs() As Single
         Dim datesDeTableauA() As Date
-        Dim blnRelocaliserDérivéeEntrePasDeTempsAdjacents As Boolean, blnCalculerTangenteHyperbolique As Boolean
+        Dim blnMétéo As Boolean, blnPrévMétéo As Boolean
         Dim tempMaxDeTableauA() As Single, tempMinDeTableauA() As Single, tempMoyDeTableauA() As Single
 
         Dim intIndex As Integer
@@ -584,8 +582,8 @@ ERREUR:
         tempMaxDeTableauA = Nothing
         tempMinDeTableauA = Nothing
         tempMoyDeTableauA = Nothing
-        blnRelocaliserDérivéeEntrePasDeTempsAdjacents = True
-        blnCalculerTangenteHyperbolique = True
+        blnMétéo = True
+        blnPrévMétéo = True
         blnSuccès = False
         intIndex = 0
         stationsNew = Nothing
@@ -598,7 +596,7 @@ ERREUR:
 
             If blnFichierTmpOuvertAvecSuccès = True Then
 
-                RemplirTableauA(blnRelocaliserDérivéeEntrePasDeTempsAdjacents, blnCalculerTangenteHyperbolique, bNormales, i, dateDébutModèle, hreDébutModèle)
+                RemplirTableauA(blnMétéo, blnPrévMétéo, bNormales, i, dateDébutModèle, hreDébutModèle)
 
                 blnTableauAContientDonnées = TableauAContientDonnées()
 
@@ -692,14 +690,13 @@ ERREUR:
 
         Dim blnSuccès As Boolean, blnFichierTmpOuvertAvecSuccès As Boolean
         Dim blnTableauAContientDonnées As Boolean
-        Dim blnNormales As Boolean
         Dim enrDonnée As enrPommierTavAacIrdaRapSyntFichTmp
         Dim noFichTmp As Integer
         Dim pathEtNomFichTmp As String = vbNullString
         Dim quotToutesLesQuotesDeTableauA() As String
         Dim i As Integer, j As Integer
         Dim datesDeTableauA() As Date
-        Dim blnRelocaliserDérivéeEntrePasDeTempsAdjacents As Boolean, blnCalculerTangenteHyperbolique As Boolean
+        Dim blnMétéo As Boolean, blnPrévMétéo As Boolean
         Dim tempMaxDeTableauA() As Single, tempMinDeTableauA() As Single, tempMoyDeTableauA() As Single
         Dim humRelDeTableauA() As Single, précipDeTableauA() As Single, vitesseVentDeTableauA() As Single
         Dim hreMinDébutPluieDeTableauA() As Short
@@ -731,9 +728,8 @@ ERREUR:
         mouilFeuilIndiceDeTableauA = Nothing
         mouilFeuilNbMinutesDeTableauA = Nothing
 
-        blnRelocaliserDérivéeEntrePasDeTempsAdjacents = True
-        blnCalculerTangenteHyperbolique = True
-        blnNormales = bNormales
+        blnMétéo = True
+        blnPrévMétéo = True
         intIndex = 0
         stationsNew = Nothing
 
@@ -745,7 +741,7 @@ ERREUR:
 
             If blnFichierTmpOuvertAvecSuccès = True Then
 
-                RemplirTableauA(blnRelocaliserDérivéeEntrePasDeTempsAdjacents, blnCalculerTangenteHyperbolique, blnNormales, i, dateDébutModèle, hreDébutModèle)
+                RemplirTableauA(blnMétéo, blnPrévMétéo, bNormales, i, dateDébutModèle, hreDébutModèle)
                 ' Runs before the data check and the transfers, so the rain-start column copied
                 ' below already carries the replacements.
                 RemplacerHreMinDébutPluieManquantDansTableauA()
@@ -872,7 +868,7 @@ ERREUR:
         Dim quotToutesLesQuotesDeTableauA() As String
         Dim i As Integer, j As Integer, k As Integer
         Dim datesDeTableauA() As Date
-        Dim blnRelocaliserDérivéeEntrePasDeTempsAdjacents As Boolean, blnCalculerTangenteHyperbolique As Boolean
+        Dim blnMétéo As Boolean, blnPrévMétéo As Boolean
         Dim tempMoyDeTableauA() As Single, humRelDeTableauA() As Single, précipDeTableauA() As Single
         Dim intIndex As Integer
         Dim stationsNew() As stationMétéo
@@ -895,8 +891,8 @@ ERREUR:
         humRelDeTableauA = Nothing
         précipDeTableauA = Nothing
 
-        blnRelocaliserDérivéeEntrePasDeTempsAdjacents = True
-        blnCalculerTangenteHyperbolique = True
+        blnMétéo = True
+        blnPrévMétéo = True
         blnNormales = False
 
         blnSuccès = False
@@ -911,7 +907,7 @@ ERREUR:
 
             If blnFichierTmpOuvertAvecSuccès = True Then
 
-                RemplirTableauA(blnRelocaliserDérivéeEntrePasDeTempsAdjacents, blnCalculerTangenteHyperbolique, blnNormales, i, dateDébutModèle, hreDébutModèle)
+                RemplirTableauA(blnMétéo, blnPrévMétéo, blnNormales, i, dateDébutModèle, hreDébutModèle)
 
                 blnTableauAContientDonnées = TableauAContientDonnées()
 
@@ -1034,7 +1030,7 @@ ERREUR:
         Dim i As Integer, j As Integer
         Dim datesDeTableauA() As Date
         Dim sngDensité As Single
-        Dim blnRelocaliserDérivéeEntrePasDeTempsAdjacents As Boolean, blnCalculerTangenteHyperbolique As Boolean
+        Dim blnMétéo As Boolean, blnPrévMétéo As Boolean
         Dim blnNormales As Boolean
         Dim tempMaxDeTableauA() As Single, tempMinDeTableauA() As Single, précipDeTableauA() As Single
         Dim intIndex As Integer
@@ -1056,8 +1052,8 @@ ERREUR:
         tempMinDeTableauA = Nothing
         précipDeTableauA = Nothing
 
-        blnRelocaliserDérivéeEntrePasDeTempsAdjacents = True
-        blnCalculerTangenteHyperbolique = True
+        blnMétéo = True
+        blnPrévMétéo = True
         blnNormales = False
         intIndex = 0
         stationsNew = Nothing
@@ -1071,7 +1067,7 @@ ERREUR:
 
             If blnFichierTmpOuvertAvecSuccès = True Then
 
-                RemplirTableauA(blnRelocaliserDérivéeEntrePasDeTempsAdjacents, blnCalculerTangenteHyperbolique, blnNormales, i, dateDébutModèle, hreDébutModèle)
+                RemplirTableauA(blnMétéo, blnPrévMétéo, blnNormales, i, dateDébutModèle, hreDébutModèle)
 
                 blnTableauAContientDonnées = TableauAContientDonnées()
 
@@ -1216,10 +1212,7 @@ ERREUR:
 
 ERREUR:
 
-        Dim intErrNumber As Integer
-        intErrNumber = Err.Number
-
-        Select Case intErrNumber
+        Select Case Err.Number
 
             Case 53 ' Fichier inexistant.
 
@@ -1256,9 +1249,9 @@ ERREUR:
         Dim bd As dao.Database = Nothing
         Dim rst As dao.Recordset = Nothing
         Dim strMsg As String
-        Dim intNbStationsDuGroupe As Integer
+        Dim intNbGroupesSélectionnés As Integer
         Dim strNomStation As String
-        Dim intNbStationsDeLaStation As Integer
+        Dim intNbStationsSélectionnées As Integer
 
         Erase mTabStationsPourRapSynthèse
 
@@ -1270,18 +1263,18 @@ ERREUR:
         blnSuccès = OuvrirBdCipra(bd) : If blnSuccès = False Then Exit Function
 
         If gstrNomsGroupesStationsMétéoSélectionnés Is Nothing Then
-            intNbStationsDuGroupe = 0
+            intNbGroupesSélectionnés = 0
         Else
-            intNbStationsDuGroupe = gstrNomsGroupesStationsMétéoSélectionnés.GetLength(0)
+            intNbGroupesSélectionnés = gstrNomsGroupesStationsMétéoSélectionnés.GetLength(0)
         End If
 
         If gstrNomsStationsMétéoSélectionnées Is Nothing Then
-            intNbStationsDeLaStation = 0
+            intNbStationsSélectionnées = 0
         Else
-            intNbStationsDeLaStation = gstrNomsStationsMétéoSélectionnées.GetLength(0)
+            intNbStationsSélectionnées = gstrNomsStationsMétéoSélectionnées.GetLength(0)
         End If
 
-        If intNbStationsDuGroupe > 0 Then
+        If intNbGroupesSélectionnés > 0 Then
 
             For i = LBound(gstrNomsGroupesStationsMétéoSélectionnés) To UBound(gstrNomsGroupesStationsMétéoSélectionnés)
 
@@ -1388,7 +1381,7 @@ ERREUR:
 
         End If
 
-        If intNbStationsDeLaStation > 0 Then
+        If intNbStationsSélectionnées > 0 Then
 
             Dim bTrouvéStation As Boolean
 
@@ -1461,12 +1454,12 @@ ERREUR:
         FermerBdCipra(bd)
 
         If mTabStationsPourRapSynthèse Is Nothing Then
-            intNbStationsDeLaStation = 0
+            intNbStationsSélectionnées = 0
         Else
-            intNbStationsDeLaStation = mTabStationsPourRapSynthèse.GetLength(0)
+            intNbStationsSélectionnées = mTabStationsPourRapSynthèse.GetLength(0)
         End If
 
-        If intNbStationsDeLaStation > 0 Then
+        If intNbStationsSélectionnées > 0 Then
             InitTabStationsPourRapSynthèse = True
         Else
             strMsg = RAPPORT_SYNTHÈSE_Msg3(gintLangue)
@@ -1755,7 +1748,7 @@ ERREUR:
 
         Dim blnSuccès As Boolean
         Dim arlListeOrganismes As New Collection
-        Dim clsOrg As EnumOrganisme
+        Dim noOrganisme As EnumOrganisme
         Dim intOrganisme As Integer
 
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
@@ -1814,9 +1807,9 @@ ERREUR:
         Dim blnDonnéePommier As Boolean
         blnDonnéePommier = False
 
-        For Each clsOrg In arlListeOrganismes
+        For Each noOrganisme In arlListeOrganismes
 
-            Select Case clsOrg
+            Select Case noOrganisme
                 ' The degree-day legend is printed only when at least one degree-day model is
                 ' selected. Browning alone does not trigger it.
                 Case EnumOrganisme.gintPOMMIER_CARPO, EnumOrganisme.gintPOMMIER_HOPLOCAMPE, EnumOrganisme.gintPOMMIER_MINEUSEMARB, EnumOrganisme.gintPOMMIER_MOUCHE, EnumOrganisme.gintPOMMIER_NOCTUELLEFRUITVERT, EnumOrganisme.gintPOMMIER_PUNAISETER, EnumOrganisme.gintPOMMIER_SÉSIECORNOUILLER, EnumOrganisme.gintPOMMIER_TÉTRAROU, EnumOrganisme.gintPOMMIER_TORDBANDESOBL, EnumOrganisme.gintPOMMIER_TORDBANDESROU, EnumOrganisme.gintPOMMIER_TORD, EnumOrganisme.gintPOMMIER_TORD_ORIENT_PÊCHER_MICH, EnumOrganisme.gintPOMMIER_MCINTOSH_PHÉNO_DJ
@@ -1836,16 +1829,16 @@ ERREUR:
             gFormExécutionAutomatique.ProgressBar1.Minimum = 0
             gFormExécutionAutomatique.ProgressBar1.Maximum = arlListeOrganismes.Count
 
-            For Each clsOrg In arlListeOrganismes
+            For Each noOrganisme In arlListeOrganismes
 
                 intOrganisme = intOrganisme + 1
                 gFormExécutionAutomatique.ProgressBar1.Value = intOrganisme
-                gFormExécutionAutomatique.Label2.Text = NomOrganisme(clsOrg) & "..."
+                gFormExécutionAutomatique.Label2.Text = NomOrganisme(noOrganisme) & "..."
                 Application.DoEvents()
                 System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
                 gFormExécutionAutomatique.Refresh()
 
-                ÉcrireTexteDansFichierLog(NomOrganisme(clsOrg) & "...")
+                ÉcrireTexteDansFichierLog(NomOrganisme(noOrganisme) & "...")
                 ÉcrireSéparateurMsgDansFichierLog()
 
                 ' Each Calculer function shrinks gTabStationsMétéoChoisies to the stations that
@@ -1862,7 +1855,7 @@ ERREUR:
                     gTabStationsMétéoChoisies(x) = mTabStationsPourRapSynthèse(x)
                 Next x
 
-                gintOrganisme = clsOrg
+                gintOrganisme = noOrganisme
                 MainGraphEtRapport()
 
             Next
@@ -2135,8 +2128,6 @@ ERREUR:
 
             intNoFichTmp = ObtenirNuméroFichierTmpNiveauGlobal(i)
             Seek(intNoFichTmp, lngNoLigne)
-            Dim stbPrev As String
-            stbPrev = Nothing
 
             ' The window is taken from the first station's file only and then applied to every
             ' station. Other stations get blank cells for the days they lack. The scan stops on
@@ -2145,8 +2136,7 @@ ERREUR:
 
                 FileGet(intNoFichTmp, varEnregistrementTmp, lngNoLigne)
                 enrDonnée = varEnregistrementTmp
-                stbPrev = enrDonnée.codeDonnée
-                Select Case stbPrev
+                Select Case enrDonnée.codeDonnée
                     Case "P"
                         If blnEntamerRecherchePomme = False Then
                             lngNoLigneDébutReportPomme = lngNoLigne - 1
@@ -2336,17 +2326,14 @@ ERREUR:
             intNoFichTmp = ObtenirNuméroFichierTmpNiveauGlobal(i)
             Seek(intNoFichTmp, lngNoLigne)
 
-            Dim stbPrev As String
-
             ' Same window rule as the degree-day report: five records before the first non-"M"
             ' record, through the second "N" record.
             Do While EOF(intNoFichTmp) = False
 
                 FileGet(intNoFichTmp, varEnregistrementTmp, lngNoLigne)
                 enrDonnée = varEnregistrementTmp
-                stbPrev = enrDonnée.codeDonnée
 
-                Select Case stbPrev
+                Select Case enrDonnée.codeDonnée
                     Case "P"
                         If blnEntamerRecherchePomme = False Then
                             lngNoLigneDébutReportPomme = lngNoLigne - 1
@@ -2591,7 +2578,6 @@ ERREUR:
         Dim intNoFichTmp As Integer
         Dim strLigne1 As String, strLigne2 As String, strLigne3 As String, strLigne4 As String, strLigne5 As String
         Dim strPoche As String
-        Dim strPoche2 As String
         Dim lngNbEnregsTot As Long
         Dim lngNoLigne As Long
         Dim lngNoLigneDébutInfectionEnCours As Long
@@ -2621,8 +2607,7 @@ ERREUR:
         dateCui_Microsoft = New Date(1899, 12, 30)
 
         PrintLine(noFichRapSynthèse, NomCulture(gintCulture) & "/" & NomOrganisme(gintOrganisme))
-        strPoche2 = CULTUREFRM_optCalculMouillure1(gintLangue)
-        PrintLine(noFichRapSynthèse, strPoche2)
+        PrintLine(noFichRapSynthèse, CULTUREFRM_optCalculMouillure1(gintLangue))
 
         If blnDonnéesDisponibles = True Then
 
@@ -2967,8 +2952,6 @@ ERREUR:
 
             intNoFichTmp = ObtenirNuméroFichierTmpNiveauGlobal(i)
             Seek(intNoFichTmp, lngNoLigne)
-            Dim stbPrev As String
-            stbPrev = Nothing
 
             ' Same window rule as the degree-day report: five records before the first non-"M"
             ' record, through the second "N" record.
@@ -2976,8 +2959,7 @@ ERREUR:
 
                 FileGet(intNoFichTmp, varEnregistrementTmp, lngNoLigne)
                 enrDonnée = varEnregistrementTmp
-                stbPrev = enrDonnée.codeDonnée
-                Select Case stbPrev
+                Select Case enrDonnée.codeDonnée
                     Case "P"
                         If blnEntamerRecherchePomme = False Then
                             lngNoLigneDébutReportPomme = lngNoLigne - 1
