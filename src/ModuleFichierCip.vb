@@ -30,7 +30,7 @@ Module ModuleFichierCip
 		If Dir(pathEtNomFich, FileAttribute.Normal) = "" Then
 			strMessage = pathEtNomFich & " " & ResolveResString(NOM_STATION_PARENTHÈSES_Msg1(gintLangue), "|1", nomStation)
 			strMessage = strMessage & vbCrLf & MSG_FICHIER_INEXISTANT(gintLangue)
-			ÉcrireTexteDansFichierLog((strMessage))
+			ÉcrireTexteDansFichierLog(strMessage)
 			ÉcrireSéparateurMsgDansFichierLog()
 			OuvrirFichierCipEnLecture = False
 			Exit Function
@@ -40,7 +40,7 @@ Module ModuleFichierCip
 		If FileLen(pathEtNomFich) = 0 Then
 			strMessage = pathEtNomFich & " " & ResolveResString(NOM_STATION_PARENTHÈSES_Msg1(gintLangue), "|1", nomStation)
 			strMessage = strMessage & vbCrLf & MSG_FICHIER_VIDE(gintLangue)
-			ÉcrireTexteDansFichierLog((strMessage))
+			ÉcrireTexteDansFichierLog(strMessage)
 			ÉcrireSéparateurMsgDansFichierLog()
 			OuvrirFichierCipEnLecture = False
 			Exit Function
@@ -68,9 +68,9 @@ Module ModuleFichierCip
 			strMessage = MSG_ERREUR(gintLangue)
 			strMessage = strMessage & vbCrLf & pathEtNomFich & " " & ResolveResString(NOM_STATION_PARENTHÈSES_Msg1(gintLangue), "|1", nomStation)
 			strMessage = strMessage & vbCrLf & MSG_FICHIER_FORMAT_INCORRECT(gintLangue)
-			ÉcrireTexteDansFichierLog((strMessage))
+			ÉcrireTexteDansFichierLog(strMessage)
 			ÉcrireSéparateurMsgDansFichierLog()
-			FermerFichierCip((noFich))
+			FermerFichierCip(noFich)
 			OuvrirFichierCipEnLecture = False
 			Exit Function
 		End If
@@ -106,9 +106,9 @@ Module ModuleFichierCip
 			strMessage = MSG_ERREUR(gintLangue)
 			strMessage = strMessage & vbCrLf & pathEtNomFich & " " & ResolveResString(NOM_STATION_PARENTHÈSES_Msg1(gintLangue), "|1", nomStation)
 			strMessage = strMessage & vbCrLf & ResolveResString(MSG_FICHIER_NE_CONTIENT_PAS_LA_BONNE_ANNÉE(gintLangue), "|1", CStr(oEntêteCip.année), "|2", CStr(année))
-			ÉcrireTexteDansFichierLog((strMessage))
+			ÉcrireTexteDansFichierLog(strMessage)
 			ÉcrireSéparateurMsgDansFichierLog()
-			FermerFichierCip((noFich))
+			FermerFichierCip(noFich)
 			OuvrirFichierCipEnLecture = False
 			Exit Function
 		End If
@@ -130,7 +130,7 @@ Err_ouvrirFichierCip:
 			strMessage = strMessage & vbCrLf & ResolveResString(MSG_ERREUR_NO(gintLangue), "|1", CStr(Err.Number))
 			strMessage = strMessage & vbCrLf & Err.Description
 		End If
-		ÉcrireTexteDansFichierLog((strMessage))
+		ÉcrireTexteDansFichierLog(strMessage)
 		ÉcrireSéparateurMsgDansFichierLog()
 		OuvrirFichierCipEnLecture = False
 		
@@ -168,9 +168,9 @@ Err_ouvrirFichierCip:
 		If VérifierVersionFichCip(noFich) = False Then
 			' Unlike the read-only open, this message has no error heading and no station name.
 			strMessage = pathEtNomFich & vbCrLf & MSG_FICHIER_FORMAT_INCORRECT(gintLangue)
-			ÉcrireTexteDansFichierLog((strMessage))
+			ÉcrireTexteDansFichierLog(strMessage)
 			ÉcrireSéparateurMsgDansFichierLog()
-			FermerFichierCip((noFich))
+			FermerFichierCip(noFich)
 			OuvrirFichierCipEnLectureÉcriture = False
 			Exit Function
 		End If
@@ -196,9 +196,9 @@ Err_ouvrirFichierCip:
 		
 		If oEntêteCip.année <> année Then
 			strMessage = pathEtNomFich & vbCrLf & ResolveResString(MSG_FICHIER_NE_CONTIENT_PAS_LA_BONNE_ANNÉE(gintLangue), "|1", CStr(oEntêteCip.année), "|2", CStr(année))
-			ÉcrireTexteDansFichierLog((strMessage))
+			ÉcrireTexteDansFichierLog(strMessage)
 			ÉcrireSéparateurMsgDansFichierLog()
-			FermerFichierCip((noFich))
+			FermerFichierCip(noFich)
 			OuvrirFichierCipEnLectureÉcriture = False
 			Exit Function
 		End If
@@ -212,7 +212,7 @@ ErrHandler:
 		strMessage = pathEtNomFich & vbCrLf
 		strMessage = strMessage & ResolveResString(MSG_ERREUR_NO(gintLangue), "|1", CStr(Err.Number)) & vbCrLf
 		strMessage = strMessage & Err.Description
-		ÉcrireTexteDansFichierLog((strMessage))
+		ÉcrireTexteDansFichierLog(strMessage)
 		ÉcrireSéparateurMsgDansFichierLog()
 		OuvrirFichierCipEnLectureÉcriture = False
 		

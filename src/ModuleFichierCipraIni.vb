@@ -116,7 +116,7 @@ Module ModuleFichierCipraIni
 			msgErreur = MSG_ERREUR(gintLangue)
 			msgErreur = msgErreur & vbCrLf & strPathEtNomFichCipraIni
 			msgErreur = msgErreur & vbCrLf & MSG_FICHIER_INEXISTANT(gintLangue)
-			ÉcrireTexteDansFichierLog((msgErreur))
+			ÉcrireTexteDansFichierLog(msgErreur)
 			ÉcrireSéparateurMsgDansFichierLog()
 			FichCipraIniVérifierVersion = False
 			Exit Function
@@ -130,7 +130,7 @@ Module ModuleFichierCipraIni
 				msgErreur = MSG_ERREUR(gintLangue)
 				msgErreur = msgErreur & vbCrLf & strPathEtNomFichCipraIni
 				msgErreur = msgErreur & vbCrLf & MSG_FICHIER_FORMAT_NON_RECONNU(gintLangue)
-				ÉcrireTexteDansFichierLog((msgErreur))
+				ÉcrireTexteDansFichierLog(msgErreur)
 				ÉcrireSéparateurMsgDansFichierLog()
 				FichCipraIniVérifierVersion = False
 			End If
@@ -140,10 +140,8 @@ Module ModuleFichierCipraIni
 	
 	Private Function PathEtNomFichierCipraIni() As String
 		
-		Dim strResult As String
 		' The settings file sits in the folder held by gstrDossierFichCipraIniEtCipraMdb.
-		strResult = System.IO.Path.Combine(gstrDossierFichCipraIniEtCipraMdb, mNOM_FICH_CIPRA_INI)
-		PathEtNomFichierCipraIni = strResult
+		PathEtNomFichierCipraIni = System.IO.Path.Combine(gstrDossierFichCipraIniEtCipraMdb, mNOM_FICH_CIPRA_INI)
 		
 	End Function
 End Module

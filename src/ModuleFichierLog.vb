@@ -20,28 +20,22 @@ Module ModuleFichierLog
 
     Public Sub ÉcrireDateHeureDansFichierLog()
 
-        Dim msg As String
         ' The leading line break leaves a blank line before each timestamp.
-        msg = vbCrLf & Format(Now, "yyyy-MM-dd HH:mm:ss")
-        ÉcrireTexteDansFichierLog(msg)
+        ÉcrireTexteDansFichierLog(vbCrLf & Format(Now, "yyyy-MM-dd HH:mm:ss"))
 
     End Sub
 
     Public Sub ÉcrireSéparateurFinSessionDansFichierLog()
 
-        Dim msg As String
-        msg = mSÉPARATEUR_FIN_SESSION
-        ÉcrireTexteDansFichierLog(msg)
+        ÉcrireTexteDansFichierLog(mSÉPARATEUR_FIN_SESSION)
 
     End Sub
 
 
     Public Sub ÉcrireSéparateurMsgDansFichierLog()
 
-        Dim msg As String
         ' An empty message produces an empty line that separates entries.
-        msg = ""
-        ÉcrireTexteDansFichierLog(msg)
+        ÉcrireTexteDansFichierLog("")
 
     End Sub
 
@@ -72,7 +66,7 @@ Module ModuleFichierLog
 
         ' FileOpen raises an error instead of returning a status, so the handler below builds the
         ' message.
-        On Error GoTo Err_Renamed
+        On Error GoTo Err_OuvrirFichierLog
 
         'Ouvrir le fichier en mode Append
         FileOpen(mNoFichLog, pathEtNomFichLog, OpenMode.Append, OpenAccess.Write)
@@ -81,7 +75,7 @@ Module ModuleFichierLog
 
         Return True
 
-Err_Renamed:
+Err_OuvrirFichierLog:
         Select Case Err.Number
             ' Runtime error 70 is permission denied, for example when the file is locked or
             ' read-only.
@@ -98,10 +92,10 @@ Err_Renamed:
 
     Private Function PathEtNomFichierLog() As String
 
-        Dim pathEtNomFichIni As String
-        pathEtNomFichIni = CheminPourLesDonnéesDeLApplication()
-        pathEtNomFichIni = System.IO.Path.Combine(pathEtNomFichIni, gNOM_FICH_LOG)
-        Return pathEtNomFichIni
+        Dim pathEtNomFichLog As String
+        pathEtNomFichLog = CheminPourLesDonnéesDeLApplication()
+        pathEtNomFichLog = System.IO.Path.Combine(pathEtNomFichLog, gNOM_FICH_LOG)
+        Return pathEtNomFichLog
 
     End Function
 

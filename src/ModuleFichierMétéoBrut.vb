@@ -37,7 +37,7 @@ Module ModuleFichierMétéoBrut
         'Prendre le prochain fichier disponible
         noFich = FreeFile()
 
-        On Error GoTo Err_Renamed
+        On Error GoTo Err_OuvrirFichierMétéoBrut
 
         'Ouvrir le fichier en mode lecture
         FileOpen(noFich, pathEtNomFich, OpenMode.Input, OpenAccess.Read, OpenShare.LockWrite)
@@ -46,7 +46,7 @@ Module ModuleFichierMétéoBrut
 
         Return True
 
-Err_Renamed:
+Err_OuvrirFichierMétéoBrut:
         ' Error 70 is permission denied; all other errors are logged with their number and
         ' description.
         If Err.Number = 70 Then

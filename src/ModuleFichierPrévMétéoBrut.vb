@@ -30,7 +30,7 @@ Module ModuleFichierPrévMétéoBrut
         Else
             noFich = FreeFile()
 
-            On Error GoTo ErreurOpenDB
+            On Error GoTo ErreurOpen
 
             ' Input mode reads the file as text. LockWrite lets other processes read it but not
             ' write it while it is open.
@@ -43,7 +43,7 @@ Module ModuleFichierPrévMétéoBrut
         End If
 
 ' This is reached only when FileOpen fails, because the success path returns just above.
-ErreurOpenDB:
+ErreurOpen:
         ' Error 70 means permission denied, such as a file locked for writing by another process.
         If Err().Number = 70 Then
             msg = pathEtNomFich & vbNewLine & MSG_FICHIER_ACCÈS_REFUSÉ(gintLangue)

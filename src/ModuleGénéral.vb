@@ -265,10 +265,10 @@ Module ModuleGénéral
                 ÉcrireSéparateurMsgDansFichierLog()
                 Return False
             End If
-            ' ChDir is used only to test that the folder exists; a failure jumps to L0, which logs
-            ' the error and returns False. The error trap is cleared before the next ChDir, which
-            ' restores the current directory to the program folder.
-            On Error GoTo L0
+            ' ChDir is used only to test that the folder exists; a failure jumps to
+            ' ErreurDossierCipra, which logs the error and returns False. The error trap is cleared
+            ' before the next ChDir, which restores the current directory to the program folder.
+            On Error GoTo ErreurDossierCipra
             ChDir(gstrDossierFichCipraIniEtCipraMdb)
             On Error GoTo 0
             ChDir(gstrDossierPrincipal)
@@ -286,8 +286,9 @@ Module ModuleGénéral
                 ÉcrireSéparateurMsgDansFichierLog()
                 Return False
             End If
-            ' Same existence test as above for the years folder, with errors sent to L1.
-            On Error GoTo L1
+            ' Same existence test as above for the years folder, with errors sent to
+            ' ErreurDossierAnnées.
+            On Error GoTo ErreurDossierAnnées
             ChDir(gstrDossierPrincipalAnnées)
             On Error GoTo 0
             ChDir(gstrDossierPrincipal)
@@ -304,8 +305,9 @@ Module ModuleGénéral
                 ÉcrireSéparateurMsgDansFichierLog()
                 Return False
             End If
-            ' Same existence test as above for the normals folder, with errors sent to L2.
-            On Error GoTo L2
+            ' Same existence test as above for the normals folder, with errors sent to
+            ' ErreurDossierNormales.
+            On Error GoTo ErreurDossierNormales
             ChDir(gstrDossierFichNormales)
             On Error GoTo 0
             ChDir(gstrDossierPrincipal)
@@ -453,9 +455,9 @@ manque_une_station:
         If gblnModeAutomatique Then
             ' The output folder is named after the current year. CreateDirectory also creates
             ' missing parent folders and does nothing if the folder already exists, so a failure
-            ' here comes from access or path errors and is sent to L3.
+            ' here comes from access or path errors and is sent to ErreurCréationDossierAnnée.
             gstrDossierAnnée = Path.Combine(gstrDossierPrincipalAnnées, CStr(ANNÉE_COURANTE))
-            On Error GoTo L3
+            On Error GoTo ErreurCréationDossierAnnée
             System.IO.Directory.CreateDirectory(gstrDossierAnnée)
             On Error GoTo 0
         End If
@@ -470,7 +472,7 @@ manque_une_station:
 
 ' The handlers below are reached only through On Error. Each one logs a message and returns False;
 ' placing them after Return True keeps normal flow from falling into them.
-L0:
+ErreurDossierCipra:
         strMessage = MSG_ERREUR(gintLangue)
         strMessage &= vbCrLf & (gstrDossierFichCipraIniEtCipraMdb) & vbCrLf & (MSG_DOSSIER_INEXISTANT(gintLangue))
         strMessage &= vbCrLf & (MSG_VEUILLEZ_DÉMARRER_Msg1(gintLangue))
@@ -478,7 +480,7 @@ L0:
         ÉcrireSéparateurMsgDansFichierLog()
         Return False
 
-L1:
+ErreurDossierAnnées:
         strMessage = MSG_ERREUR(gintLangue)
         strMessage &= vbCrLf & (gstrDossierPrincipalAnnées) & vbCrLf & (MSG_DOSSIER_INEXISTANT(gintLangue))
         strMessage &= vbCrLf & (MSG_VEUILLEZ_DÉMARRER_Msg2(gintLangue))
@@ -486,7 +488,7 @@ L1:
         ÉcrireSéparateurMsgDansFichierLog()
         Return False
 
-L2:
+ErreurDossierNormales:
         strMessage = MSG_ERREUR(gintLangue)
         strMessage &= vbCrLf & (gstrDossierFichNormales) & vbCrLf & (MSG_DOSSIER_INEXISTANT(gintLangue))
         strMessage &= vbCrLf & (MSG_VEUILLEZ_DÉMARRER_Msg3(gintLangue))
@@ -494,7 +496,7 @@ L2:
         ÉcrireSéparateurMsgDansFichierLog()
         Return False
 
-L3:
+ErreurCréationDossierAnnée:
         strMessage = MSG_ERREUR(gintLangue)
         ' "|1" is replaced by the error number, and the error description follows on the next
         ' line.
@@ -631,16 +633,16 @@ L3:
     ''' </summary>
     Function DateHeureDuSystème() As String
 
-        Dim antenant As Date
+        Dim maintenant As Date
 
-        antenant = Now
+        maintenant = Now
 
         If gintLangue = FRANCAIS Then
-            DateHeureDuSystème = antenant.Day & " " & MoisEnLettresAbrégé(antenant.Month) & " " & antenant.Year _
-                & Space(2) & Format(antenant, "HH:mm:ss")
+            DateHeureDuSystème = maintenant.Day & " " & MoisEnLettresAbrégé(maintenant.Month) & " " & maintenant.Year _
+                & Space(2) & Format(maintenant, "HH:mm:ss")
         ElseIf gintLangue = ENGLISH Then
-            DateHeureDuSystème = MoisEnLettresAbrégé(antenant.Month) & " " & antenant.Day & " " & antenant.Year _
-                & Space(2) & Format(antenant, "HH:mm:ss")
+            DateHeureDuSystème = MoisEnLettresAbrégé(maintenant.Month) & " " & maintenant.Day & " " & maintenant.Year _
+                & Space(2) & Format(maintenant, "HH:mm:ss")
         Else
             DateHeureDuSystème = "ERREUR"
         End If
@@ -735,11 +737,8 @@ L3:
 
     Sub CréerDossierPourLesDonnéesDeLApplication()
 
-        Dim dossierCréerPourLesDonnéesDeLApplication As String
-
-        dossierCréerPourLesDonnéesDeLApplication = CheminPourLesDonnéesDeLApplication()
         ' Creates every missing level of that path and does nothing if it already exists.
-        System.IO.Directory.CreateDirectory(dossierCréerPourLesDonnéesDeLApplication)
+        System.IO.Directory.CreateDirectory(CheminPourLesDonnéesDeLApplication())
 
     End Sub
 
@@ -865,14 +864,11 @@ FIN:
 
     Private Function MessageSyntaxeLigneDeCommande() As String
 
-        Dim msgErreur As String
-
-        msgErreur = MSG_SYNTAXE_COMMANDE_a(gintLangue) & vbCrLf & _
+        MessageSyntaxeLigneDeCommande = MSG_SYNTAXE_COMMANDE_a(gintLangue) & vbCrLf & _
                     MSG_SYNTAXE_COMMANDE_b(gintLangue) & vbCrLf & vbCrLf & _
                     MSG_SYNTAXE_COMMANDE_c(gintLangue) & vbCrLf & _
                     MSG_SYNTAXE_COMMANDE_d(gintLangue) & vbCrLf & _
                     MSG_SYNTAXE_COMMANDE_e(gintLangue)
-        MessageSyntaxeLigneDeCommande = msgErreur
 
     End Function
 
