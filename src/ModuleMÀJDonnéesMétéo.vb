@@ -186,10 +186,10 @@ Module ModuleMÀJDonnéesMétéo
         ' data is already complete, when the line is not found, or when the found line is
         ' malformed.
         Dim trouvé As Boolean
-        Dim drapeau As Boolean
+        Dim ligneComplète As Boolean
         Dim i, j As Integer
         Dim noAnnée, noJour, noHre, hre As Integer
-        Dim noAnnéeCour, noJourCour, noHreCour, noHreCour2 As Integer
+        Dim noAnnéeCour, noJourCour, noHreCour, noHreCourFormatBrut As Integer
         Dim dateTemp As Date
         Dim startDateAnnéeCour As Date = Nothing, endDateAnnéeCour As Date = Nothing
         Dim enr As ModuleGénéral.enrEntêteFichMétéoCipra = Nothing
@@ -245,9 +245,9 @@ Module ModuleMÀJDonnéesMétéo
         End If
 
         'Convertir l'heure recherchée au format fichMétéoBrut
-        noHreCour2 = noHreCour
+        noHreCourFormatBrut = noHreCour
         ' Raw lines give the hour times 100, so hour 7 is searched as 700 and hour 0 as 0.
-        ConvertirHreFormatCipraAFichMétéoBrut(noHreCour2)
+        ConvertirHreFormatCipraAFichMétéoBrut(noHreCourFormatBrut)
 
         '-------------------------------------------------------------------
         'Créer le tableau des index des lignes de fichMétéoBrut jusqu'à la
@@ -299,7 +299,7 @@ Module ModuleMÀJDonnéesMétéo
                                         ' 100.
                                         If noAnnée = noAnnéeCour And _
                                             noJour = noJourCour And _
-                                            noHre = noHreCour2 Then
+                                            noHre = noHreCourFormatBrut Then
                                             trouvé = True
                                             pIndiceProchaineDonnée = j
                                             Exit Do
@@ -341,13 +341,13 @@ Module ModuleMÀJDonnéesMétéo
             ' accepted as the starting point.
             If NbVirgulesDsLigne(ligne) = 22 Then
                 If NbDonnéesValidesDsLigne(ligne) = NB_NORMAL_DE_DONNÉES_DS_UNE_LIGNE Then
-                    drapeau = True
-                Else : drapeau = False
+                    ligneComplète = True
+                Else : ligneComplète = False
                 End If
             Else
-                drapeau = False
+                ligneComplète = False
             End If
-            If drapeau = True Then
+            If ligneComplète = True Then
                 ChercheProchaineDonnée = True
             Else
                 msg = Combine(gstrDossierAnnée, mTabStationsPourMÀJDonnéesMétéo(mNoStation).nomFichMétéoDownloadé) & vbCrLf & _
@@ -408,7 +408,7 @@ Module ModuleMÀJDonnéesMétéo
             ' Otherwise the wanted hour is absent from the raw file. The message shows it as year,
             ' day and hour in raw units.
             msg = Combine(gstrDossierAnnée, mTabStationsPourMÀJDonnéesMétéo(mNoStation).nomFichMétéoDownloadé) & vbCrLf & _
-                MÀJ_Msg1(gintLangue) & noAnnéeCour & "," & noJourCour & "," & noHreCour2 & ",..." & vbCrLf & _
+                MÀJ_Msg1(gintLangue) & noAnnéeCour & "," & noJourCour & "," & noHreCourFormatBrut & ",..." & vbCrLf & _
                 ResolveResString(MÀJ_Msg6(gintLangue), "|1", CStr(noJourCour), "|2", CStr(noHreCour)) & vbCrLf & _
                 MÀJ_Msg3(gintLangue)
             ÉcrireTexteDansFichierLog(msg)
@@ -1104,12 +1104,12 @@ Module ModuleMÀJDonnéesMétéo
         For indice = LBound(mTabDonnéesMétéoBrutes) To UBound(mTabDonnéesMétéoBrutes)
             If mTabDonnéesMétéoBrutes(indice).donnéeManquante <> True Then
                 'Humidité relative
-                If mTabDonnéesMétéoBrutes(indice).humiditéRelative < 0.1 And _
+                If mTabDonnéesMétéoBrutes(indice).humiditéRelative < HUM_POURCENT_MIN And _
                     mTabDonnéesMétéoBrutes(indice).humiditéRelative >= -5 Then
                     valeurInvalide = mTabDonnéesMétéoBrutes(indice).humiditéRelative
                     ' 0.1 is the lower bound of EstValideHumiditéRelative, so the clamped value is
                     ' valid.
-                    valeurCorrigée = 0.1
+                    valeurCorrigée = HUM_POURCENT_MIN
                     mTabDonnéesMétéoBrutes(indice).humiditéRelative = valeurCorrigée
                     nomDonnée = MSG_HUM_REL(gintLangue)
                     nomMois = LaDateJourMoisAnnéeAuLong(mTabDonnéesMétéoBrutes(indice).dateHeure)
@@ -1121,20 +1121,20 @@ Module ModuleMÀJDonnéesMétéo
                         Combine(gstrDossierAnnée, mTabStationsPourMÀJDonnéesMétéo(mNoStation).nomFichMétéoCipra) & Space(2) & _
                         nomMois & ", " & heure & "h00" & vbCrLf & _
                         MÀJ_Msg21(gintLangue) & vbCrLf & _
-                        ResolveResString(MÀJ_Msg24(gintLangue), "|1", CStr(0.1F)) & vbCrLf & _
+                        ResolveResString(MÀJ_Msg24(gintLangue), "|1", CStr(HUM_POURCENT_MIN)) & vbCrLf & _
                         MÀJ_Msg23(gintLangue) & " = " & valeurCorrigée
                     ÉcrireTexteDansFichierLog(msg)
                     ÉcrireSéparateurMsgDansFichierLog()
 
-                ElseIf mTabDonnéesMétéoBrutes(indice).humiditéRelative > 100 Then
+                ElseIf mTabDonnéesMétéoBrutes(indice).humiditéRelative > HUM_POURCENT_MAX Then
                     If mTabDonnéesMétéoBrutes(indice).humiditéRelative <= 103 Then
                         'Variation raisonnable; valeur présumée 100 sans message
-                        valeurCorrigée = 100
+                        valeurCorrigée = HUM_POURCENT_MAX
                         mTabDonnéesMétéoBrutes(indice).humiditéRelative = valeurCorrigée
                     ElseIf mTabDonnéesMétéoBrutes(indice).humiditéRelative <= 110 Then
                         'Valeur présumée 100 avec message
                         valeurInvalide = mTabDonnéesMétéoBrutes(indice).humiditéRelative
-                        valeurCorrigée = 100
+                        valeurCorrigée = HUM_POURCENT_MAX
                         mTabDonnéesMétéoBrutes(indice).humiditéRelative = valeurCorrigée
                         nomDonnée = MSG_HUM_REL(gintLangue)
                         nomMois = LaDateJourMoisAnnéeAuLong(mTabDonnéesMétéoBrutes(indice).dateHeure)
@@ -1154,10 +1154,10 @@ Module ModuleMÀJDonnéesMétéo
                 End If
 
                 'Radiation solaire
-                If mTabDonnéesMétéoBrutes(indice).radiationSolaire < 0 And _
+                If mTabDonnéesMétéoBrutes(indice).radiationSolaire < SOLEIL_KJM2POUR1HEURE_MIN And _
                     mTabDonnéesMétéoBrutes(indice).radiationSolaire >= -10 Then
                     valeurInvalide = mTabDonnéesMétéoBrutes(indice).radiationSolaire
-                    valeurCorrigée = 0
+                    valeurCorrigée = SOLEIL_KJM2POUR1HEURE_MIN
                     mTabDonnéesMétéoBrutes(indice).radiationSolaire = valeurCorrigée
                     nomDonnée = MSG_RAD_SOLAIRE(gintLangue)
                     nomMois = LaDateJourMoisAnnéeAuLong(mTabDonnéesMétéoBrutes(indice).dateHeure)
@@ -1533,7 +1533,7 @@ ErreurValeurSingle:
     'ARGUMENTS : valeur : Valeur à tester
     '-------------------------------------------------------------------
     Private Function EstValideDirectionVent(ByVal valeur As Single) As Boolean
-        If valeur >= 0 And valeur <= 360 Then
+        If valeur >= DIRECTION_VENT_DEGRÉS_MIN And valeur <= DIRECTION_VENT_DEGRÉS_MAX Then
             EstValideDirectionVent = True
         Else
             EstValideDirectionVent = False
@@ -1548,7 +1548,7 @@ ErreurValeurSingle:
     '-------------------------------------------------------------------
     Private Function EstValideHumiditéRelative(ByVal valeur As Single) As Boolean
         ' The lower bound is 0.1, not 0, so a humidity of 0 is invalid.
-        If valeur >= 0.1 And valeur <= 100 Then
+        If valeur >= HUM_POURCENT_MIN And valeur <= HUM_POURCENT_MAX Then
             EstValideHumiditéRelative = True
         Else
             EstValideHumiditéRelative = False
@@ -1562,7 +1562,7 @@ ErreurValeurSingle:
     'ARGUMENTS : valeur : Valeur à tester
     '-------------------------------------------------------------------
     Private Function EstValideMouillureFeuillageIndiceRelatif(ByVal valeur As Single) As Boolean
-        If valeur >= 0 And valeur <= 1 Then
+        If valeur >= MOUILLURE_FEUILLAGE_INDICE_RELATIF_MIN And valeur <= MOUILLURE_FEUILLAGE_INDICE_RELATIF_MAX Then
             EstValideMouillureFeuillageIndiceRelatif = True
         Else
             EstValideMouillureFeuillageIndiceRelatif = False
@@ -1577,7 +1577,7 @@ ErreurValeurSingle:
     '-------------------------------------------------------------------
     Private Function EstValideMouillureFeuillageNbMinutes(ByVal valeur As Single) As Boolean
         ' The number of minutes within one hour.
-        If valeur >= 0 And valeur <= 60 Then
+        If valeur >= MOUILLURE_FEUILLAGE_NB_MIN_AU_DESSUS_SEUIL_MIN And valeur <= MOUILLURE_FEUILLAGE_NB_MIN_AU_DESSUS_SEUIL_MAX Then
             EstValideMouillureFeuillageNbMinutes = True
         Else
             EstValideMouillureFeuillageNbMinutes = False
@@ -1591,7 +1591,7 @@ ErreurValeurSingle:
     'ARGUMENTS : valeur : Valeur à tester
     '-------------------------------------------------------------------
     Private Function EstValideOpacité(ByVal valeur As Single) As Boolean
-        If valeur >= 0 And valeur <= 10 Then
+        If valeur >= OPACITÉ_MIN And valeur <= OPACITÉ_MAX Then
             EstValideOpacité = True
         Else
             EstValideOpacité = False
@@ -1607,7 +1607,7 @@ ErreurValeurSingle:
     Private Function EstValidePrécipitations(ByVal valeur As Single) As Boolean
         ' Values above 50 pass here. RechercherPrécipitationsÉlevées logs them when that option is
         ' on.
-        If valeur >= 0 And valeur <= 75 Then
+        If valeur >= QTÉ_PRÉC_MM_MIN And valeur <= QTÉ_PRÉC_MM_MAX Then
             EstValidePrécipitations = True
         Else
             EstValidePrécipitations = False
@@ -1621,7 +1621,7 @@ ErreurValeurSingle:
     'ARGUMENTS : valeur : Valeur à tester
     '-------------------------------------------------------------------
     Private Function EstValidePressionAtmosphérique(ByVal valeur As Single) As Boolean
-        If valeur >= 80 And valeur <= 120 Then
+        If valeur >= PRESSION_ATMOS_KPA_MIN And valeur <= PRESSION_ATMOS_KPA_MAX Then
             EstValidePressionAtmosphérique = True
         Else
             EstValidePressionAtmosphérique = False
@@ -1636,7 +1636,7 @@ ErreurValeurSingle:
     'ARGUMENTS : valeur : Valeur à tester
     '------------------------------------------------------------------------------
     Private Function EstValideProbPrécipitations(ByVal valeur As Single) As Boolean
-        If valeur >= 0 And valeur <= 100 Then
+        If valeur >= PROB_PRÉC_POURCENT_MIN And valeur <= PROB_PRÉC_POURCENT_MAX Then
             EstValideProbPrécipitations = True
         Else
             EstValideProbPrécipitations = False
@@ -1650,7 +1650,7 @@ ErreurValeurSingle:
     'ARGUMENTS : valeur : Valeur à tester
     '-------------------------------------------------------------------
     Private Function EstValideRadiationSolaire(ByVal valeur As Single) As Boolean
-        If valeur >= 0 And valeur <= 3750 Then
+        If valeur >= SOLEIL_KJM2POUR1HEURE_MIN And valeur <= SOLEIL_KJM2POUR1HEURE_MAX Then
             EstValideRadiationSolaire = True
         Else
             EstValideRadiationSolaire = False
@@ -1664,7 +1664,7 @@ ErreurValeurSingle:
     'ARGUMENTS : valeur : Valeur à tester
     '-------------------------------------------------------------------
     Private Function EstValideTempératureAir(ByVal valeur As Single) As Boolean
-        If valeur >= -50 And valeur <= 45 Then
+        If valeur >= TEMP_AIR_CELSIUS_MIN And valeur <= TEMP_AIR_CELSIUS_MAX Then
             EstValideTempératureAir = True
         Else
             EstValideTempératureAir = False
@@ -1678,7 +1678,7 @@ ErreurValeurSingle:
     'ARGUMENTS : valeur : Valeur à tester
     '-------------------------------------------------------------------
     Private Function EstValideTempératureSol(ByVal valeur As Single) As Boolean
-        If valeur >= -35 And valeur <= 35 Then
+        If valeur >= TEMP_SOL_CELSIUS_MIN And valeur <= TEMP_SOL_CELSIUS_MAX Then
             EstValideTempératureSol = True
         Else
             EstValideTempératureSol = False
@@ -1692,7 +1692,7 @@ ErreurValeurSingle:
     'ARGUMENTS : valeur : Valeur à tester
     '-------------------------------------------------------------------
     Private Function EstValideVitesseVent(ByVal valeur As Single) As Boolean
-        If valeur >= 0 And valeur <= 100 Then
+        If valeur >= VITES_VENT_KMH_MIN And valeur <= VITES_VENT_KMH_MAX Then
             EstValideVitesseVent = True
         Else
             EstValideVitesseVent = False
@@ -1786,7 +1786,7 @@ ErreurValeurSingle:
         ' database error it logs the error and closes the database.
         Dim dbCipra As Database = Nothing
         Dim nbGroupesSélectionnés, j As Integer
-        Dim erreurTrouvée As Boolean
+        Dim déjàDansTableau As Boolean
         Dim nCourant As Integer
         Dim msg As String
         Dim nCourant2, nbStationsSélectionnées, nCourant3 As Integer
@@ -1864,17 +1864,17 @@ ErreurValeurSingle:
                                     ' Duplicates are detected by station name, across all the
                                     ' stations kept so far.
                                     If mTabStationsPourMÀJDonnéesMétéo Is Nothing Then
-                                        erreurTrouvée = False
+                                        déjàDansTableau = False
                                     Else
-                                        erreurTrouvée = False
+                                        déjàDansTableau = False
                                         For nCourant = LBound(mTabStationsPourMÀJDonnéesMétéo) To UBound(mTabStationsPourMÀJDonnéesMétéo)
                                             If mTabStationsPourMÀJDonnéesMétéo(nCourant).nomStation = nomCourant2 Then
-                                                erreurTrouvée = True
+                                                déjàDansTableau = True
                                                 Exit For
                                             End If
                                         Next nCourant
                                     End If
-                                    If erreurTrouvée = False Then
+                                    If déjàDansTableau = False Then
                                         ' nCourant3 is the next free slot and equals the number of
                                         ' stations kept.
                                         ReDim Preserve mTabStationsPourMÀJDonnéesMétéo(nCourant3)
@@ -1922,17 +1922,17 @@ ErreurValeurSingle:
                         ' Only the first row is used for an individually selected station.
                         .MoveFirst()
                         If mTabStationsPourMÀJDonnéesMétéo Is Nothing Then
-                            erreurTrouvée = False
+                            déjàDansTableau = False
                         Else
-                            erreurTrouvée = False
+                            déjàDansTableau = False
                             For nCourant = LBound(mTabStationsPourMÀJDonnéesMétéo) To UBound(mTabStationsPourMÀJDonnéesMétéo)
                                 If mTabStationsPourMÀJDonnéesMétéo(nCourant).nomStation = nomCourant3 Then
-                                    erreurTrouvée = True
+                                    déjàDansTableau = True
                                     Exit For
                                 End If
                             Next nCourant
                         End If
-                        If erreurTrouvée = False Then
+                        If déjàDansTableau = False Then
                             ReDim Preserve mTabStationsPourMÀJDonnéesMétéo(nCourant3)
                             'Ajouter les attributs de la nouvelle station
                             mTabStationsPourMÀJDonnéesMétéo(nCourant3).nomStation = CType(.Fields("NomStation").Value, String)
@@ -2005,7 +2005,7 @@ InitTabStationsPourMÀJDonnéesMétéoErr:
         ' forecast file are processed once, with the time zone of the first one found.
         Dim dbCipra As Database = Nothing
         Dim nbGroupesSélectionnés, j As Integer
-        Dim erreurTrouvée As Boolean
+        Dim déjàDansTableau As Boolean
         Dim nCourant As Integer
         Dim msg As String
         Dim nCourant2, nbStationsSélectionnées, nCourant3 As Integer
@@ -2075,19 +2075,19 @@ InitTabStationsPourMÀJDonnéesMétéoErr:
                                     If nomCourant = "" Then GoTo ProchaineBoucle
                                     'S'assurer que le fichier n'est pas déjà dans le tableau
                                     If mTabStationsPourMÀJPrévMétéo Is Nothing Then
-                                        erreurTrouvée = False
+                                        déjàDansTableau = False
                                     Else
-                                        erreurTrouvée = False
+                                        déjàDansTableau = False
                                         For nCourant = LBound(mTabStationsPourMÀJPrévMétéo) To UBound(mTabStationsPourMÀJPrévMétéo)
                                             ' The comparison is on the raw forecast file name, not
                                             ' on the station name.
                                             If mTabStationsPourMÀJPrévMétéo(nCourant).nomFichPrévMétéoDownloadé = nomCourant Then
-                                                erreurTrouvée = True
+                                                déjàDansTableau = True
                                                 Exit For
                                             End If
                                         Next nCourant
                                     End If
-                                    If erreurTrouvée = False Then
+                                    If déjàDansTableau = False Then
                                         ReDim Preserve mTabStationsPourMÀJPrévMétéo(nCourant3)
                                         'Ajouter les attributs de la nouvelle station
                                         mTabStationsPourMÀJPrévMétéo(nCourant3).fuseauHoraire = CType(.Fields("FuseauHoraire").Value, Single)
@@ -2129,17 +2129,17 @@ ProchaineBoucle:
                         nomCourant = CType(.Fields("NomFichPrévMétéoBrutes").Value, String)
                         If nomCourant = "" Then GoTo ProchaineBoucle2
                         If mTabStationsPourMÀJPrévMétéo Is Nothing Then
-                            erreurTrouvée = False
+                            déjàDansTableau = False
                         Else
-                            erreurTrouvée = False
+                            déjàDansTableau = False
                             For nCourant = LBound(mTabStationsPourMÀJPrévMétéo) To UBound(mTabStationsPourMÀJPrévMétéo)
                                 If mTabStationsPourMÀJPrévMétéo(nCourant).nomFichPrévMétéoDownloadé = nomCourant Then
-                                    erreurTrouvée = True
+                                    déjàDansTableau = True
                                     Exit For
                                 End If
                             Next nCourant
                         End If
-                        If erreurTrouvée = False Then
+                        If déjàDansTableau = False Then
                             ReDim Preserve mTabStationsPourMÀJPrévMétéo(nCourant3)
                             'Ajouter les attributs de la nouvelle station
                             mTabStationsPourMÀJPrévMétéo(nCourant3).fuseauHoraire = CType(.Fields("FuseauHoraire").Value, Single)
@@ -2227,9 +2227,8 @@ InitTabStationsPourMÀJPrévMétéoErr:
         ' For each station, in order: read the raw file from the hour after what fichMétéoCipra
         ' holds, clamp slight overshoots, correct larger ones, optionally log large variations and
         ' heavy rain, fill the missing hours, then append to fichMétéoCipra. A failing step skips
-        ' the rest for that station, but its files are still closed. The flag named erreur is True
-        ' on success.
-        Dim erreur As Boolean
+        ' the rest for that station, but its files are still closed.
+        Dim succès As Boolean
         Dim i As Integer
         Dim msg As String
         Dim indexProchaineDonnée As Integer
@@ -2265,8 +2264,8 @@ InitTabStationsPourMÀJPrévMétéoErr:
 
         'Quitter si une erreur se produit dans l'initialisation du tableau
         'mTabStationsPourMÀJDonnéesMétéo
-        erreur = InitTabStationsPourMÀJDonnéesMétéo()
-        If erreur = False Then
+        succès = InitTabStationsPourMÀJDonnéesMétéo()
+        If succès = False Then
             Cursor.Current = Cursors.Default
             Exit Sub
         End If
@@ -2290,18 +2289,18 @@ InitTabStationsPourMÀJPrévMétéoErr:
 
             'Ouvrir le fichier fichMétéoBrut en lecture
             nomFichMétéoBrut = Combine(gstrDossierAnnée, mTabStationsPourMÀJDonnéesMétéo(mNoStation).nomFichMétéoDownloadé)
-            erreur = OuvrirFichierMétéoBrutEnLecture(nomFichMétéoBrut, mNoFichMétéoBrut)
-            If erreur = True Then
+            succès = OuvrirFichierMétéoBrutEnLecture(nomFichMétéoBrut, mNoFichMétéoBrut)
+            If succès = True Then
                 'Ouvrir le fichier fichMétéoCipra en lecture/écriture
                 nomFichMétéoCipra = Combine(gstrDossierAnnée, mTabStationsPourMÀJDonnéesMétéo(mNoStation).nomFichMétéoCipra)
                 ' Opened for ANNÉE_COURANTE. If this fails, the raw file is still closed below.
-                erreur = OuvrirFichierCipEnLectureÉcriture(nomFichMétéoCipra, ANNÉE_COURANTE, mNoFichMétéoCipra)
+                succès = OuvrirFichierCipEnLectureÉcriture(nomFichMétéoCipra, ANNÉE_COURANTE, mNoFichMétéoCipra)
 
                 DoEvents()
                 Cursor.Current = Cursors.WaitCursor
                 gFormExécutionAutomatique.Refresh()
 
-                If erreur = True Then
+                If succès = True Then
                     'Déterminer s'il s'agit d'un nouveau fichier
                     If LOF(mNoFichMétéoCipra) = 0 Then
                         mblnFichCipVide = True
@@ -2309,27 +2308,27 @@ InitTabStationsPourMÀJPrévMétéoErr:
                     End If
 
                     'Chercher l'index dans fichMétéoBrut de la prochaine donnée à inscrire
-                    erreur = ChercheProchaineDonnée(indexProchaineDonnée)
+                    succès = ChercheProchaineDonnée(indexProchaineDonnée)
 
                     DoEvents()
                     Cursor.Current = Cursors.WaitCursor
                     gFormExécutionAutomatique.Refresh()
 
-                    If erreur = True Then
+                    If succès = True Then
                         'Lire les données de fichMétéoBrut à partir de la prochaine donnée
-                        erreur = RemplirTableau(indexProchaineDonnée)
+                        succès = RemplirTableau(indexProchaineDonnée)
                         DoEvents()
                         Cursor.Current = Cursors.WaitCursor
                         gFormExécutionAutomatique.Refresh()
 
-                        If erreur = True Then
+                        If succès = True Then
                             ' Must run before CorrigerDonnéesExtrêmeHorsLimite. Otherwise that
                             ' pass would find the slightly out-of-range values invalid and try to
                             ' interpolate them, or stop the station.
                             CorrigerDonnéesLégerHorsLimite()
                             'Corriger les données hors limite
-                            erreur = CorrigerDonnéesExtrêmeHorsLimite()
-                            If erreur = True Then
+                            succès = CorrigerDonnéesExtrêmeHorsLimite()
+                            If succès = True Then
                                 'Rechercher les variations importantes parmi les données
                                 If blnVariationImportante = True Then
                                     ' These checks run on corrected values and before
@@ -2378,7 +2377,7 @@ InitTabStationsPourMÀJPrévMétéoErr:
         ' For each distinct forecast file: read it, check every value, and write
         ' fichPrévMétéoCipra only when all values pass. A single invalid value rejects the whole
         ' file.
-        Dim erreur As Boolean
+        Dim succès As Boolean
         Dim i As Integer
         Dim msg As String
         Dim nomFichPrévMétéoBrut As String
@@ -2402,8 +2401,8 @@ InitTabStationsPourMÀJPrévMétéoErr:
 
         'Quitter si une erreur se produit dans l'initialisation du tableau
         'mTabStationsPourMÀJPrévMétéo
-        erreur = InitTabStationsPourMÀJPrévMétéo()
-        If erreur = False Then
+        succès = InitTabStationsPourMÀJPrévMétéo()
+        If succès = False Then
             Cursor.Current = Cursors.Default
             Exit Sub
         End If
@@ -2425,27 +2424,27 @@ InitTabStationsPourMÀJPrévMétéoErr:
 
             'Ouvrir le fichier fichPrévMétéoBrut en lecture
             nomFichPrévMétéoBrut = Combine(gstrDossierAnnée, mTabStationsPourMÀJPrévMétéo(mNoStation).nomFichPrévMétéoDownloadé)
-            erreur = OuvrirFichierPrévMétéoBrutEnLecture(nomFichPrévMétéoBrut, mNoFichPrévMétéoBrut)
-            If erreur = True Then
+            succès = OuvrirFichierPrévMétéoBrutEnLecture(nomFichPrévMétéoBrut, mNoFichPrévMétéoBrut)
+            If succès = True Then
                 'Ouvrir le fichier fichPrévMétéoCipra en écriture
                 nomFichPrévMétéoCipra = Combine(gstrDossierAnnée, mTabStationsPourMÀJPrévMétéo(mNoStation).nomFichPrévMétéoCipra)
-                erreur = OuvrirFichierPrvEnÉcriture(nomFichPrévMétéoCipra, mNoFichPrévMétéoCipra)
+                succès = OuvrirFichierPrvEnÉcriture(nomFichPrévMétéoCipra, mNoFichPrévMétéoCipra)
 
                 DoEvents()
                 Cursor.Current = Cursors.WaitCursor
                 gFormExécutionAutomatique.Refresh()
-                If erreur = True Then
+                If succès = True Then
 
                     'Lire toutes les données dans fichPrévMétéoBrut
-                    erreur = RemplirTableauPrévMétéo()
+                    succès = RemplirTableauPrévMétéo()
                     DoEvents()
                     Cursor.Current = Cursors.WaitCursor
                     gFormExécutionAutomatique.Refresh()
-                    If erreur = True Then
+                    If succès = True Then
                         'Vérifier si les valeurs lues sont valides
-                        erreur = VérifierValeursPrévMétéo()
+                        succès = VérifierValeursPrévMétéo()
                         ' The transfer happens only when every value of every hour has passed.
-                        If erreur = True Then
+                        If succès = True Then
                             'Transférer les données dans fichPrévMétéoCipra
                             TransférerTableauPrévMétéoDsFichCipra()
                         End If
@@ -2491,7 +2490,7 @@ InitTabStationsPourMÀJPrévMétéoErr:
         ' the whole line is good and 5 means field 6 failed. Fields 1 to 3 (year, day, hour) must
         ' be non-negative Shorts, fields 4, 10 and 21 Shorts, and all other fields Singles.
         ' Callers check for 22 commas first, so every field exists.
-        Dim i, nbDonnéesValides As Integer
+        Dim i As Integer
         Dim valeur As String = Nothing
 
         For i = 1 To NB_NORMAL_DE_DONNÉES_DS_UNE_LIGNE
@@ -2507,8 +2506,7 @@ InitTabStationsPourMÀJPrévMétéoErr:
         Next i
         ' After a full loop i is 24, which gives 23. After Exit For at field n, i is n, which
         ' gives n - 1.
-        nbDonnéesValides = i - 1
-        NbDonnéesValidesDsLigne = nbDonnéesValides
+        NbDonnéesValidesDsLigne = i - 1
     End Function
 
     '-------------------------------------------------------------------
@@ -2521,7 +2519,7 @@ InitTabStationsPourMÀJPrévMétéoErr:
         ' The forecast line holds year, month, day, hour, temperature (signed), opacity,
         ' probability, precipitation (the only field that may have decimals), humidity and wind
         ' speed.
-        Dim i, nbDonnéesValides As Integer
+        Dim i As Integer
         Dim valeur As String = Nothing
 
         For i = 1 To NB_NORMAL_DE_DONNÉES_DS_UNE_LIGNE_PRÉV_MÉTÉO
@@ -2535,8 +2533,7 @@ InitTabStationsPourMÀJPrévMétéoErr:
                     If EstValeurSingle(valeur) = False Then Exit For
             End Select
         Next i
-        nbDonnéesValides = i - 1
-        NbDonnéesValidesDsLignePrévMétéo = nbDonnéesValides
+        NbDonnéesValidesDsLignePrévMétéo = i - 1
 
     End Function
 
@@ -3092,8 +3089,8 @@ InitTabStationsPourMÀJPrévMétéoErr:
         Dim jr As Integer
         Dim hre As Integer
         Dim reponse As String = Nothing
-        Dim date1 As Date = Nothing
-        Dim date2 As Date = Nothing
+        Dim débutAnnée As Date = Nothing
+        Dim finAnnée As Date = Nothing
         Dim dateConvertie As Date = Nothing
         Dim datePrévMétéo As Date = Nothing
         Dim premièreDonnée As Boolean
@@ -3101,10 +3098,10 @@ InitTabStationsPourMÀJPrévMétéoErr:
         Dim ligneTexte As String
         Dim fuseauHoraire As Single
         Dim msg As String
-        Dim donnée1 As String = Nothing
-        Dim donnée2 As String = Nothing
-        Dim donnée3 As String = Nothing
-        Dim donnée4 As String = Nothing
+        Dim donnéeAnnée As String = Nothing
+        Dim donnéeMois As String = Nothing
+        Dim donnéeJour As String = Nothing
+        Dim donnéeHeure As String = Nothing
 
         mTabPrévMétéoBrutes = Nothing
 
@@ -3135,15 +3132,15 @@ InitTabStationsPourMÀJPrévMétéoErr:
             '-------------------------------------------------------------------
             If NbVirgulesDsLigne(ligneTexte) = 9 Then
                 If NbDonnéesValidesDsLignePrévMétéo(ligneTexte) = NB_NORMAL_DE_DONNÉES_DS_UNE_LIGNE_PRÉV_MÉTÉO Then
-                    ExtraitValeurDeLigne(ligneTexte, 1, donnée1)
-                    ExtraitValeurDeLigne(ligneTexte, 2, donnée2)
-                    ExtraitValeurDeLigne(ligneTexte, 3, donnée3)
-                    ExtraitValeurDeLigne(ligneTexte, 4, donnée4)
+                    ExtraitValeurDeLigne(ligneTexte, 1, donnéeAnnée)
+                    ExtraitValeurDeLigne(ligneTexte, 2, donnéeMois)
+                    ExtraitValeurDeLigne(ligneTexte, 3, donnéeJour)
+                    ExtraitValeurDeLigne(ligneTexte, 4, donnéeHeure)
 
-                    an = CInt(donnée1)
-                    mois = CInt(donnée2)
-                    jr = CInt(donnée3)
-                    hre = CInt(donnée4)
+                    an = CInt(donnéeAnnée)
+                    mois = CInt(donnéeMois)
+                    jr = CInt(donnéeJour)
+                    hre = CInt(donnéeHeure)
                     If AnnéeValidePrévMétéo(an) And MoisValidePrévMétéo(mois) And _
                         JourValidePrévMétéo(jr) And HeureValidePrévMétéo(hre) Then
 
@@ -3240,12 +3237,12 @@ InitTabStationsPourMÀJPrévMétéoErr:
         nbEnr = UBound(mTabPrévMétéoBrutes) - LBound(mTabPrévMétéoBrutes) + 1
         On Error GoTo 0
         If nbEnr = 0 Then
-            DatesDébutEtFinAnnée(ANNÉE_COURANTE, date1, date2)
+            DatesDébutEtFinAnnée(ANNÉE_COURANTE, débutAnnée, finAnnée)
             'Aucune donnée valide; en informer l'usager
             msg = Combine(gstrDossierAnnée, mTabStationsPourMÀJPrévMétéo(mNoStation).nomFichPrévMétéoDownloadé) & vbCrLf & _
                 ResolveResString(MÀJ_Msg29(gintLangue), _
-                    "|1", LaDateJourMoisAnnéeAuLong(date1), _
-                    "|2", LaDateJourMoisAnnéeAuLong(date2))
+                    "|1", LaDateJourMoisAnnéeAuLong(débutAnnée), _
+                    "|2", LaDateJourMoisAnnéeAuLong(finAnnée))
             ÉcrireTexteDansFichierLog(msg)
             ÉcrireSéparateurMsgDansFichierLog()
             RemplirTableauPrévMétéo = False
@@ -3362,7 +3359,7 @@ ErreurPréréquisPrévMétéo:
             ' The signature, type M and version 7 are written once, when the file is new.
             enrEntête.laSignature = "CIPRA"
             enrEntête.typeDonnées = "M"
-            enrEntête.versionFichier = 7
+            enrEntête.versionFichier = ModuleFichierCip.gVERSION_FICHIER_CIP
             ' Row 0 is always a real line, so the year, the start hour and the station code come
             ' from values read in the file.
             enrEntête.année = CShort(mTabDonnéesMétéoBrutes(LBound(mTabDonnéesMétéoBrutes)).dateHeure.Year)
@@ -3440,7 +3437,7 @@ ErreurPréréquisPrévMétéo:
             'Créer l'enregistrement de l'entête
             .laSignature = "CIPRA"
             .typeDonnées = "P"
-            .versionFichier = 4
+            .versionFichier = ModuleFichierPrv.gVERSION_FICHIER_PRV
             .année = CShort(mTabPrévMétéoBrutes(LBound(mTabPrévMétéoBrutes)).dateHeure.Year)
             .dateHeureDébut = mTabPrévMétéoBrutes(LBound(mTabPrévMétéoBrutes)).dateHeure
             .dateHeureFin = mTabPrévMétéoBrutes(UBound(mTabPrévMétéoBrutes)).dateHeure
@@ -3461,7 +3458,7 @@ ErreurPréréquisPrévMétéo:
             opacité = mTabPrévMétéoBrutes(i).opacité
 
             'Convertir l'opacité en couverture possible, en %
-            If opacité = 10 Then
+            If opacité = OPACITÉ_MAX Then
                 CouverturePossible = 0
             Else
                 ' VérifierValeursPrévMétéo checks that opacity lies between 0 and 10 before this
