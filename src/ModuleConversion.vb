@@ -5,7 +5,7 @@ Friend Module ModuleConversion
     '******************************
     Public Function DegrésÀRadians(ByVal degrés As Double) As Double
         ' Multiplies by π/180, so 180 degrees gives π.
-        Return (degrés * 3.14159265358979) / 180
+        Return (degrés * ModuleMath.PI) / 180
     End Function
 
     '******************************

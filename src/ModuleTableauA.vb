@@ -1176,10 +1176,10 @@ Dim tempMinAirDuJour As Single
 Dim précipDuJour As Single
 Dim i As Integer
 Dim j As Integer
-Dim k As AAC_CalculsMétéo3.clsRadiationSolaire
+Dim oRadiationSolaire As AAC_CalculsMétéo3.clsRadiationSolaire
 Dim radSolaire1Jour As Single
 
-    k = New AAC_CalculsMétéo3.clsRadiationSolaire
+    oRadiationSolaire = New AAC_CalculsMétéo3.clsRadiationSolaire
     
     With gTabStationsMétéoChoisies(noStation)
         latitude = .latitude
@@ -1241,7 +1241,7 @@ Dim radSolaire1Jour As Single
 
 
             ' i is on the day's last row here, so its date gives the year and day of year.
-            radSolaire1Jour = k.RadiationSolaireEstiméeQuot(tableauA(i).dateHeure.Year, _
+            radSolaire1Jour = oRadiationSolaire.RadiationSolaireEstiméeQuot(tableauA(i).dateHeure.Year, _
                                                             tableauA(i).dateHeure.DayOfYear, _
                                                             latitude, _
                                                             longitude, _
@@ -1265,12 +1265,12 @@ Dim radSolaire1Jour As Single
         
     Loop
     
-    k = Nothing
+    oRadiationSolaire = Nothing
     Exit Sub
 
 Erreur:
 
-    k = Nothing
+    oRadiationSolaire = Nothing
     ' Releases the estimator before raising the same error number to the caller.
     Err.Raise(Err.Number)
 

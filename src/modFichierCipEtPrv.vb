@@ -14,7 +14,7 @@ Module modFichierCipEtPrv
         FileGet(noFich, enrEntête, 1)
         If EOF(noFich) Then
             VérifierVersionFichCip = False
-        ElseIf enrEntête.laSignature = "CIPRA" And enrEntête.typeDonnées = "M" And enrEntête.versionFichier = 7 Then
+        ElseIf enrEntête.laSignature = "CIPRA" And enrEntête.typeDonnées = "M" And enrEntête.versionFichier = gVERSION_FICHIER_CIP Then
             VérifierVersionFichCip = True
         Else
             VérifierVersionFichCip = False
@@ -31,7 +31,7 @@ Module modFichierCipEtPrv
         FileGet(noFich, enrEntête, 1)
         If EOF(noFich) Then
             VérifierVersionFichPrv = False
-        ElseIf enrEntête.laSignature = "CIPRA" And enrEntête.typeDonnées = "P" And enrEntête.versionFichier = 4 Then
+        ElseIf enrEntête.laSignature = "CIPRA" And enrEntête.typeDonnées = "P" And enrEntête.versionFichier = gVERSION_FICHIER_PRV Then
             VérifierVersionFichPrv = True
         Else
             VérifierVersionFichPrv = False
