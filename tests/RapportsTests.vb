@@ -17,7 +17,7 @@ Public Class RapportsTests
         Dim début As New Date(AnnéeCourante, 3, 1)
         entête.laSignature = "CIPRA"
         entête.typeDonnées = "M"
-        entête.versionFichier = 7
+        entête.versionFichier = ModuleFichierCip.gVERSION_FICHIER_CIP
         entête.année = CShort(AnnéeCourante)
         entête.dateHeureDébut = début
         entête.dateHeureFin = début.AddHours(7 * 24 - 1)
