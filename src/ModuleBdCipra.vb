@@ -30,7 +30,7 @@ Friend Module ModuleBdCipra
         On Error GoTo gestionErreur
         ' The second argument False opens the file shared rather than exclusive, and the third
         ' argument True opens it read-only.
-        db = DAODBEngine_definst.OpenDatabase(chemin, False, True, ";pwd=toto")
+        db = gDBEngine.OpenDatabase(chemin, False, True, ";pwd=toto")
         On Error GoTo 0
 
         Return True
@@ -79,7 +79,7 @@ gestionErreur:
 
         '' Ouvrir la base de données CIPRA standard.
         On Error GoTo gestionErreur1
-        dbs = DAODBEngine_definst.OpenDatabase(chemin, False, True, ";pwd=toto")
+        dbs = gDBEngine.OpenDatabase(chemin, False, True, ";pwd=toto")
         On Error GoTo 0
 
         '' Lire la table 'Notes'.

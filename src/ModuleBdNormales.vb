@@ -166,7 +166,7 @@ gestionErreur:
         On Error GoTo gestionErreur1
 
         ' Ouvrir la BD en lecture seulement.
-        db = DAODBEngine_definst.OpenDatabase(cheminBd, True, True, ";pwd=" & mMOT_DE_PASSE_BD_NORMALES)
+        db = gDBEngine.OpenDatabase(cheminBd, True, True, ";pwd=" & mMOT_DE_PASSE_BD_NORMALES)
         On Error GoTo 0
 
         ' Vérifier le no de version de la structure de la BD ouverte.

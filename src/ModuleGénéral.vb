@@ -50,7 +50,7 @@ Module ModuleGénéral
 
     Public gintLangue As Integer
 
-    Friend DAODBEngine_definst As New dao.DBEngine
+    Friend gDBEngine As New dao.DBEngine
 
     Private Const SOUS_DOSSIER_TORLELIN_ET_NOM_PROGRAMME As String = "TORLELIN\CipraPommierAutomatique"
 

@@ -40,7 +40,7 @@ Module modFichierBdCipra
         On Error GoTo ErrorHandler
         ' Opened shared and read-only. A failure here jumps to ErrorHandler, which has no database
         ' to close.
-        dbT = DAODBEngine_definst.OpenDatabase(strNomFichierBd, False, True, ";pwd=MOT_DE_PASSE")
+        dbT = gDBEngine.OpenDatabase(strNomFichierBd, False, True, ";pwd=MOT_DE_PASSE")
         On Error GoTo 0
 
         ' Vérifier la table Notes
@@ -157,7 +157,7 @@ ErrorHandler2:
         ' Ouvrir la BD
         strNomFichierBd = System.IO.Path.Combine(gstrDossierFichCipraIniEtCipraMdb, "Cipra.mdb")
         On Error GoTo ErrorHandler
-        db = DAODBEngine_definst.OpenDatabase(strNomFichierBd, False, True, ";pwd=MOT_DE_PASSE")
+        db = gDBEngine.OpenDatabase(strNomFichierBd, False, True, ";pwd=MOT_DE_PASSE")
         On Error GoTo 0
 
         OuvrirBdCipra = True
