@@ -170,10 +170,8 @@ Module modFichierCipraIni
     ''' Cipra.ini and Cipra.mdb share the folder held in gstrDossierFichCipraIniEtCipraMdb.
     ''' </summary>
     Private Function PathEtNomFichierCipraIni() As String
-        Dim s As String
         ' Construire le nom complet du fichier Cipra.ini
-        s = System.IO.Path.Combine(gstrDossierFichCipraIniEtCipraMdb, mNOM_FICH_CIPRA_INI)
-        PathEtNomFichierCipraIni = s
+        PathEtNomFichierCipraIni = System.IO.Path.Combine(gstrDossierFichCipraIniEtCipraMdb, mNOM_FICH_CIPRA_INI)
     End Function
 
 End Module

@@ -87,7 +87,6 @@ Partial Module modNormales
         ReDim tabNormalesQuot((DateDiff("d", dateD, dateF) + 1) * 24 - 1)
         idxNQuotidien = LBound(tabNormalesQuot)
 
-        dateJ = dateJ
         idxNJour = LBound(tempMax)
         On Error GoTo E_Paramètres
         ' Sunset temperature of the extra leading day seeds tempAirCoucherSoleilPrécédent for the
@@ -259,7 +258,6 @@ E_Paramètres:
         ReDim tabNormalesQuotTMoy(nbVals - 1)
         idxNQuotidien = LBound(tabNormalesQuotTMax)
 
-        dateJ = dateJ
         idxNJour = LBound(tabTMax)
         On Error GoTo E_Paramètres
         soleilCoucheLeverSoleil.LeverEtCoucherSoleil( _

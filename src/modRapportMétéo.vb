@@ -162,25 +162,23 @@ Module modRapportMétéo
 	
 	Private Sub ÉcrireLigneDonnéesMétéo(ByVal indiceTableau As Integer)
 		Dim strLigneData As String
-		Dim iTab As Integer
 		
-		iTab = indiceTableau
         ' Fields must stay in the same order and widths as the headers in ÉcrireEntêtesColonnes
         ' (4, 6, 6, then 7 per chosen column), or the columns will not line up.
-        strLigneData = AlignerTexteÀDroite(Format(mTableauRapportMétéo(iTab).dateHeure.DayOfYear, "000"), 4)
-        strLigneData = strLigneData & " " & AlignerTexteÀDroite(Format(mTableauRapportMétéo(iTab).dateHeure.Day, "00") & " " & Format(mTableauRapportMétéo(iTab).dateHeure.Month, "00"), 6)
-        strLigneData = strLigneData & " " & AlignerTexteÀDroite(CStr(mTableauRapportMétéo(iTab).dateHeure.Hour), 6)
+        strLigneData = AlignerTexteÀDroite(Format(mTableauRapportMétéo(indiceTableau).dateHeure.DayOfYear, "000"), 4)
+        strLigneData = strLigneData & " " & AlignerTexteÀDroite(Format(mTableauRapportMétéo(indiceTableau).dateHeure.Day, "00") & " " & Format(mTableauRapportMétéo(indiceTableau).dateHeure.Month, "00"), 6)
+        strLigneData = strLigneData & " " & AlignerTexteÀDroite(CStr(mTableauRapportMétéo(indiceTableau).dateHeure.Hour), 6)
 		If mblnTempMin Then
-            strLigneData = strLigneData & " " & AlignerTexteÀDroite(Format(mTableauRapportMétéo(iTab).tempMin, "0.0"), 7)
+            strLigneData = strLigneData & " " & AlignerTexteÀDroite(Format(mTableauRapportMétéo(indiceTableau).tempMin, "0.0"), 7)
 		End If
-		If mblnTempMax Then strLigneData = strLigneData & " " & AlignerTexteÀDroite(Format(mTableauRapportMétéo(iTab).tempMax, "0.0"), 7)
-		If mblnTempMoy Then strLigneData = strLigneData & " " & AlignerTexteÀDroite(Format(mTableauRapportMétéo(iTab).tempMoy, "0.0"), 7)
-		If mblnHumRel Then strLigneData = strLigneData & " " & AlignerTexteÀDroite(Format(mTableauRapportMétéo(iTab).humRel, "0.0"), 7)
-		If mblnPrécip Then strLigneData = strLigneData & " " & AlignerTexteÀDroite(Format(mTableauRapportMétéo(iTab).précip, "0.0"), 7)
+		If mblnTempMax Then strLigneData = strLigneData & " " & AlignerTexteÀDroite(Format(mTableauRapportMétéo(indiceTableau).tempMax, "0.0"), 7)
+		If mblnTempMoy Then strLigneData = strLigneData & " " & AlignerTexteÀDroite(Format(mTableauRapportMétéo(indiceTableau).tempMoy, "0.0"), 7)
+		If mblnHumRel Then strLigneData = strLigneData & " " & AlignerTexteÀDroite(Format(mTableauRapportMétéo(indiceTableau).humRel, "0.0"), 7)
+		If mblnPrécip Then strLigneData = strLigneData & " " & AlignerTexteÀDroite(Format(mTableauRapportMétéo(indiceTableau).précip, "0.0"), 7)
 
 		If mblnPrécipCum Then
-			If mTableauRapportMétéo(iTab).précipCum <> mCODE_VALEUR_NULLE Then
-				strLigneData = strLigneData & " " & AlignerTexteÀDroite(Format(mTableauRapportMétéo(iTab).précipCum, "0.0"), 7)
+			If mTableauRapportMétéo(indiceTableau).précipCum <> mCODE_VALEUR_NULLE Then
+				strLigneData = strLigneData & " " & AlignerTexteÀDroite(Format(mTableauRapportMétéo(indiceTableau).précipCum, "0.0"), 7)
 			Else
 				' Blanks of the column width keep any later columns aligned when the cumulative
 				' value is the null code.
@@ -212,7 +210,6 @@ Module modRapportMétéo
 		Dim trouvé As Boolean
 		Dim db As Database
 		Dim i As Integer
-		Dim blnRetour As Boolean
 		Dim j As Integer
 		Dim strMsg As String
 		Dim nbreStations As Integer
@@ -394,9 +391,8 @@ ErrorHandler:
         strMsg = MSG_ERREUR(gintLangue) & vbCrLf & ResolveResString(MSG_ERREUR_NO(gintLangue), New String() {"|1", CStr(Err.Number)}) & vbCrLf & Err.Description
 		ÉcrireTexteDansFichierLog(strMsg)
 		ÉcrireSéparateurMsgDansFichierLog()
-		blnRetour = False
         FermerBdCipra(db)
-        InitTabStationsPourRapMétéo = blnRetour
+        InitTabStationsPourRapMétéo = False
     End Function
 	
 	Public Sub MainRapportMétéo()
@@ -606,11 +602,10 @@ ErrorHandler:
 		Dim lngNoRecDébut As Long
 		Dim recCIP As enrFichMétéoCipra
 		Dim nbreEnrFichMétéo As Long
-		Dim lngNbreEnrFichMat As Long
 		Dim noRec As Long
 		Dim lngNoRecDébutCumul As Long
 		Dim strLigneData As String
-		Dim noFichRap As Integer
+		Dim noFichCip As Integer
         Dim nomStation As String
         Dim indiceDébutCumulDj As Integer
         Dim dj5 As Single
@@ -620,7 +615,7 @@ ErrorHandler:
         Dim LatitudeEnDegresEnC As Single
         Dim T1 As Single
         Dim T2 As Single
-        Dim diff As Single
+        Dim cumul As Single
         Dim période As Integer
         Dim lngNbreEnrFichLus As Long
 
@@ -628,8 +623,8 @@ ErrorHandler:
 		mTableauRapportMétéo = Nothing '  vider le tableau temporaire
 		
 		' This number is taken after the report file is open, so the two file numbers differ.
-		noFichRap = FreeFile()
-		fichierCipra = OuvrirFichCipra(noStation, noFichRap)
+		noFichCip = FreeFile()
+		fichierCipra = OuvrirFichCipra(noStation, noFichCip)
 		If fichierCipra Then
 			fichierOuvert = True
 		Else
@@ -638,8 +633,7 @@ ErrorHandler:
 
 		If fichierCipra Then
 			' This count includes the header record, so data records run from 2 to this number.
-			lngNbreEnrFichMat = LOF(noFichRap) \ Len(recCIP)
-            lngNbreEnrFichLus = lngNbreEnrFichMat
+            lngNbreEnrFichLus = LOF(noFichCip) \ Len(recCIP)
 
             ' With 100 records, header included, reading takes records 53 to 100, which is 48
             ' hours. With 30 records the result is below 2, so reading starts just after the
@@ -652,7 +646,7 @@ ErrorHandler:
 			If mblnChoisiDonnéesÀCumuler Then
 				If mblnChoisiDonnéesPrécipÀCumuler Then
 					noRec = 1
-					FileGet(noFichRap, enrEntête, noRec)
+					FileGet(noFichCip, enrEntête, noRec)
                     ' Record 1 is the header and record 2 holds the hour given by the header's
                     ' start date, so the cumulation start hour sits at record (hours since file
                     ' start) + 2. Example: the file starts at 00h and cumulation starts at 06h the
@@ -666,7 +660,7 @@ ErrorHandler:
                 End If
                 If mblnChoisiDonnéesDJÀCumuler Then
                     noRec = 1
-                    FileGet(noFichRap, enrEntête, noRec)
+                    FileGet(noFichCip, enrEntête, noRec)
                     lngNoRecDébutCumul = DateDiff("h", enrEntête.dateHeureDébut, mDateHeureDébutCumulDJ) + 2
                     If lngNoRecDébutCumul >= 2 And lngNoRecDébutCumul < lngNoRecDébut Then
                         lngNoRecDébut = lngNoRecDébutCumul
@@ -682,7 +676,7 @@ ErrorHandler:
 			
 			i = 0
             For noRec = lngNoRecDébut To lngNbreEnrFichLus
-                FileGet(noFichRap, recCIP, noRec)
+                FileGet(noFichCip, recCIP, noRec)
                 mTableauRapportMétéo(i).dateHeure = recCIP.dateHeure
                 mTableauRapportMétéo(i).tempMin = recCIP.températureMinAir
                 mTableauRapportMétéo(i).tempMax = recCIP.températureMaxAir
@@ -706,15 +700,15 @@ ErrorHandler:
                         End If
                     Next i
                     If donnéesMétéoTrouvées Then
-                        diff = 0
+                        cumul = 0
                         For i = LBound(mTableauRapportMétéo) To indiceDébutCumulDj - 1 ' On ne peut pas cumuler la précip pour les lignes précédant   mDateHeureDébutCumulPrécip
                             mTableauRapportMétéo(i).précipCum = mCODE_VALEUR_NULLE
                         Next i
                         ' Example: hourly rain of 0.5, 0 and 1.2 from the start row gives
                         ' cumulative values of 0.5, 0.5 and 1.7.
                         For i = indiceDébutCumulDj To UBound(mTableauRapportMétéo)
-                            diff = diff + mTableauRapportMétéo(i).précip
-                            mTableauRapportMétéo(i).précipCum = diff
+                            cumul = cumul + mTableauRapportMétéo(i).précip
+                            mTableauRapportMétéo(i).précipCum = cumul
                         Next i
                     Else
                         For i = LBound(mTableauRapportMétéo) To UBound(mTableauRapportMétéo)
@@ -742,7 +736,7 @@ ErrorHandler:
                             clsDegrésJours = New AAC_DegresJours.clsDegrésJoursClass
                             BaseDegresEnC = 5
                             LatitudeEnDegresEnC = 40
-                            diff = 0
+                            cumul = 0
                             i = indiceDébutCumulDj
                             Do While i <= UBound(mTableauRapportMétéo)
                                 T1 = -99 ' On va chercher la température max et la temp min des 24 prochaines heures
@@ -760,9 +754,9 @@ ErrorHandler:
                                     If mTableauRapportMétéo(i).tempMin < T2 Then T2 = mTableauRapportMétéo(i).tempMin
                                     i = i + 1
                                 Next période
-                                diff = diff + clsDegrésJours.DegrésJoursStandardSimple(T1, T2, BaseDegresEnC, LatitudeEnDegresEnC)
+                                cumul = cumul + clsDegrésJours.DegrésJoursStandardSimple(T1, T2, BaseDegresEnC, LatitudeEnDegresEnC)
                             Loop
-                            dj5 = diff
+                            dj5 = cumul
                         Else
                             dj5 = mCODE_VALEUR_NULLE
                         End If
@@ -772,7 +766,7 @@ ErrorHandler:
                             clsDegrésJours = New AAC_DegresJours.clsDegrésJoursClass
                             BaseDegresEnC = 10
                             LatitudeEnDegresEnC = 40
-                            diff = 0
+                            cumul = 0
                             i = indiceDébutCumulDj
                             Do While i <= UBound(mTableauRapportMétéo)
                                 T1 = -99 ' On va chercher la température max et la temp min des 24 prochaines heures
@@ -783,9 +777,9 @@ ErrorHandler:
                                     If mTableauRapportMétéo(i).tempMin < T2 Then T2 = mTableauRapportMétéo(i).tempMin
                                     i = i + 1
                                 Next période
-                                diff = diff + clsDegrésJours.DegrésJoursStandardSimple(T1, T2, BaseDegresEnC, LatitudeEnDegresEnC)
+                                cumul = cumul + clsDegrésJours.DegrésJoursStandardSimple(T1, T2, BaseDegresEnC, LatitudeEnDegresEnC)
                             Loop
-                            dj10 = diff
+                            dj10 = cumul
                         Else
                             dj10 = mCODE_VALEUR_NULLE
                         End If
@@ -841,7 +835,7 @@ ErrorHandler:
 		' OuvrirFichCipra already closes the file on failure, so it is closed here only after a
 		' successful open.
 		If fichierOuvert Then
-			FermerFichCipra(noFichRap)
+			FermerFichCipra(noFichCip)
 		End If
 		
 		' Vider le tableau temporaire

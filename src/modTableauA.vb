@@ -66,7 +66,6 @@ Module modTableauA
         'Structure où est mis l'enregistrement du fichier cip lu, lorsqu'il sera transféré dans le tableauA
         Dim ptabCipra As enrFichMétéoCipra
         Dim ptabEnTêteCip As enrEntêteFichMétéoCipra
-        Dim nomStation As Integer
         Dim i As Integer
         Dim pn As Integer
         Dim nomFichier As String
@@ -74,8 +73,6 @@ Module modTableauA
 
 
         Const NB_DONNÉES_DANS_TABLEAU_A As Integer = 9001 'nbe de lignes réservées dans tableauA
-
-        nomStation = noStation
 
         'Détermine le début et la fin de l'année courante
         DatesHeuresDébutEtFinAnnée(ANNÉE_COURANTE, dateDébutAnnée, dateFinCalc)
@@ -88,7 +85,7 @@ Module modTableauA
         fichierCip = FreeFile()
         ' On success the file stays open and this routine must close it. On failure
         ' OuvrirFichCipra has already logged the cause and closed it.
-        continuerLecture = OuvrirFichCipra(nomStation, fichierCip)
+        continuerLecture = OuvrirFichCipra(noStation, fichierCip)
 
         If Not continuerLecture Then
             Exit Sub
@@ -144,9 +141,9 @@ Module modTableauA
                         positionCurseurDansFichier += 1
                     Loop
                     If Not continuerLecture Then
-                        nomFichier = Path.Combine(gstrDossierAnnée, gTabStationsMétéoChoisies(nomStation).nomFichMétéoCipra)
+                        nomFichier = Path.Combine(gstrDossierAnnée, gTabStationsMétéoChoisies(noStation).nomFichMétéoCipra)
                         msg = NOM_STATION_PARENTHÈSES_Msg1(gintLangue)
-                        msg = ResolveResString(msg, "|1", gTabStationsMétéoChoisies(nomStation).nomStation)
+                        msg = ResolveResString(msg, "|1", gTabStationsMétéoChoisies(noStation).nomStation)
                         msg &= ControlChars.NewLine
                         msg &= ResolveResString(ORGANISMBAS_MettreFichCipOuPrvDansTableauA_Msg1(gintLangue), "|1", heureDébut)
                         ÉcrireTexteDansFichierLog(nomFichier & msg)
@@ -176,9 +173,9 @@ Module modTableauA
                         End If
                     End If
                     If Not continuerLecture Then
-                        nomFichier = Path.Combine(gstrDossierAnnée, gTabStationsMétéoChoisies(nomStation).nomFichMétéoCipra)
+                        nomFichier = Path.Combine(gstrDossierAnnée, gTabStationsMétéoChoisies(noStation).nomFichMétéoCipra)
                         msg = NOM_STATION_PARENTHÈSES_Msg1(gintLangue)
-                        msg = ResolveResString(msg, "|1", gTabStationsMétéoChoisies(nomStation).nomStation)
+                        msg = ResolveResString(msg, "|1", gTabStationsMétéoChoisies(noStation).nomStation)
                         msg &= ControlChars.NewLine
                         msg &= ResolveResString(ORGANISMBAS_MettreFichCipOuPrvDansTableauA_Msg2(gintLangue), 
                                                 "|1", LaDateJourMoisAuLong(dateDébutCherchée), 
@@ -214,9 +211,9 @@ Module modTableauA
                         End If
                     Next i
                     If Not continuerLecture Then
-                        nomFichier = Path.Combine(gstrDossierAnnée, gTabStationsMétéoChoisies(nomStation).nomFichMétéoCipra)
+                        nomFichier = Path.Combine(gstrDossierAnnée, gTabStationsMétéoChoisies(noStation).nomFichMétéoCipra)
                         msg = NOM_STATION_PARENTHÈSES_Msg1(gintLangue)
-                        msg = ResolveResString(msg, "|1", gTabStationsMétéoChoisies(nomStation).nomStation)
+                        msg = ResolveResString(msg, "|1", gTabStationsMétéoChoisies(noStation).nomStation)
                         msg &= ControlChars.NewLine
                         msg &= ResolveResString(ORGANISMBAS_MettreFichCipOuPrvDansTableauA_Msg3(gintLangue), 
                                                 "|1", LaDateJourMoisAuLong(dateDébutCherchée))
@@ -313,7 +310,6 @@ Module modTableauA
         'Structure où est mis l'enregistrement du fichier prv lu, lorsqu'il sera transféré dans le tableauA
         Dim ptabPrv As enrFichPrévMétéoCipra
         Dim ptabEnTêtePrv As enrEntêteFichPrévMétéoCipra
-        Dim nomStation As Integer
         Dim i As Integer
         Dim fichierPrv As Integer 'no. du fichier PRV
         Dim nomFichierPrv As String
@@ -341,9 +337,7 @@ Module modTableauA
 
         Const NB_DONNÉES_DANS_TABLEAU_A As Integer = 9001 'nbe de lignes réservées dans tableauA
 
-        nomStation = noStation
-
-        If gTabStationsMétéoChoisies(nomStation).nomFichPrévMétéoCipra = "" Then
+        If gTabStationsMétéoChoisies(noStation).nomFichPrévMétéoCipra = "" Then
             Exit Sub
         End If
 
@@ -364,7 +358,7 @@ Module modTableauA
             End If
         End If
 
-        nomFichierPrv = Path.Combine(gstrDossierAnnée, gTabStationsMétéoChoisies(nomStation).nomFichPrévMétéoCipra)
+        nomFichierPrv = Path.Combine(gstrDossierAnnée, gTabStationsMétéoChoisies(noStation).nomFichPrévMétéoCipra)
         fichierPrv = FreeFile()
         ' Only FileOpen goes to the handler. Errors after On Error GoTo 0 reach the caller.
         On Error GoTo ErreurOuvrirFichier
@@ -375,7 +369,7 @@ Module modTableauA
         'Vérifier que le fichier ouvert n'est pas vide
         If LOF(fichierPrv) = 0 Then
             msg = nomFichierPrv & ResolveResString(NOM_STATION_PARENTHÈSES_Msg1(gintLangue), 
-                                                   "|1", gTabStationsMétéoChoisies(nomStation).nomStation)
+                                                   "|1", gTabStationsMétéoChoisies(noStation).nomStation)
             msg &= ControlChars.NewLine & FICH_VIDE_Msg2(gintLangue)
             ÉcrireTexteDansFichierLog(msg)
             ÉcrireSéparateurMsgDansFichierLog()
@@ -442,7 +436,7 @@ Module modTableauA
 
                     If Not continuerLecture Then
                         msg = nomFichierPrv & ResolveResString(NOM_STATION_PARENTHÈSES_Msg1(gintLangue), 
-                                                               "|1", gTabStationsMétéoChoisies(nomStation).nomStation)
+                                                               "|1", gTabStationsMétéoChoisies(noStation).nomStation)
                         msg &= ControlChars.NewLine
                         msg &= ResolveResString(ORGANISMBAS_MettreFichCipOuPrvDansTableauA_Msg1(gintLangue), 
                                                 "|1", heureDébut)
@@ -468,7 +462,7 @@ Module modTableauA
                     End If
                     If Not continuerLecture Then
                         msg = nomFichierPrv & ResolveResString(NOM_STATION_PARENTHÈSES_Msg1(gintLangue), 
-                                                               "|1", gTabStationsMétéoChoisies(nomStation).nomStation)
+                                                               "|1", gTabStationsMétéoChoisies(noStation).nomStation)
                         msg &= ControlChars.NewLine & ResolveResString(ORGANISMBAS_MettreFichCipOuPrvDansTableauA_Msg2(gintLangue), 
                                                                        "|1", LaDateJourMoisAuLong(dateNormale), 
                                                                        "|2", heureDébut)
@@ -501,7 +495,7 @@ Module modTableauA
                     Next i
                     If Not continuerLecture Then
                         msg = nomFichierPrv & ResolveResString(NOM_STATION_PARENTHÈSES_Msg1(gintLangue), 
-                                                               "|1", gTabStationsMétéoChoisies(nomStation).nomStation)
+                                                               "|1", gTabStationsMétéoChoisies(noStation).nomStation)
                         msg &= ControlChars.NewLine & ResolveResString(ORGANISMBAS_MettreFichCipOuPrvDansTableauA_Msg3(gintLangue), 
                                                                        "|1", LaDateJourMoisAuLong(dateNormale))
                         ÉcrireTexteDansFichierLog(msg)
@@ -757,7 +751,6 @@ ErreurOuvrirFichier:
         Dim longitude As Single
         Dim latitude As Single
         Dim fuseauHoraire As Single
-        Dim nomStation As Integer
         Dim msgErr As String
         Dim i As Integer
         Dim j As Integer
@@ -769,12 +762,11 @@ ErreurOuvrirFichier:
 
 
         'Initialisation
-        nomStation = noStation
         ' The location is the station's own. The normals come from the normal site found for it
         ' below.
-        latitude = gTabStationsMétéoChoisies(nomStation).latitude
-        longitude = gTabStationsMétéoChoisies(nomStation).longitude
-        fuseauHoraire = gTabStationsMétéoChoisies(nomStation).fuseauHoraire
+        latitude = gTabStationsMétéoChoisies(noStation).latitude
+        longitude = gTabStationsMétéoChoisies(noStation).longitude
+        fuseauHoraire = gTabStationsMétéoChoisies(noStation).fuseauHoraire
 
         'Obtenir les dates de début et de fin de l'année choisie
         DatesHeuresDébutEtFinAnnée(ANNÉE_COURANTE, dateDébutCalc, dateFinCalc)
@@ -981,12 +973,10 @@ ErreurCalcNormales:
 
         Dim ptabCipra As enrFichMétéoCipra 'utilisée pour définir la longueur des enregistrements
         Dim ptabEnTêteCip As enrEntêteFichMétéoCipra 'en-tête du fichier
-        Dim nomStation As Integer
         Dim msg As String
         Dim nomFichier As String
 
-        nomStation = noStation
-        nomFichier = Path.Combine(gstrDossierAnnée, gTabStationsMétéoChoisies(nomStation).nomFichMétéoCipra)
+        nomFichier = Path.Combine(gstrDossierAnnée, gTabStationsMétéoChoisies(noStation).nomFichMétéoCipra)
         On Error GoTo ErreurOuvrirFichier
         ' Same sharing as the forecast file: readers are allowed, writers are refused while it is
         ' open.
@@ -998,7 +988,7 @@ ErreurCalcNormales:
         '-------------------------------------------
         If LOF(noFichCip) = 0 Then 'fichier vide
             msg = nomFichier & ResolveResString(NOM_STATION_PARENTHÈSES_Msg1(gintLangue), 
-                                                "|1", gTabStationsMétéoChoisies(nomStation).nomStation)
+                                                "|1", gTabStationsMétéoChoisies(noStation).nomStation)
             msg &= ControlChars.NewLine & FICH_VIDE_Msg2(gintLangue)
             ÉcrireTexteDansFichierLog(msg)
             ÉcrireSéparateurMsgDansFichierLog()
